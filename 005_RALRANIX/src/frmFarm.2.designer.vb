@@ -1,0 +1,57 @@
+Partial Class frmFarm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblRainfallUnit As System.Windows.Forms.Label
+    Friend WithEvents lblWindSpeedUnit As System.Windows.Forms.Label
+    Friend WithEvents lblGroup_Rainfall As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Rainfall As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_Sunlight As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Sunlight As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_RelHumidity_Curr As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Humid_Curr As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_RelHumidity_Prev As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Humid_Prev As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_TempNight As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Temp_Night As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_TempCurr As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Temp_Curr As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_TempPrev As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Temp_Prev As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_WindSpeed As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Wind As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblGroup_PhysicalActivityDesc As System.Windows.Forms.Label
+    Friend WithEvents lblGroup_VerticalDistanceWalked_Unit As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Time_Standing As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_HorzDistanceWalked_Unit As System.Windows.Forms.Label
+    Friend WithEvents lblGroup_HorzDistanceWalked As System.Windows.Forms.Label
+    Friend WithEvents lblGroup_TimeStanding As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Walk_Vert As System.Windows.Forms.TextBox
+    Friend WithEvents txtGroup_Walk_Horz As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_VerticalDistanceWalked As System.Windows.Forms.Label
+    Friend WithEvents txtGroup_Body_Postn_Changes As System.Windows.Forms.TextBox
+    Friend WithEvents lblGroup_BodyPosChanges As System.Windows.Forms.Label
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents lbBreed3 As System.Windows.Forms.Label
+    Friend WithEvents lbBreed2 As System.Windows.Forms.Label
+    Friend WithEvents lbBreed1 As System.Windows.Forms.Label
+    Friend WithEvents lblBreedType As System.Windows.Forms.Label
+    Friend WithEvents lblSex As System.Windows.Forms.Label
+    Friend WithEvents lblSpecies As System.Windows.Forms.Label
+    Friend WithEvents GroupBox16 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtBodyWtMature As System.Windows.Forms.TextBox
+    Friend WithEvents lblStage_BodyWt_Mature As System.Windows.Forms.Label
+    Friend WithEvents txtBodyWtMean As System.Windows.Forms.TextBox
+    Friend WithEvents lblStage_BodyWt_Mean As System.Windows.Forms.Label
+    Friend WithEvents txtNumAnimals As System.Windows.Forms.TextBox
+    Friend WithEvents lblStage_NumAnimals As System.Windows.Forms.Label
+    Friend WithEvents txtStageDays As System.Windows.Forms.TextBox
+    Friend WithEvents lblStage_DaysInStage As System.Windows.Forms.Label
+    Friend WithEvents txtStageAge As System.Windows.Forms.TextBox
+    Friend WithEvents lblStage_Age As System.Windows.Forms.Label
+    Friend WithEvents lblStage_ProductionType As System.Windows.Forms.Label
+    Friend WithEvents GroupBox19 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtLactatingNum As System.Windows.Forms.TextBox
+End Class

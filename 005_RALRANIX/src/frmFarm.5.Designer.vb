@@ -1,0 +1,56 @@
+Partial Class frmFarm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblFarmSettings_Responsible As System.Windows.Forms.Label
+    Friend WithEvents txtSetnRationName As System.Windows.Forms.TextBox
+    Friend WithEvents txtSetnFarmName As System.Windows.Forms.TextBox
+    Friend WithEvents txtSetnOrgn As System.Windows.Forms.TextBox
+    Friend WithEvents txtSetnResponsible As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblPeakMilk As System.Windows.Forms.Label
+    Friend WithEvents lblPeakMfat As System.Windows.Forms.Label
+    Friend WithEvents lblPeakMProt As System.Windows.Forms.Label
+    Friend WithEvents lblBweight As System.Windows.Forms.Label
+    Friend WithEvents lblNEma1 As System.Windows.Forms.Label
+    Friend WithEvents txtPeakMProt As System.Windows.Forms.TextBox
+    Friend WithEvents txtPeakMFat As System.Windows.Forms.TextBox
+    Friend WithEvents txtPeakMilk As System.Windows.Forms.TextBox
+    Friend WithEvents txtBweight As System.Windows.Forms.TextBox
+    Friend WithEvents txtNEma1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtFirstConcWeight As System.Windows.Forms.TextBox
+    Friend WithEvents lblFirstConcWeight As System.Windows.Forms.Label
+    Friend WithEvents txtL As System.Windows.Forms.TextBox
+    Friend WithEvents lblL As System.Windows.Forms.Label
+    Friend WithEvents lblWWUnit As System.Windows.Forms.Label
+    Friend WithEvents txtWW As System.Windows.Forms.TextBox
+    Friend WithEvents lblWW As System.Windows.Forms.Label
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblWAUnit As System.Windows.Forms.Label
+    Friend WithEvents txtWA As System.Windows.Forms.TextBox
+    Friend WithEvents lblWA As System.Windows.Forms.Label
+    Friend WithEvents GroupBox23 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblADG_unit As System.Windows.Forms.Label
+    Friend WithEvents txtADG As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents C1SplitContainer1 As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents C1SplitterPanel1 As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents C1SplitterPanel2 As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents C1DockingTab1 As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents C1DockingTabPage1 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents C1SuperTooltip1 As C1.Win.C1SuperTooltip.C1SuperTooltip
+    Friend WithEvents C1DockingTabPage2 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents C1DockingTabPage3 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents C1Button1 As C1.Win.C1Input.C1Button
+    Friend WithEvents C1Button2 As C1.Win.C1Input.C1Button
+    Friend WithEvents C1Button3 As C1.Win.C1Input.C1Button
+    Friend WithEvents C1DockingTabPage4 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents C1Button4 As C1.Win.C1Input.C1Button
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmFeeds
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_THR_Level_0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_ARG_Level_0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_LYS_Level_0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_MET_Level_0_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents lblRUP_MaintLevel2 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents txtSCT_TCT As System.Windows.Forms.TextBox
+    Friend WithEvents txtFCT_TCT As System.Windows.Forms.TextBox
+    Friend WithEvents txtFCT_DM As System.Windows.Forms.TextBox
+    Friend WithEvents txtPCT_TCT As System.Windows.Forms.TextBox
+    Friend WithEvents txtPCT_DM As System.Windows.Forms.TextBox
+    Friend WithEvents txtSCT_DM As System.Windows.Forms.TextBox
+    Friend WithEvents txtTCT_DM As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents lblODC As System.Windows.Forms.Label
+    Friend WithEvents lblTerpenoids As System.Windows.Forms.Label
+    Friend WithEvents lblAlkaloids As System.Windows.Forms.Label
+    Friend WithEvents lblFCT As System.Windows.Forms.Label
+    Friend WithEvents lblPCT As System.Windows.Forms.Label
+    Friend WithEvents lblSCT As System.Windows.Forms.Label
+    Friend WithEvents lblTCT As System.Windows.Forms.Label
+    Friend WithEvents txtTerpenoids_DM As System.Windows.Forms.TextBox
+    Friend WithEvents txtODC_DM As System.Windows.Forms.TextBox
+    Friend WithEvents txtAlkaloids_DM As System.Windows.Forms.TextBox
+    Friend WithEvents txtTDC As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents dgvFeedProperties_1 As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvFeedProperties_2 As System.Windows.Forms.DataGridView
+    Friend WithEvents txtGnG1Lambda_R As System.Windows.Forms.TextBox
+    Friend WithEvents lblSelectedFeed As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents lblTDN_SolnLevel_1_AdjFactor_Unit As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmFeeds
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblFeedCost_Unit As System.Windows.Forms.Label
+    Friend WithEvents lblDM_Unit As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents lblVitE_Unit As System.Windows.Forms.Label
+    Friend WithEvents lblVitD_Unit As System.Windows.Forms.Label
+    Friend WithEvents lblVitA_Unit As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents txtRUPID As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents txtEED_soln_1 As TextBox
+    Friend WithEvents txtCPD_soln_1 As TextBox
+    Friend WithEvents lblEED_soln_1 As Label
+    Friend WithEvents lblCPD_soln_1 As Label
+    Friend WithEvents txtPhi_soln_1 As TextBox
+    Friend WithEvents txtPAF_soln_1 As TextBox
+    Friend WithEvents lblPhi_soln_1 As Label
+    Friend WithEvents lblPAF_soln_1 As Label
+    Friend WithEvents txtCHOC_S As TextBox
+    Friend WithEvents txtCHOC_L As TextBox
+    Friend WithEvents txtCaBio As TextBox
+    Friend WithEvents txtMgBio As TextBox
+    Friend WithEvents txtPBio As TextBox
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents txtCHO_C_User As TextBox
+    Friend WithEvents txtCHO_B3_User As TextBox
+    Friend WithEvents txtCHO_B2_User As TextBox
+    Friend WithEvents txtCHO_B1_User As TextBox
+    Friend WithEvents txtCHO_A4_User As TextBox
+    Friend WithEvents txtCHO_A1_User As TextBox
+    Friend WithEvents txtCHO_A3_User As TextBox
+    Friend WithEvents RALRANIXGroupBox1 As RALRANIX.ctrlGroupBox.ctrlGroupBox
+    Friend WithEvents txtCHO_A2_User As TextBox
+    Friend WithEvents RALRANIXGroupBox2 As RALRANIX.ctrlGroupBox.ctrlGroupBox
+    Friend WithEvents RALRANIXGroupBox4 As RALRANIX.ctrlGroupBox.ctrlGroupBox
+    Friend WithEvents RALRANIXGroupBox7 As RALRANIX.ctrlGroupBox.ctrlGroupBox
+    Friend WithEvents RALRANIXGroupBox3 As RALRANIX.ctrlGroupBox.ctrlGroupBox
+    Friend WithEvents RALRANIXGroupBox8 As RALRANIX.ctrlGroupBox.ctrlGroupBox
+    Friend WithEvents RALRANIXGroupBox6 As RALRANIX.ctrlGroupBox.ctrlGroupBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmMDI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents msMainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents statusStripMDI As System.Windows.Forms.StatusStrip
+    Friend WithEvents tsslStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutosaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RecentFilesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DefaultLayoutToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PropertiesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RALRANIXForRToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ImportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FromLRNSToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FromCPMDairy308ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CNCPS50ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MapGASToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RationToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents InputsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FeedsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FeedLibraryToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ReportsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FeedLibrariesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ProgramToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AutoSaveToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents MinuteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MinutesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MinutesToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents MinutesToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents MinutesToolStripMenuItem3 As ToolStripMenuItem
+    Friend WithEvents AutoOpenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NewFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LastFileToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExtendSimToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ManualToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RegisterToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WebsiteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UpdateToolStripMenuItem As ToolStripMenuItem
+End Class
