@@ -781,7 +781,7 @@ Public Class RetrieveFeedLibraryPresenter
                 ElseIf tbl.Columns(col).ColumnName = CommonHelper.FeedProp_PropertyAcronym Then
                     feedCollectionObject.Acronym = dr(CommonHelper.FeedProp_PropertyAcronym).ToString
                 ElseIf tbl.Columns(col).ColumnName = CommonHelper.FeedProp_PropertyName Then
-                    feedCollectionObject.PropertyName = dr(CommonHelper.FeedProp_PropertyName).ToString
+                    feedCollectionObject.Name = dr(CommonHelper.FeedProp_PropertyName).ToString
                 ElseIf tbl.Columns(col).ColumnName = CommonHelper.FeedProp_PropertyValue Then
                     ' The value is parsed from text with the current culture. An empty or DBNull
                     ' value throws, so the method returns Nothing instead of an item with a zero

@@ -1,7 +1,6 @@
 Imports System
 Imports System.Xml.Serialization
 Imports System.IO
-Imports System.String
 Imports System.Collections
 Imports CryptoRegLib
 Imports System.Text

@@ -321,7 +321,7 @@ Public Class RALRANIXGlobal
     ''' FeedName to Nothing.
     ''' </summary>
     Public Shared Sub UpdateRationNameForFeed(ByVal feedId As Long)
-        Dim LstRationInfo As List(Of RationInfo) = _farmInfo.GetTotalRation
+        Dim LstRationInfo As List(Of RationInfo) = _farmInfo.RationItems(False)
         For Each objRationInfo As RationInfo In LstRationInfo
             If objRationInfo.MixName Is String.Empty And objRationInfo.FeedID = feedId Then
                 objRationInfo.FeedName = GetFeedLibraryFeedName(CInt(feedId))
@@ -330,7 +330,7 @@ Public Class RALRANIXGlobal
     End Sub
 
     Public Shared Sub UpdateRationNameForAllFeeds()
-        Dim LstRationInfo As List(Of RationInfo) = _farmInfo.GetTotalRation
+        Dim LstRationInfo As List(Of RationInfo) = _farmInfo.RationItems(False)
         For Each objRationInfo As RationInfo In LstRationInfo
             If objRationInfo.MixName Is String.Empty Then
                 objRationInfo.FeedName = GetFeedLibraryFeedName(objRationInfo.FeedID)
@@ -340,7 +340,7 @@ Public Class RALRANIXGlobal
 
     Public Shared Sub UpdateRationNameForMix(ByVal oldMixName As String, ByVal newMixName As String)
         If oldMixName Is String.Empty Or newMixName Is String.Empty Then Exit Sub
-        Dim LstRationInfo As List(Of RationInfo) = _farmInfo.GetTotalRation
+        Dim LstRationInfo As List(Of RationInfo) = _farmInfo.RationItems(False)
         For Each objRationInfo As RationInfo In LstRationInfo
             If objRationInfo.MixName = oldMixName Then
                 ' A mix entry shows the mix name with a trailing asterisk, so renaming to "Mix
