@@ -195,7 +195,7 @@ Partial Public Class CommonHelper
             Select Case operation
                 Case "serialize"
                     objRALRANIXData = New RALRANIXData(True)
-                    File.SetAttributes(path_File_ParametersFile, FileAttributes.Normal)
+                    If File.Exists(path_File_ParametersFile) Then File.SetAttributes(path_File_ParametersFile, FileAttributes.Normal)
                     objStreamWriter = New StreamWriter(path_File_ParametersFile, False)
                     x = New XmlSerializer(objRALRANIXData.GetType)
                     x.Serialize(objStreamWriter, objRALRANIXData)
@@ -232,7 +232,7 @@ Partial Public Class CommonHelper
 
     Public Shared Sub OpenFolder(ByVal Location As String)
         Dim explorerProcess As New Process
-        explorerProcess.StartInfo.FileName = "explorer.exe"
+        explorerProcess.StartInfo.FileName = Location
         explorerProcess.StartInfo.WorkingDirectory = Location
         explorerProcess.Start()
     End Sub
@@ -254,7 +254,7 @@ Partial Public Class CommonHelper
 
     Public Shared ReadOnly Property GetMasterDBLocation() As String
         Get
-            Return Application.StartupPath & Path.DirectorySeparatorChar & Master_Database
+            Return path_Dir_InBuiltDatabase & Master_Database
         End Get
     End Property
 
@@ -289,7 +289,7 @@ Partial Public Class CommonHelper
                     strdblocation = libInfo.Location
                     _Feed_Library_Table_Name = libInfo.TableName
                     If Not libInfo.IsOptional Then 'If library is non optional append value to master db location 
-                        _Connection_String = Conn_Provider & path_Dir_InBuiltDatabase & strdblocation & ";" & strfilepassword
+                        _Connection_String = Conn_Provider & Path.Combine(path_Dir_InBuiltDatabase, strdblocation) & ";" & strfilepassword
                         Return _Connection_String
                     Else 'Else append value to located location pointed in tbl_DatabaseInfo for the selected value
                         _Connection_String = Conn_Provider & strdblocation & ";" & strfilepassword
@@ -321,7 +321,7 @@ Partial Public Class CommonHelper
                     End If
 
                     If Not libInfo.IsOptional Then 'If library is non optional append value to master db location
-                        _Connection_String = Conn_Provider & path_Dir_InBuiltDatabase & strdblocation & ";Jet OLEDB:Database Password=" & Password
+                        _Connection_String = Conn_Provider & Path.Combine(path_Dir_InBuiltDatabase, strdblocation) & ";Jet OLEDB:Database Password=" & Password
                         Return _Connection_String
                     Else 'Else append value to located location pointed in tbl_DatabaseInfo for the selected value
                         _Connection_String = Conn_Provider & strdblocation & ";Jet OLEDB:Database Password=" & Password

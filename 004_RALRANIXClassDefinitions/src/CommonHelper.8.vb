@@ -532,9 +532,7 @@ Partial Public Class CommonHelper
         End If
 
         ' By this point OpenParameters and FileProperties have both been set on oRALRANIXGlobal.
-        SerializeClass(oRALRANIXGlobal, SimFilePath)
-
-        Return False
+        Return SerializeClass(oRALRANIXGlobal, SimFilePath)
     End Function
 
     ''' <summary>

@@ -30,29 +30,18 @@ Partial Public Class CommonHelper
     End Function
 
     Public Shared Function CompactPath(strPath As String, Optional intWidth As Integer = 0, Optional targetControl As Control = Nothing) As String
-        ' PathCompactPath shortens the path in place inside this 260-character buffer.
-        Dim sb As New StringBuilder(strPath, 260)
-        Dim g As Graphics = targetControl.CreateGraphics()
-        Try
-            ' Widths are in pixels. Zero or less falls back to the control's client width.
-            If intWidth > 0 Then
-                If Not PathCompactPath(g.GetHdc(), sb, intWidth) Then
-                    Return "..." & Path.DirectorySeparatorChar & Path.GetFileName(strPath)
-                End If
-            Else
-                If Not PathCompactPath(g.GetHdc(), sb, targetControl.ClientSize.Width) Then
-                    Return "..." & Path.DirectorySeparatorChar & Path.GetFileName(strPath)
-                End If
-            End If
-        Finally
-            ' ReleaseHdc has to run before Dispose, because the Graphics cannot be used while
-            ' its HDC is held.
-            If g IsNot Nothing Then
-                g.ReleaseHdc()
-                g.Dispose()
-            End If
-        End Try
-        Return sb.ToString()
+        ' Widths are in pixels. Zero or less falls back to the control's client width.
+        If intWidth <= 0 Then intWidth = targetControl.ClientSize.Width
+        ' The folders after the root are replaced by "..." from the left, one at a time, until
+        ' the path fits in the control's font; the file name always stays.
+        Dim root As String = Path.GetPathRoot(strPath)
+        Dim rest As String = strPath.Substring(root.Length)
+        Dim result As String = strPath
+        While TextRenderer.MeasureText(result, targetControl.Font).Width > intWidth AndAlso rest.Contains(Path.DirectorySeparatorChar)
+            rest = rest.Substring(rest.IndexOf(Path.DirectorySeparatorChar) + 1)
+            result = root & "..." & Path.DirectorySeparatorChar & rest
+        End While
+        Return result
     End Function
 
     Public Shared Function CompactString(MyString As String, Width As Integer, Font As Font, FormatFlags As TextFormatFlags) As String

@@ -305,12 +305,12 @@ NextPart:
         Next
     End Sub
     ''' <summary>
-    ''' If RegisteredOrganization is absent, GetValue returns Nothing, and so does this
-    ''' function.
+    ''' If the key or RegisteredOrganization is absent, as under Mono, this function returns
+    ''' Nothing.
     ''' </summary>
     Private Function CompanyName(ByVal key As RegistryKey) As String
         Return CType(key.OpenSubKey _
-            ("SOFTWARE\Microsoft\Windows NT\CurrentVersion").GetValue _
+            ("SOFTWARE\Microsoft\Windows NT\CurrentVersion")?.GetValue _
             ("RegisteredOrganization"), String)
     End Function
     ''' <summary>

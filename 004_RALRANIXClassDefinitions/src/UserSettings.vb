@@ -60,8 +60,8 @@ Public Class UserSettings
     Private _RationPercentageAdjustOption As String
 
     ''' <summary>
-    ''' XmlSerializer calls this constructor before applying stored values, so the WMI lookup runs
-    ''' on every load. A MacAddress present in the file then replaces the address just found.
+    ''' XmlSerializer calls this constructor before applying stored values, so the address lookup
+    ''' runs on every load. A MacAddress present in the file then replaces the address just found.
     ''' </summary>
     Public Sub New()
         _macAddess = FindMACAddress()
@@ -510,27 +510,18 @@ Public Class UserSettings
     End Property
 
     ''' <summary>
-    ''' Returns the address of the first IP-enabled adapter in WMI enumeration order, or an empty
-    ''' string when none is enabled.
+    ''' Returns the address of the first IPv4 adapter that has one, in the system's order, or an
+    ''' empty string when none has. The address is written without separators, e.g. "001A2B3C4D5E".
     ''' </summary>
     Public Function FindMACAddress() As String
-        Dim mc As ManagementClass = New ManagementClass("Win32_NetworkAdapterConfiguration")
-        Dim moc As ManagementObjectCollection = mc.GetInstances()
         Dim MacAddress As String = String.Empty
-        ' The loop runs past the first match so every returned object gets disposed.
-        For Each mo As ManagementObject In moc
-            ' Once an address is found, later adapters are ignored even if enabled.
-            If MacAddress = String.Empty Then
-                ' IPEnabled is a WMI Boolean, so CBool converts the boxed value directly.
-                If CBool(mo("IPEnabled")) Then
-                    MacAddress = mo("MacAddress").ToString()
-                End If
+        For Each nic As System.Net.NetworkInformation.NetworkInterface In System.Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+            ' Once an address is found, later adapters are ignored. The loopback adapter has an
+            ' empty address, so the search goes on past it.
+            If MacAddress = String.Empty AndAlso nic.Supports(System.Net.NetworkInformation.NetworkInterfaceComponent.IPv4) Then
+                MacAddress = nic.GetPhysicalAddress().ToString()
             End If
-            mo.Dispose()
         Next
-
-        ' Example: "00:1A:2B:3C:4D:5E" becomes "001A2B3C4D5E".
-        MacAddress = MacAddress.Replace(":", "")
 
         Return MacAddress
     End Function
