@@ -9,10 +9,10 @@ Public Class GlpkInterop
  ''' left alone hold defaults.
  ''' </summary>
  Structure SimplexControl
-    Dim msg_lev As Long  '/* message level */' */
-    Dim meth As Long  '/* simplex method option */' */
-    Dim pricing As Long  '/* pricing technique */' */
-    Dim r_test As Long  '/* ratio test technique */' */
+    Dim msg_lev As Integer  '/* message level */' */
+    Dim meth As Integer  '/* simplex method option */' */
+    Dim pricing As Integer  '/* pricing technique */' */
+    Dim r_test As Integer  '/* ratio test technique */' */
     Dim tol_bnd As Double  '/* tolerance used to check if the solution is primal feasible */' */
     Dim tol_dj As Double   '/* tolerance used to check if the solution is dual feasible */' */
     Dim tol_piv As Double  '/* tolerance used to choose eligible pivotal elements of
@@ -23,16 +23,16 @@ Public Class GlpkInterop
     ''' GLP_EOBJUL once the objective passes the limit.
     ''' </summary>
     Dim obj_ul As Double  '/* upper limit of the objective function */' */
-    Dim it_lim As Long  '/* simplex iterations limit */' */
-    Dim tm_lim As Long  '/* searching time limit, ms */' */
-    Dim out_frq As Long  '/* display output frequency, in iterations */' */
-    Dim out_dly As Long  '/* display output delay, in ms */' */
-    Dim presolve As Long  '/* enable/disable LP presolver */' */
+    Dim it_lim As Integer  '/* simplex iterations limit */' */
+    Dim tm_lim As Integer  '/* searching time limit, ms */' */
+    Dim out_frq As Integer  '/* display output frequency, in iterations */' */
+    Dim out_dly As Integer  '/* display output delay, in ms */' */
+    Dim presolve As Integer  '/* enable/disable LP presolver */' */
     ' /* *** private part, do not use *** */' */
-    Dim excl As Long ' /* list of excluded variables */' */
-    Dim shift As Long ' /* shift of variables performed by the LP presolver */' */
-    Dim aorn As Long ' /* allow/no bound relaxation */' */
-    Dim foo_bar() As Double
+    Dim excl As Integer ' /* list of excluded variables */' */
+    Dim shift As Integer ' /* shift of variables performed by the LP presolver */' */
+    Dim aorn As Integer ' /* allow/no bound relaxation */' */
+    <MarshalAs(UnmanagedType.ByValArray, SizeConst:=33)> Dim foo_bar() As Double
  End Structure
 
  Structure glp_attr
@@ -127,38 +127,38 @@ Public Class GlpkInterop
 
     'Functions definition
 
-    Declare Function glp_create_prob Lib "glpk4_65.dll" () As Long
+    Declare Function glp_create_prob Lib "glpk4_65.dll" () As IntPtr
 
-    Declare Sub glp_set_prob_name Lib "glpk4_65.dll" (ByVal lp As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String)
+    Declare Sub glp_set_prob_name Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal name As String)
 
     Declare Sub glp_set_obj_name Lib "glpk4_65.dll" (ByVal lp As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String)
 
-    Declare Sub glp_set_obj_dir Lib "glpk4_65.dll" (ByVal lp As Long, ByVal dir As Long)
+    Declare Sub glp_set_obj_dir Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal dir As Integer)
 
     ''' <summary>
     ''' Returns the number of the first new row. Rows count from 1, so adding 3 rows to a problem
     ''' with 4 returns 5, and the new rows are 5..7. glp_add_cols works the same way.
     ''' </summary>
-    Declare Function glp_add_rows Lib "glpk4_65.dll" (ByVal lp As Long, ByVal count As Long) As Long
+    Declare Function glp_add_rows Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal count As Integer) As Integer
 
-    Declare Function glp_add_cols Lib "glpk4_65.dll" (ByVal lp As Long, ByVal count As Long) As Long
+    Declare Function glp_add_cols Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal count As Integer) As Integer
 
     Declare Sub glp_set_row_name Lib "glpk4_65.dll" (ByVal lp As Long, ByVal row As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String)
 
     Declare Sub glp_set_col_name Lib "glpk4_65.dll" (ByVal lp As Long, ByVal col As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String)
 
-    Declare Sub glp_set_row_bnds Lib "glpk4_65.dll" (ByVal lp As Long, ByVal row As Long, ByVal typ As Long, ByVal lb As Double, ByVal ub As Double)
+    Declare Sub glp_set_row_bnds Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal row As Integer, ByVal typ As Integer, ByVal lb As Double, ByVal ub As Double)
 
     ''' <summary>
     ''' With GLP_LO ub is ignored, with GLP_UP lb is ignored, with GLP_FR both are ignored, and with
     ''' GLP_FX only lb is used.
     ''' </summary>
-    Declare Sub glp_set_col_bnds Lib "glpk4_65.dll" (ByVal lp As Long, ByVal col As Long, ByVal typ As Long, ByVal lb As Double, ByVal ub As Double)
+    Declare Sub glp_set_col_bnds Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal col As Integer, ByVal typ As Integer, ByVal lb As Double, ByVal ub As Double)
 
     ''' <summary>
     ''' Column 0 sets the constant term of the objective, not a variable coefficient.
     ''' </summary>
-    Declare Sub glp_set_obj_coef Lib "glpk4_65.dll" (ByVal lp As Long, ByVal col As Long, ByVal val As Double)
+    Declare Sub glp_set_obj_coef Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal col As Integer, ByVal val As Double)
     'load constraint matrix elements.
     Declare Sub glp_set_mat_row Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long, ByVal length As Long, ByRef ind As Long, ByRef val As Double)
 
@@ -169,7 +169,7 @@ Public Class GlpkInterop
     ''' the whole existing matrix. Example: entries (1,1)=3 and (2,3)=-1 give ne = 2, ia = {0,1,2},
     ''' ja = {0,1,3}, val = {0,3,-1}.
     ''' </summary>
-    Declare Sub glp_load_matrix Lib "glpk4_65.dll" (ByVal lp As Long, ByVal ne As Long, ByRef ia As Long, ByRef ja As Long, ByRef val As Double)
+    Declare Sub glp_load_matrix Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal ne As Integer, ByVal ia() As Integer, ByVal ja() As Integer, ByVal val() As Double)
     'Check for duplicate elements in sparse matrix.
     Declare Function glp_check_dup Lib "glpk4_65.dll" (ByVal m As Long, ByVal n As Long, ByVal ne As Long, ByRef ia As Long, ByRef ja As Long) As Long
     'sort elements of the constraint matrix.
@@ -190,7 +190,7 @@ Public Class GlpkInterop
     ''' Frees the problem, and the handle must not be used afterwards. glp_erase_prob instead keeps
     ''' the object and only empties it.
     ''' </summary>
-    Declare Sub glp_delete_prob Lib "glpk4_65.dll" (ByVal lp As Long)
+    Declare Sub glp_delete_prob Lib "glpk4_65.dll" (ByVal lp As IntPtr)
 
     Declare Sub glp_set_row_stat Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long, ByVal stat As Long)
 
@@ -227,25 +227,27 @@ Public Class GlpkInterop
     ''' </summary>
     Declare Sub glp_std_basis Lib "glpk4_65.dll" (ByVal lp As Long)
 
-    Declare Function glp_init_smcp Lib "glpk4_65.dll" (ByRef smcp As SimplexControl) As Long
+    Declare Sub glp_init_smcp Lib "glpk4_65.dll" (ByRef smcp As SimplexControl)
 
     ''' <summary>
     ''' Returns 0 when the search ended normally, which can still mean an infeasible or unbounded
     ''' problem (see glp_get_status); otherwise it returns one of the GLP_E* codes.
     ''' </summary>
-    Declare Function glp_simplex Lib "glpk4_65.dll" (ByVal lp As Long, ByRef smcp As SimplexControl) As Long
+    Declare Function glp_simplex Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByRef smcp As SimplexControl) As Integer
 
-    Declare Function glp_get_status Lib "glpk4_65.dll" (ByVal lp As Long) As Long
+    Declare Function glp_get_status Lib "glpk4_65.dll" (ByVal lp As IntPtr) As Integer
+
+    Declare Function glp_get_it_cnt Lib "glpk4_65.dll" (ByVal lp As IntPtr) As Integer
 
     Declare Function glp_get_prim_stat Lib "glpk4_65.dll" (ByVal lp As Long) As Long
 
     Declare Function glp_get_dual_stat Lib "glpk4_65.dll" (ByVal lp As Long) As Long
 
-    Declare Function glp_get_obj_val Lib "glpk4_65.dll" (ByVal lp As Long) As Double
-    Declare Function glp_get_row_prim Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long) As Double
+    Declare Function glp_get_obj_val Lib "glpk4_65.dll" (ByVal lp As IntPtr) As Double
+    Declare Function glp_get_row_prim Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal i As Integer) As Double
     Declare Function glp_get_row_dual Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long) As Double
 
-    Declare Function glp_get_col_prim Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Double
+    Declare Function glp_get_col_prim Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal j As Integer) As Double
     Declare Function glp_get_col_dual Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Double
 
     ''' <summary>
@@ -291,22 +293,22 @@ Public Class GlpkInterop
 
     Declare Function glp_get_obj_dir Lib "glpk4_65.dll" (ByVal lp As Long) As Long
 
-    Declare Function glp_get_num_rows Lib "glpk4_65.dll" (ByVal lp As Long) As Long
+    Declare Function glp_get_num_rows Lib "glpk4_65.dll" (ByVal lp As IntPtr) As Integer
 
-    Declare Function glp_get_num_cols Lib "glpk4_65.dll" (ByVal lp As Long) As Long
+    Declare Function glp_get_num_cols Lib "glpk4_65.dll" (ByVal lp As IntPtr) As Integer
 
     Declare Function glp_get_row_name Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long) As Long
 
     Declare Function glp_get_col_name Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Long
 
-    Declare Function glp_get_row_type Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long) As Long
+    Declare Function glp_get_row_type Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal i As Integer) As Integer
 
     Declare Function glp_get_col_type Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Long
 
-    Declare Function glp_get_row_lb Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long) As Double
+    Declare Function glp_get_row_lb Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal i As Integer) As Double
 
     Declare Function glp_get_col_lb Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Double
-    Declare Function glp_get_row_ub Lib "glpk4_65.dll" (ByVal lp As Long, ByVal i As Long) As Double
+    Declare Function glp_get_row_ub Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal i As Integer) As Double
     Declare Function glp_get_col_ub Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Double
     Declare Function glp_get_obj_coef Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Double
     Declare Function glp_get_numz Lib "glpk4_65.dll" (ByVal lp As Long) As Long
@@ -330,11 +332,13 @@ Public Class GlpkInterop
     ''' A parm of 0 selects the default options. Returns 0 on success.
     ''' </summary>
     Declare Function glp_read_lp Lib "glpk4_65.dll" (ByVal lp As Long, parm As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
-    Declare Function glp_write_lp Lib "glpk4_65.dll" (ByVal lp As Long, parm As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
+    Declare Function glp_write_lp Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal parm As IntPtr, ByVal name As String) As Integer
 
     Declare Function glp_read_mps Lib "glpk4_65.dll" (ByVal lp As Long, parm As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
 
-    Declare Function glp_write_mps Lib "glpk4_65.dll" (ByVal lp As Long, parm As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
+    Declare Function glp_write_mps Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal fmt As Integer, ByVal parm As IntPtr, ByVal name As String) As Integer
+
+    Declare Function glp_print_sol Lib "glpk4_65.dll" (ByVal lp As IntPtr, ByVal name As String) As Integer
 
     Declare Function glp_read_prob Lib "glpk4_65.dll" (ByVal lp As Long, parm As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
 
