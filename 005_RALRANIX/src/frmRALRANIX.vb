@@ -76,6 +76,13 @@ Partial Public Class frmR
     Private Shared Function GetShortPathName(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef strLongPath As String, objStringBuilder As StringBuilder, intBufferSize As Integer) As Integer : End Function
 
     ''' <summary>
+    ''' Buffer sizes for GetShortPathName: the longest path the system accepts.
+    ''' </summary>
+    Public Enum DirectoryPathLength
+        WindowsXP = 260
+    End Enum
+
+    ''' <summary>
     ''' The enum value sets both the builder capacity and the size reported to Windows, so the two
     ''' always agree. This overload differs from the private declaration only by its parameter list,
     ''' and the API's return value is not read here.

@@ -24,7 +24,7 @@ Public Class frmSelectedFeedLibrary
                 ' Cells(1) is the tick column and Cells(0) the table name. If no row is ticked,
                 ' feedLibraryTable keeps its earlier value.
                 If .Rows(i).Cells(1).Value = True Then
-                    frmFLDatabase.feedLibraryTable = CStr(.Rows(i).Cells(0).Value)
+                    frmFeedLibraryDatabases.feedLibraryTable = CStr(.Rows(i).Cells(0).Value)
                 End If
             Next
         End With

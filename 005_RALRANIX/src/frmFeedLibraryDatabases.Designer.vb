@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Public Class frmFLDatabase
+Partial Public Class frmFeedLibraryDatabases
     Inherits System.Windows.Forms.Form
 
 #Region " Windows Form Designer generated code "
@@ -24,7 +24,7 @@ Partial Public Class frmFLDatabase
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmFLDatabase))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmFeedLibraryDatabases))
         Me.dgFeedLibraries = New ComponentFactory.Krypton.Toolkit.KryptonDataGridView()
         Me.chkSelect = New ComponentFactory.Krypton.Toolkit.KryptonDataGridViewCheckBoxColumn()
         Me.IsOptional = New System.Windows.Forms.DataGridViewTextBoxColumn()

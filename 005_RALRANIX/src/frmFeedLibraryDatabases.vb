@@ -3,7 +3,7 @@ Imports RALRANIX.ClassDefinitions
 Imports System.IO
 Imports System.Data.OleDb
 
-Partial Public Class frmFLDatabase
+Partial Public Class frmFeedLibraryDatabases
 
     Inherits System.Windows.Forms.Form
 
