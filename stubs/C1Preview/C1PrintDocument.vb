@@ -155,12 +155,19 @@ Namespace C1.C1Preview
         Public ReadOnly Property Children As New List(Of RenderObject)
     End Class
 
-    ''' <summary>The laid-out pages.</summary>
+    ''' <summary>The laid-out pages; the count first lays out a document changed since its last layout, so
+    ''' that it is true while blocks are still being added.</summary>
     Public Class PageCollection
+        Private ReadOnly _document As C1PrintDocument
         Friend ReadOnly List As New List(Of PageData)
+
+        Friend Sub New(document As C1PrintDocument)
+            _document = document
+        End Sub
 
         Public ReadOnly Property Count As Integer
             Get
+                _document.EnsurePages()
                 Return List.Count
             End Get
         End Property
@@ -177,7 +184,7 @@ Namespace C1.C1Preview
         Public ReadOnly Property PageLayouts As New PageLayouts()
         Public ReadOnly Property Style As New Style() With {.FontName = "Arial", .FontSize = 10}
         Public ReadOnly Property Body As New RenderArea()
-        Public ReadOnly Property Pages As New PageCollection()
+        Public ReadOnly Property Pages As New PageCollection(Me)
         Public Property Stacking As StackingRulesEnum
         Public Property AllowNonReflowableDocs As Boolean
 
@@ -187,10 +194,14 @@ Namespace C1.C1Preview
             End Get
         End Property
 
+        ''' <summary>Number of body objects at the last layout; -1 before the first.</summary>
+        Private _laidOut As Integer = -1
+
         ''' <summary>Removes the body and the pages; page layout and style stay.</summary>
         Public Sub Clear()
             Body.Children.Clear()
             Pages.List.Clear()
+            _laidOut = -1
             RaiseEvent PagesChanged(Me, EventArgs.Empty)
         End Sub
 
@@ -217,7 +228,13 @@ Namespace C1.C1Preview
         Public Sub Generate()
             Pages.List.Clear()
             Pages.List.AddRange(New Layout(Me).Run())
+            _laidOut = Body.Children.Count
             RaiseEvent PagesChanged(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>Lays the document out if it never was or blocks were added or removed since.</summary>
+        Friend Sub EnsurePages()
+            If _laidOut <> Body.Children.Count Then Generate()
         End Sub
 
         Public Sub Reflow()
@@ -244,7 +261,7 @@ Namespace C1.C1Preview
 
         ''' <summary>Writes the pages as a PDF file (the only export format the code asks for).</summary>
         Public Sub Export(fileName As String, showProgress As Boolean)
-            If Pages.Count = 0 Then Generate()
+            EnsurePages()
             PdfExport.Write(Me, fileName)
         End Sub
 

@@ -83,10 +83,7 @@ Namespace C1.Win.C1Preview
             Set(value As C1PrintDocument)
                 If _document IsNot Nothing Then RemoveHandler _document.PagesChanged, AddressOf OnPagesChanged
                 _document = value
-                If value IsNot Nothing Then
-                    AddHandler value.PagesChanged, AddressOf OnPagesChanged
-                    If value.Pages.Count = 0 AndAlso value.Body.Children.Count > 0 Then value.Generate()
-                End If
+                If value IsNot Nothing Then AddHandler value.PagesChanged, AddressOf OnPagesChanged
                 _pageIndex = 0
                 OnPagesChanged(Me, EventArgs.Empty)
             End Set
@@ -94,7 +91,7 @@ Namespace C1.Win.C1Preview
 
         Friend ReadOnly Property PageCount As Integer
             Get
-                Return If(_document Is Nothing, 0, _document.Pages.Count)
+                Return If(_document Is Nothing, 0, _document.Pages.List.Count)
             End Get
         End Property
 
@@ -109,11 +106,11 @@ Namespace C1.Win.C1Preview
             End Set
         End Property
 
-        Private ReadOnly Property Zoom As Single
-            Get
-                Return ScreenDpi() / 72.0F
-            End Get
-        End Property
+        ''' <summary>Screen pixels per point: 100 %, or less where the page is wider than the view.</summary>
+        Private Function Zoom(page As PageData) As Single
+            Dim fit As Single = CSng((ClientSize.Width - 2 * Gap - SystemInformation.VerticalScrollBarWidth) / page.Width)
+            Return Math.Max(0.2F, Math.Min(ScreenDpi() / 72.0F, fit))
+        End Function
 
         Private Function ScreenDpi() As Single
             Using g As Graphics = CreateGraphics()
@@ -125,7 +122,7 @@ Namespace C1.Win.C1Preview
             _pageIndex = Math.Max(0, Math.Min(_pageIndex, PageCount - 1))
             If PageCount > 0 Then
                 Dim page As PageData = _document.Pages.List(_pageIndex)
-                AutoScrollMinSize = New Size(CInt(page.Width * Zoom) + 2 * Gap, CInt(page.Height * Zoom) + 2 * Gap)
+                AutoScrollMinSize = New Size(CInt(page.Width * Zoom(page)) + 2 * Gap, CInt(page.Height * Zoom(page)) + 2 * Gap)
             Else
                 AutoScrollMinSize = Size.Empty
             End If
@@ -133,11 +130,17 @@ Namespace C1.Win.C1Preview
             RaiseEvent PageChanged(Me, EventArgs.Empty)
         End Sub
 
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            OnPagesChanged(Me, EventArgs.Empty)
+        End Sub
+
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
+            _document?.EnsurePages()
             If PageCount = 0 Then Return
             Dim page As PageData = _document.Pages.List(_pageIndex)
-            Dim z As Single = Zoom
+            Dim z As Single = Zoom(page)
             Dim x As Single = Math.Max(Gap, (ClientSize.Width - CSng(page.Width) * z) / 2)
             e.Graphics.TranslateTransform(x + AutoScrollPosition.X, Gap + AutoScrollPosition.Y)
             e.Graphics.ScaleTransform(z, z)
@@ -194,7 +197,7 @@ Namespace C1.Win.C1Preview
             Public ReadOnly Property GoFirst As New ToolStripButton("|<")
             Public ReadOnly Property GoPrev As New ToolStripButton("<")
             Public ReadOnly Property LblPage As New ToolStripLabel("Page")
-            Public ReadOnly Property PageNo As New ToolStripTextBox() With {.Width = 40}
+            Public ReadOnly Property PageNo As ToolStripTextBox = New FixedWidthTextBox(40)
             Public ReadOnly Property LblOfPages As New ToolStripLabel("of 0")
             Public ReadOnly Property GoNext As New ToolStripButton(">")
             Public ReadOnly Property GoLast As New ToolStripButton(">|")
@@ -221,7 +224,7 @@ Namespace C1.Win.C1Preview
         Public Class SearchToolBar
             Inherits PreviewToolBar
             Public ReadOnly Property SearchLabel As New ToolStripLabel("Find:")
-            Public ReadOnly Property SearchText As New ToolStripTextBox()
+            Public ReadOnly Property SearchText As ToolStripTextBox = New FixedWidthTextBox(120)
             Public ReadOnly Property SearchNext As New ToolStripButton("Next")
             Public ReadOnly Property SearchPrevious As New ToolStripButton("Previous")
             Public ReadOnly Property MatchCase As New ToolStripButton("Match case") With {.CheckOnClick = True}
@@ -230,6 +233,20 @@ Namespace C1.Win.C1Preview
 
             Friend Overrides Function Defaults() As ToolStripItem()
                 Return {SearchLabel, SearchText, SearchNext, SearchPrevious, MatchCase, MatchWholeWord, CloseSearch}
+            End Function
+        End Class
+
+        ''' <summary>A tool strip text box of a set width (Mono sizes text boxes in tool strips to their text).</summary>
+        Private Class FixedWidthTextBox
+            Inherits ToolStripTextBox
+            Private ReadOnly _width As Integer
+
+            Friend Sub New(width As Integer)
+                _width = width
+            End Sub
+
+            Public Overrides Function GetPreferredSize(constrainingSize As Size) As Size
+                Return New Size(_width, MyBase.GetPreferredSize(constrainingSize).Height)
             End Function
         End Class
 

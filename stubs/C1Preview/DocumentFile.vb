@@ -25,7 +25,7 @@ Namespace C1.C1Preview
         Friend Sub Load(doc As C1PrintDocument, fileName As String)
             Dim root As XElement
             Try
-                root = XElement.Load(fileName)
+                root = XElement.Load(fileName, LoadOptions.PreserveWhitespace)
             Catch ex As XmlException
                 Throw New InvalidDataException(Path.GetFileName(fileName) & " is not a document saved by this program.", ex)
             End Try
@@ -51,8 +51,8 @@ Namespace C1.C1Preview
             Next
         End Function
 
-        Private Function StyleXml(s As Style) As XElement
-            Dim e As New XElement("Style")
+        Private Function StyleXml(s As Style, Optional name As String = "Style") As XElement
+            Dim e As New XElement(name)
             For Each tf In StyleFields(s)
                 Dim v As Object = tf.Item2.GetValue(tf.Item1)
                 If TypeOf v Is Color Then v = CType(v, Color).ToArgb()
@@ -98,6 +98,7 @@ Namespace C1.C1Preview
                 e.Add(DirectCast(o, RenderToc).Items.Select(Function(i) New XElement("Item", New XAttribute("Page", i.Value), i.Key)))
             ElseIf TypeOf o Is RenderTable Then
                 Dim t As RenderTable = DirectCast(o, RenderTable)
+                e.Add(StyleXml(t.CellStyle, "CellStyle"))
                 For Each c As TableCol In t.Cols.List
                     e.Add(New XElement("Col", New XAttribute("SizingMode", c.SizingMode), If(c.Width Is Nothing, Nothing, New XAttribute("Width", c.Width)), StyleXml(c.Style)))
                 Next
@@ -128,6 +129,7 @@ Namespace C1.C1Preview
                     o = toc
                 Case "RenderTable"
                     Dim t As New RenderTable()
+                    ReadStyle(e.Element("CellStyle"), t.CellStyle)
                     For Each c As XElement In e.Elements("Col")
                         Dim col As TableCol = t.Cols(t.Cols.List.Count)
                         col.SizingMode = CType([Enum].Parse(GetType(TableSizingModeEnum), c.@SizingMode), TableSizingModeEnum)

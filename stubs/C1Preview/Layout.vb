@@ -246,7 +246,7 @@ Namespace C1.C1Preview
 
         ''' <summary>Cell style over row style over column style over table style.</summary>
         Private Shared Function CellLook(t As RenderTable, l As Look, r As Integer, c As Integer, cell As TableCell) As Look
-            Dim cl As Look = l.With(t.Cols(c).Style).With(t.Rows(r).Style)
+            Dim cl As Look = l.With(t.CellStyle).With(t.Cols(c).Style).With(t.Rows(r).Style)
             Return If(cell Is Nothing, cl, cl.With(cell.Style))
         End Function
 

@@ -211,6 +211,8 @@ Namespace C1.C1Preview
         Public ReadOnly Property Rows As New TableRowCollection()
         Public ReadOnly Property Cols As New TableColCollection()
         Public ReadOnly Property Cells As TableCellCollection
+        ''' <summary>The style of every cell, under the column, row and cell styles.</summary>
+        Public ReadOnly Property CellStyle As New Style()
 
         Public Sub New()
             Cells = New TableCellCollection(Me)
@@ -229,7 +231,7 @@ Namespace C1.C1Preview
     Public Class TableCol
         Public ReadOnly Property Style As New Style()
         Public Property Width As Unit
-        Public Property SizingMode As TableSizingModeEnum
+        Public Property SizingMode As TableSizingModeEnum = TableSizingModeEnum.Fixed
     End Class
 
     Public Class TableCell
