@@ -232,7 +232,8 @@ Partial Public Class CommonHelper
 
     Public Shared Sub OpenFolder(ByVal Location As String)
         Dim explorerProcess As New Process
-        explorerProcess.StartInfo.FileName = Location
+        explorerProcess.StartInfo.FileName = "xdg-open"
+        explorerProcess.StartInfo.Arguments = "."
         explorerProcess.StartInfo.WorkingDirectory = Location
         explorerProcess.Start()
     End Sub
