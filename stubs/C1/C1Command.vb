@@ -51,6 +51,16 @@ Namespace C1.Win.C1Command
         Public Property VisualStyle As VisualStyle
         Public Property VisualStyleBase As VisualStyle
 
+        ''' <summary>An index past the last tab is ignored.</summary>
+        Public Shadows Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(value As Integer)
+                If value < TabCount Then MyBase.SelectedIndex = value
+            End Set
+        End Property
+
         Protected Overrides Sub OnSelecting(e As TabControlCancelEventArgs)
             MyBase.OnSelecting(e)
             Dim args As New SelectedIndexChangingEventArgs(e.TabPageIndex)
@@ -277,6 +287,15 @@ Namespace C1.Win.C1Command
                 GripStyle = If(value, ToolStripGripStyle.Visible, ToolStripGripStyle.Hidden)
             End Set
         End Property
+
+        ''' <summary>High enough for the highest button.</summary>
+        Public Overrides Function GetPreferredSize(proposedSize As Size) As Size
+            Dim size As Size = MyBase.GetPreferredSize(proposedSize)
+            For Each item As ToolStripItem In Items
+                size.Height = Math.Max(size.Height, item.GetPreferredSize(Size.Empty).Height + item.Margin.Vertical + Padding.Vertical)
+            Next
+            Return size
+        End Function
 
         Friend Sub ShowLook(item As ToolStripItem)
             Dim look As ToolStripItemDisplayStyle = ToolStripItemDisplayStyle.None

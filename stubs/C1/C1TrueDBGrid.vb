@@ -294,9 +294,16 @@ Namespace C1.Win.C1TrueDBGrid
             _columns.RemoveAll(Function(c) c.Column Is column)
         End Sub
 
+        ''' <summary>
+        ''' Moves each column of the list to the end in turn, so the grid shows them in the list's
+        ''' order. Mono sorts columns by DisplayIndex without breaking ties, so only an index past
+        ''' the last is sure to put a column last there; .NET refuses that and takes Count - 1.
+        ''' </summary>
         Private Sub Reorder()
-            For i As Integer = 0 To _columns.Count - 1
-                _columns(i).Column.DisplayIndex = i
+            If _columns.Count = 0 Then Return
+            Dim last As Integer = _columns(0).Column.DataGridView.Columns.Count - If(Type.GetType("Mono.Runtime") Is Nothing, 1, 0)
+            For Each column As C1DisplayColumn In _columns
+                column.Column.DisplayIndex = last
             Next
         End Sub
     End Class
@@ -383,12 +390,18 @@ Namespace C1.Win.C1TrueDBGrid
                 Return Rows(row).Cells(col).Value
             End Get
             Set(value As Object)
-                Dim cell As DataGridViewCell = Rows(row).Cells(col)
-                Dim type As Type = cell.ValueType
-                If value IsNot Nothing AndAlso Not IsDBNull(value) AndAlso type IsNot Nothing AndAlso Not type.IsInstanceOfType(value) Then
-                    value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(type), type))
+                Dim item As Object = Rows(row).DataBoundItem
+                Dim field As String = MyBase.Columns(col).DataPropertyName
+                Dim prop As PropertyDescriptor = If(item Is Nothing OrElse field = "", Nothing, TypeDescriptor.GetProperties(item).Find(field, True))
+                If prop Is Nothing Then
+                    Rows(row).Cells(col).Value = value
+                    Return
                 End If
-                cell.Value = value
+                If value IsNot Nothing AndAlso Not IsDBNull(value) AndAlso Not prop.PropertyType.IsInstanceOfType(value) Then
+                    value = Convert.ChangeType(value, If(Nullable.GetUnderlyingType(prop.PropertyType), prop.PropertyType))
+                End If
+                prop.SetValue(item, value)
+                InvalidateRow(row)
             End Set
         End Property
 
@@ -459,7 +472,16 @@ Namespace C1.Win.C1TrueDBGrid
             MyBase.OnCurrentCellChanged(e)
         End Sub
 
+        ''' <summary>
+        ''' A bound column can be edited unless its field is read-only (Mono's DataGridView locks
+        ''' every column bound to a list that is not an IBindingList).
+        ''' </summary>
         Protected Overrides Sub OnColumnAdded(e As DataGridViewColumnEventArgs)
+            If e.Column.DataPropertyName <> "" AndAlso DataSource IsNot Nothing AndAlso BindingContext IsNot Nothing Then
+                Dim list As CurrencyManager = DirectCast(BindingContext(DataSource, DataMember), CurrencyManager)
+                Dim prop As PropertyDescriptor = list.GetItemProperties().Find(e.Column.DataPropertyName, True)
+                If prop IsNot Nothing Then e.Column.ReadOnly = prop.IsReadOnly
+            End If
             Splits(0).DisplayColumns.Add(e.Column)
             MyBase.OnColumnAdded(e)
         End Sub
@@ -467,6 +489,12 @@ Namespace C1.Win.C1TrueDBGrid
         Protected Overrides Sub OnColumnRemoved(e As DataGridViewColumnEventArgs)
             Splits(0).DisplayColumns.Remove(e.Column)
             MyBase.OnColumnRemoved(e)
+        End Sub
+
+        ''' <summary>A tick ends its edit at once, so it is written and reported straight away.</summary>
+        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
+            MyBase.OnCurrentCellDirtyStateChanged(e)
+            If IsCurrentCellDirty AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell Then EndEdit()
         End Sub
 
         Protected Overrides Sub OnCellEndEdit(e As DataGridViewCellEventArgs)
