@@ -46,13 +46,10 @@ Namespace C1.Win.C1Input
             _items = items
         End Sub
 
-        Default Public Property Item(index As Integer) As Object
+        Default Public ReadOnly Property Item(index As Integer) As Object
             Get
                 Return _items(index)
             End Get
-            Set(value As Object)
-                _items(index) = value
-            End Set
         End Property
 
         Public ReadOnly Property Count As Integer
