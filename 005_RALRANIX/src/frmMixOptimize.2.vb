@@ -15,7 +15,7 @@ Partial Public Class frmMixOptimize
     Private Sub frmMixOptimize_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The optimizer works on a copy so edits to limits and amounts never change the mix
         ' selected in frmFeeds until the user chooses otherwise.
-        cloneobjFeedMix = CommonHelper.CloneObject(CType(frmFeeds.lstMixes.SelectedItem, FeedMix))
+        cloneobjFeedMix = CommonHelper.CloneObject(CType(frmFeeds.ListBox1.SelectedItem, FeedMix))
         ' The form is shown before the grids and feed bank are loaded, so it appears while that
         ' loading runs.
         Me.Show()
@@ -24,7 +24,7 @@ Partial Public Class frmMixOptimize
         optimizemixPropertyGridSetup = False
         loadOptimizeMixIngredients()
         loadOptimizeMixProperty()
-        frmFeeds.cntFeedsColl.LoadUserFeedBank(True)
+        frmFeeds.LoadUserFeedBank(True)
         Me.CenterToParent()
         Me.Cursor = Cursors.Default
     End Sub
@@ -33,7 +33,7 @@ Partial Public Class frmMixOptimize
         ' exist when defaults are written below.
         setupOptimizeMixIngredientsGrid()
         ' With no mix selected the grid is emptied and the clone is never read.
-        If frmFeeds.lstMixes.SelectedIndex < 0 Then
+        If frmFeeds.ListBox1.SelectedIndex < 0 Then
             dgvOptimizeMixIngredients.DataBindings.Clear()
             dgvOptimizeMixIngredients.DataSource = Nothing
             dgvOptimizeMixIngredients.Refresh()

@@ -124,7 +124,7 @@ Partial Public Class frmMixOptimize
         End If
         Call setupOptimizeMixPropertyGrid()
         ' With no mix selected in frmFeeds, the grid is unbound and left empty.
-        If frmFeeds.lstMixes.SelectedIndex < 0 Then
+        If frmFeeds.ListBox1.SelectedIndex < 0 Then
             dgvOptimizeMixProperty.DataBindings.Clear()
             'This line is needed to turn off the databinding so that changes are no longer written to the outdated datascource.
             dgvOptimizeMixProperty.DataSource = Nothing

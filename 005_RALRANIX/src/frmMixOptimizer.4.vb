@@ -24,9 +24,9 @@ Partial Public Class frmMixOptimizer
         Dim MixPropID As Integer
         Dim k As Integer
 
-        Dim tempbase As String = My.Computer.FileSystem.GetTempFileName
-        Dim tempxlp As String = My.Computer.FileSystem.GetTempFileName
-        Dim tempmps As String = My.Computer.FileSystem.GetTempFileName
+        Dim tempbase As String = IO.Path.ChangeExtension(My.Computer.FileSystem.GetTempFileName, ".TXT")
+        Dim tempxlp As String = IO.Path.ChangeExtension(My.Computer.FileSystem.GetTempFileName, ".TXT")
+        Dim tempmps As String = IO.Path.ChangeExtension(My.Computer.FileSystem.GetTempFileName, ".TXT")
 
         ' Holds grid row indices of the checked feeds. Only the first MixFeedCount slots are
         ' meaningful and the rest stay 0, so loops must stop at n_feed and never at the array
@@ -71,7 +71,7 @@ Partial Public Class frmMixOptimizer
         Dim tempval As Decimal
 
 
-        Dim lp As Long
+        Dim lp As IntPtr
         lp = clsGLPK4_65.glp_create_prob()
         clsGLPK4_65.glp_set_prob_name(lp, "Test")
 
@@ -99,7 +99,6 @@ Partial Public Class frmMixOptimizer
             ' minimum, which the reports read back by these same offsets.
             clsGLPK4_65.glp_set_row_bnds(lp, 2 * n_feed + i + 2, clsGLPK4_65.GLP_UP, 0, C1TrueDBGrid1(f, MixProperty_MaxValue))
             clsGLPK4_65.glp_set_row_bnds(lp, 2 * n_feed + n_prop + i + 2, clsGLPK4_65.GLP_LO, C1TrueDBGrid1(f, MixProperty_MinValue), 0)
-            clsGLPK4_65.glp_set_col_bnds(lp, i + 1, clsGLPK4_65.GLP_LO, 0, 0)
         Next
         ' Fixing this row at exactly 1 makes the fractions sum to 1. The objective is then the
         ' cost of one unit of mix. Example: prices 200 and 300 at 0.4 and 0.6 give 80 + 180 = 260.
@@ -138,7 +137,7 @@ Partial Public Class frmMixOptimizer
         ReDim Array10pos(n_prop - 1, n_feed)
         For i = 0 To n_prop - 1
             For j = 1 To n_feed
-                Dim oingred As FeedIngredient = CType(C1TrueDBGrid2.Item(j - 1), FeedIngredient)
+                Dim oingred As FeedIngredient = CType(C1TrueDBGrid2.Item(MixFeedSelected(j - 1)), FeedIngredient)
                 g = MixPropSelected(i)
                 propName = C1TrueDBGrid1(g, MixProperty_Name)
                 ' Reads the nutrient value by reflection, so the property name in the grid must
@@ -158,14 +157,15 @@ Partial Public Class frmMixOptimizer
                 ar(j + k + K2 + (-1) + i * n_feed + n_prop * n_feed) = Array10pos(i, j)
             Next
         Next
-        ' Passing element 0 hands over the whole array from its start. The count must equal the
-        ' number of slots filled above, or the solver reads unset entries.
-        clsGLPK4_65.glp_load_matrix(lp, (2 * n_feed + 1 + 2 * n_prop) * n_feed, ia(0), ja(0), ar(0))
+        ' The arrays go over whole, element 0 unused. The count must equal the number of slots
+        ' filled above, or the solver reads unset entries.
+        clsGLPK4_65.glp_load_matrix(lp, (2 * n_feed + 1 + 2 * n_prop) * n_feed, ia, ja, ar)
 
         ' The limits are parsed with the invariant culture, so the text boxes need a decimal point
         ' whatever the machine's locale. Empty text throws a FormatException. CLng rounds half to
         ' even, so 2.5 becomes 2 and 3.5 becomes 4.
-        Dim parm As clsGLPK4_65.glp_smcp
+        Dim parm As clsGLPK4_65.SimplexControl
+        clsGLPK4_65.glp_init_smcp(parm)
 
         '# Set solver parameters
         parm.it_lim = CLng(Convert.ToDouble(Me.TextBox1.Text, System.Globalization.CultureInfo.InvariantCulture))
@@ -189,7 +189,7 @@ Partial Public Class frmMixOptimizer
                 For h = 0 To n_feed - 1
                     g = MixFeedSelected(h)
                     ' Converts the fraction back to a percentage. Example: 0.125 becomes 12.5.
-                    tempval = CDec(clsGLPK4_8.glpk_get_col_prim(lp, h + 1) * 100)
+                    tempval = CDec(clsGLPK4_65.glp_get_col_prim(lp, h + 1) * 100)
                     dmfeed(h) = C1TrueDBGrid2(g, MixFeed_DM)
                     C1TrueDBGrid2(g, MixFeed_DM) = tempval
                 Next
@@ -206,10 +206,10 @@ Partial Public Class frmMixOptimizer
                 Next
 
                 '##feed prop calculations
-                Dim solution As Single = clsGLPK4_8.glpk_get_obj_val(lp)
-                Dim iterations As Single = clsGLPK4_8.glpk_get_int_parm(lp, 312)
+                Dim solution As Single = clsGLPK4_65.glp_get_obj_val(lp)
+                Dim iterations As Single = clsGLPK4_65.glp_get_it_cnt(lp)
 
-                MessageBox.Show("Optimal solution was found." & Environment.NewLine & Environment.NewLine & "Solution  : " & Format(solution, FeedNavFields_FormatString) & Environment.NewLine & "Iterations: " & iterations.ToString, "Mix Optimizer - GLPK 4.8", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Optimal solution was found." & Environment.NewLine & Environment.NewLine & "Solution  : " & Format(solution, FeedNavFields_FormatString) & Environment.NewLine & "Iterations: " & iterations.ToString, "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 UpdateGrids()
                 TextBox4.Text = Format(solution, FeedNavFields_FormatString)
@@ -252,11 +252,11 @@ Partial Public Class frmMixOptimizer
                     .Cols(0).Width = "40%"
                     .Cells(0, 0).Text = "Report   : Constraints and Objective Matrix"
                     .Cells(1, 0).Text = "Date/Time: " & Format(Now, "MMM dd, yyyy hh:mm:ss")
-                    .Cells(0, 2).Text = "Engine: GLPK 4.8"
+                    .Cells(0, 2).Text = "Engine: GLPK 4.65"
 
                     .Cells(1, 2).Text = "Method: Simplex"
-                    .Cells(0, 3).Text = "Iterations: " & clsGLPK4_8.glpk_get_int_parm(lp, 312)
-                    .Cells(1, 3).Text = "Solution  : " & clsGLPK4_8.glpk_get_obj_val(lp)
+                    .Cells(0, 3).Text = "Iterations: " & clsGLPK4_65.glp_get_it_cnt(lp)
+                    .Cells(1, 3).Text = "Solution  : " & clsGLPK4_65.glp_get_obj_val(lp)
 
                     .Cells(2, 0).Text = Environment.NewLine & Environment.NewLine & Environment.NewLine
 
@@ -322,8 +322,8 @@ Partial Public Class frmMixOptimizer
                 k_row = 1
                 ' Reads ar in the order it was filled, n_feed entries per row, so cell (i, j)
                 ' shows slot (i − 1) · n_feed + j.
-                For i = 1 To clsGLPK4_8.glpk_get_num_rows(lp)
-                    For j = 1 To clsGLPK4_8.glpk_get_num_cols(lp)
+                For i = 1 To clsGLPK4_65.glp_get_num_rows(lp)
+                    For j = 1 To clsGLPK4_65.glp_get_num_cols(lp)
                         With objetiveTable.Cols(j).Style
                             .FontName = "Consolas" : .FontSize = 8
                             .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right
@@ -345,15 +345,15 @@ Partial Public Class frmMixOptimizer
                     .FontBold = False
                 End With
                 ' Maps the solver's row type codes to the relation shown beside each row.
-                For i = 1 To clsGLPK4_8.glpk_get_num_rows(lp)
-                    If clsGLPK4_8.glpk_get_row_type(lp, i) = 112 Then objetiveTable.Cells(i, n_feed + 1).Text = "<="
-                    If clsGLPK4_8.glpk_get_row_type(lp, i) = 111 Then objetiveTable.Cells(i, n_feed + 1).Text = ">="
-                    If clsGLPK4_8.glpk_get_row_type(lp, i) = 114 Then objetiveTable.Cells(i, n_feed + 1).Text = "="
+                For i = 1 To clsGLPK4_65.glp_get_num_rows(lp)
+                    If clsGLPK4_65.glp_get_row_type(lp, i) = clsGLPK4_65.GLP_UP Then objetiveTable.Cells(i, n_feed + 1).Text = "<="
+                    If clsGLPK4_65.glp_get_row_type(lp, i) = clsGLPK4_65.GLP_LO Then objetiveTable.Cells(i, n_feed + 1).Text = ">="
+                    If clsGLPK4_65.glp_get_row_type(lp, i) = clsGLPK4_65.GLP_FX Then objetiveTable.Cells(i, n_feed + 1).Text = "="
                 Next
                 p = 0
                 For i = 1 To n_feed
-                    objetiveTable.Cells(i, n_feed + 2).Text = Format(clsGLPK4_8.glpk_get_row_ub(lp, i), FeedNavFields_FormatString)
-                    objetiveTable.Cells(i + n_feed, n_feed + 2).Text = Format(clsGLPK4_8.glpk_get_row_lb(lp, i), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_ub(lp, i), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i + n_feed, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_lb(lp, i), FeedNavFields_FormatString)
                 Next
 
                 ' Matches the fixed bound of 1 set on the sum-of-fractions row.
@@ -365,8 +365,8 @@ Partial Public Class frmMixOptimizer
                 For i = 1 To n_prop
                     ' Uses the same offsets as the bound setup: 2*n_feed+1+i for the property
                     ' maximum and that plus n_prop for its minimum.
-                    objetiveTable.Cells(i + k_row, n_feed + 2).Text = Format(clsGLPK4_8.glpk_get_row_ub(lp, i + k_row), FeedNavFields_FormatString)
-                    objetiveTable.Cells(i + k_row + n_prop, n_feed + 2).Text = Format(clsGLPK4_8.glpk_get_row_lb(lp, i + k_row + n_prop), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i + k_row, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_ub(lp, i + k_row), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i + k_row + n_prop, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_lb(lp, i + k_row + n_prop), FeedNavFields_FormatString)
 
                 Next
 
@@ -422,10 +422,10 @@ Partial Public Class frmMixOptimizer
                     .Cells(0, 0).Text = "Report   : Solution"
                     .Cells(1, 0).Text = "Date/Time: " & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                     .Cells(1, 0).SpanCols = 2
-                    .Cells(0, 2).Text = "Engine: GLPK 4.8"
+                    .Cells(0, 2).Text = "Engine: GLPK 4.65"
                     .Cells(1, 2).Text = "Method: Simplex"
-                    .Cells(0, 3).Text = "Iterations: " & clsGLPK4_8.glpk_get_int_parm(lp, 312)
-                    .Cells(1, 3).Text = "Solution  : " & clsGLPK4_8.glpk_get_obj_val(lp)
+                    .Cells(0, 3).Text = "Iterations: " & clsGLPK4_65.glp_get_it_cnt(lp)
+                    .Cells(1, 3).Text = "Solution  : " & clsGLPK4_65.glp_get_obj_val(lp)
 
                     '#table of production cells
                     With .Cells(5, 0)
@@ -548,12 +548,12 @@ Partial Public Class frmMixOptimizer
 
                         ' The activity comes from solver row 2*n_feed+2+k_col, the property's
                         ' maximum row. The slack to the maximum goes one row below the acronym.
-                        .Cells(p + k_col + k_row + t_cons + 3, 3).Text = Format(C1TrueDBGrid1(q, MixProperty_MaxValue) - clsGLPK4_8.glpk_get_row_prim(lp, p + 1 + k_row), FeedNavFields_FormatString)
+                        .Cells(p + k_col + k_row + t_cons + 3, 3).Text = Format(C1TrueDBGrid1(q, MixProperty_MaxValue) - clsGLPK4_65.glp_get_row_prim(lp, p + 1 + k_row), FeedNavFields_FormatString)
                         With .Cells(p + k_col + k_row + t_cons + 3, 3).Style : .FontBold = False : .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right : End With
 
 
                         ' The slack above the minimum shares the acronym's row.
-                        .Cells(p + k_col + k_row + t_cons + 2, 3).Text = Format(clsGLPK4_8.glpk_get_row_prim(lp, p + 1 + k_row) - C1TrueDBGrid1(q, MixProperty_MinValue), FeedNavFields_FormatString)
+                        .Cells(p + k_col + k_row + t_cons + 2, 3).Text = Format(clsGLPK4_65.glp_get_row_prim(lp, p + 1 + k_row) - C1TrueDBGrid1(q, MixProperty_MinValue), FeedNavFields_FormatString)
                         With .Cells(p + k_col + k_row + t_cons + 2, 3).Style : .FontBold = False : .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right : End With
 
                         k_col += 1
@@ -563,8 +563,11 @@ Partial Public Class frmMixOptimizer
 
                     '#table results solution(n)#############################################################################
                     p = 0
-                    Do While (p < clsGLPK4_8.glpk_get_num_rows(lp))
-                        .Cells(p + t_cons + 2, 2).Text = Format(ar(2 * p + p + 1), FeedNavFields_FormatString)
+                    Do While (p < clsGLPK4_65.glp_get_num_rows(lp))
+                        ' Report rows pair each feed's and property's maximum and minimum, while the
+                        ' solver rows group them, so the report row p shows solver row
+                        ' p \ 2 + 1 for a feed, 2*n_feed+1 for the sum and 2*n_feed+2+k for property k.
+                        .Cells(p + t_cons + 2, 2).Text = Format(clsGLPK4_65.glp_get_row_prim(lp, If(p < 2 * n_feed, p \ 2 + 1, n_feed + 1 + (p + 1) \ 2)), FeedNavFields_FormatString)
                         With .Cells(p + t_cons + 2, 2).Style : .FontBold = False : .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right : End With
                         p += 1
                     Loop
@@ -623,11 +626,11 @@ Partial Public Class frmMixOptimizer
                     .Cells(0, 0).SpanCols = 3
                     .Cells(1, 0).Text = "Date/Time: " & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                     .Cells(1, 0).SpanCols = 3
-                    .Cells(0, 3).Text = "Engine: GLPK 4.8"
+                    .Cells(0, 3).Text = "Engine: GLPK 4.65"
                     .Cells(0, 3).SpanCols = 2
                     .Cells(1, 3).Text = "Method: Simplex"
-                    .Cells(0, 5).Text = "Iterations: " & clsGLPK4_8.glpk_get_int_parm(lp, 312)
-                    .Cells(1, 5).Text = "Solution  : " & clsGLPK4_8.glpk_get_obj_val(lp)
+                    .Cells(0, 5).Text = "Iterations: " & clsGLPK4_65.glp_get_it_cnt(lp)
+                    .Cells(1, 5).Text = "Solution  : " & clsGLPK4_65.glp_get_obj_val(lp)
                 End With
                 C1PrintDocument3.RenderBlock(objTable3)
 
@@ -699,7 +702,7 @@ Partial Public Class frmMixOptimizer
 
                         .Cells(p + 5, 2).Text = 0
 
-                        .Cells(p + 5, 3).Text = Format(C1TrueDBGrid2(q, 186), FeedNavFields_FormatString)
+                        .Cells(p + 5, 3).Text = Format(C1TrueDBGrid2(q, MixFeed_Price), FeedNavFields_FormatString)
 
                         p += 1
                         k_row += 1
@@ -807,7 +810,7 @@ Partial Public Class frmMixOptimizer
                     'pintar columnas
                     p = 0
                     t_cons = 8 + n_feed
-                    Do While (p < clsGLPK4_8.glpk_get_num_rows(lp))
+                    Do While (p < clsGLPK4_65.glp_get_num_rows(lp))
                         With .Rows(p + t_cons).Style
                             .FontBold = False
                             .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right
@@ -837,16 +840,6 @@ Partial Public Class frmMixOptimizer
                     .Generate()
                 End With
 
-
-                ' These files are written only on an optimal solve. On any other outcome they stay
-                ' the empty files GetTempFileName created, and those empty files are what Notepad
-                ' opens below.
-                clsGLPK4_8.glpk_write_mps(lp, tempmps)
-                clsGLPK4_8.glpk_write_bas(lp, tempbase)
-                clsGLPK4_8.glpk_write_cpxlp(lp, tempxlp)
-
-                '#Clear memory
-                clsGLPK4_8.glpk_delete_prob(lp)
 
             Else
                 If status = clsGLPK4_65.GLP_UNDEF Then
@@ -907,15 +900,23 @@ Partial Public Class frmMixOptimizer
             C1PrintDocument2.Clear()
             C1PrintDocument3.Clear()
         End If
+        ' The model, solution and LP files are written whatever the solve outcome was.
+        clsGLPK4_65.glp_write_mps(lp, clsGLPK4_65.GLP_MPS_FILE, IntPtr.Zero, tempmps)
+        clsGLPK4_65.glp_print_sol(lp, tempbase)
+        clsGLPK4_65.glp_write_lp(lp, IntPtr.Zero, tempxlp)
+
+        '#Clear memory
+        clsGLPK4_65.glp_delete_prob(lp)
         C1TrueDBGrid2.ResumeBinding()
 
 
-        ' Opens the model, basis and LP files written above. It runs whatever the solve outcome
-        ' was.
+        ' Opens the model, solution and LP files written above in the preview form.
         If CheckBox3.Checked = True Then
-            Process.Start("notepad.exe", tempmps)
-            Process.Start("notepad.exe", tempbase)
-            Process.Start("notepad.exe", tempxlp)
+            For Each tempFile As String In {tempmps, tempbase, tempxlp}
+                Dim Preview As New frmPreview
+                Preview.strFileName = tempFile
+                Preview.Show()
+            Next
         End If
     End Sub
 

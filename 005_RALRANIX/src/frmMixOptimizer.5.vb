@@ -407,6 +407,121 @@ Partial Public Class frmMixOptimizer
             MessageBox.Show(ex.Message, title, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+    ''' <summary>
+    ''' Binds C1TrueDBGrid1 to the clone's optimizer properties: Select, Property, Value, Min and
+    ''' Max are shown, and the MixProperty_* indexes point at the bound fields.
+    ''' </summary>
+    Private Sub loadOptimizeMixProperty(DPIxF As Single, DPIyF As Single)
+
+        Try
+            If optimizemixPropertyGridSetup Then
+                Exit Sub
+            End If
+
+            If frmFeeds.ListBox1.SelectedIndex < 0 Then
+                C1TrueDBGrid1.DataBindings.Clear()
+                C1TrueDBGrid1.DataSource = Nothing
+                C1TrueDBGrid1.Refresh()
+                Exit Sub
+            End If
+
+            optimizemixPropertyGridSetup = True
+
+            With C1TrueDBGrid1
+                If Not .DataSource Is Nothing Then .BindingContext(.DataSource).SuspendBinding()
+                .DataBindings.Clear()
+                .DataSource = cloneobjFeedMix.OptimizerMixComposition
+                .Refresh()
+
+                For i As Integer = 0 To .Columns.Count - 1
+                    With .Splits(0).DisplayColumns(i)
+                        .Visible = False
+                        .AllowSizing = False
+                    End With
+                Next i
+                .Columns("Checked").Caption = "Select"
+                .Splits(0).DisplayColumns("Select").Visible = True
+
+                ' Field, language key and default caption of each shown column. Property and
+                ' Value are read-only, Min and Max are the limits the user edits.
+                Dim fields() As String = {"AcronymUnit", "Value", "Min", "Max"}
+                Dim keys() As String = {"STR_PROPERTY", "STR_VALUE", "STR_MIN", "STR_MAX"}
+                Dim captions() As String = {"Property", "Value", "Min", "Max"}
+                For i As Integer = 0 To fields.Length - 1
+                    Dim CommaString As String = CommonHelper.languageResourceManager.GetString(keys(i))
+                    If CommaString Is Nothing Then
+                        CommaString = captions(i)
+                    End If
+                    .Columns(fields(i)).Caption = CommaString
+                    If i > 0 Then .Columns(fields(i)).NumberFormat = CommonHelper.FeedNavFields_FormatString
+                    With .Splits(0).DisplayColumns(CommaString)
+                        .Visible = True
+                        .Locked = (i < 2)
+                        .AllowSizing = True
+                        If i = 0 Then .Style.BackColor = Color.LightSteelBlue
+                    End With
+                Next i
+
+                For i As Integer = 0 To .Columns.Count - 1
+                    .Splits(0).DisplayColumns(i).Style.VerticalAlignment = C1.Win.C1TrueDBGrid.AlignVertEnum.Center
+                    .Splits(0).DisplayColumns(i).AutoSize()
+                Next
+
+                If .BindingContext(.DataSource).IsBindingSuspended Then .BindingContext(.DataSource).ResumeBinding()
+
+                MixProperty_Checked = .Columns.IndexOf(.Columns("Checked"))
+                MixProperty_Name = .Columns.IndexOf(.Columns("Name"))
+                MixProperty_Property = .Columns.IndexOf(.Columns("AcronymUnit"))
+                MixProperty_Acronym = .Columns.IndexOf(.Columns("Acronym"))
+                MixProperty_Value = .Columns.IndexOf(.Columns("Value"))
+                MixProperty_MinValue = .Columns.IndexOf(.Columns("Min"))
+                MixProperty_MaxValue = .Columns.IndexOf(.Columns("Max"))
+                MixProperty_PropRank = .Columns.IndexOf(.Columns("SortOrder"))
+            End With
+
+            ' The values shown are those of the mix as it stands.
+            UpdateGrids()
+        Catch ex As Exception
+            Dim title As String = CommonHelper.languageResourceManager.GetString("INFO_APPLICATION_TITLE")
+            If title Is Nothing Then
+                title = "Ruminant Nutrition System"
+            End If
+            MessageBox.Show(ex.Message, title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Recalculates the clone mix from the DM % in C1TrueDBGrid2, so C1TrueDBGrid1 shows the
+    ''' property values of the mix as it now stands, and refreshes both grids and the totals.
+    ''' </summary>
+    Private Sub UpdateGrids()
+        Dim TotalMixIngredientDMPercentRatio As Decimal = 0
+        Dim TotalMixIngredientAsFedPercentRatio As Decimal = 0
+
+        cloneobjFeedMix.CalculateMixComposition()
+        ' A composition read from a file holds its own copies of the properties, so each value is
+        ' taken by name.
+        For Each prop As FeedMixProperty In cloneobjFeedMix.OptimizerMixComposition
+            prop.Value = cloneobjFeedMix.MixComposition.Find(Function(m) m.Name = prop.Name).Value
+        Next
+
+        ' The same totals as loadOptimizeMixIngredients: checked rows only.
+        For rowIndex As Integer = 0 To C1TrueDBGrid2.RowCount - 1
+            If CType(C1TrueDBGrid2.Item(rowIndex, MixFeed_Checked), Boolean) = True Then
+                TotalMixIngredientDMPercentRatio += C1TrueDBGrid2.Item(rowIndex, MixFeed_DM)
+                TotalMixIngredientAsFedPercentRatio += ((C1TrueDBGrid2.Item(rowIndex, MixFeed_DM) / 100) * C1TrueDBGrid2.Item(rowIndex, MixFeed_Price))
+            End If
+        Next rowIndex
+        TextBox6.Text = Format(TotalMixIngredientAsFedPercentRatio, CommonHelper.FeedNavFields_FormatString)
+        TextBox7.Text = Format(TotalMixIngredientDMPercentRatio, CommonHelper.FeedNavFields_FormatString)
+        If System.Math.Abs((Math.Round(TotalMixIngredientDMPercentRatio, CommonHelper.Precision) - 100)) > 0 Then
+            TextBox7.BackColor = Color.Red
+        Else
+            TextBox7.BackColor = Color.WhiteSmoke
+        End If
+
+        C1TrueDBGrid1.Refresh()
+        C1TrueDBGrid2.Refresh()
+    End Sub
     Private Sub C1TrueDBGrid2_AfterColEdit(sender As Object, e As C1.Win.C1TrueDBGrid.ColEventArgs) Handles C1TrueDBGrid2.AfterColEdit
         ' These are fixed column indexes, separate from the MixFeed_* lookups. UpdateGrids runs
         ' for 0, 2 and 4.

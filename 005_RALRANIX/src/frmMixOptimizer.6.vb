@@ -20,7 +20,7 @@ Partial Public Class frmMixOptimizer
     ''' </summary>
     Private Sub LpSolve5_5_2_5_Simplex()
         Dim i As Integer
-        Dim lp As Integer
+        Dim lp As IntPtr
         Dim colno(0) As Double
         Dim produit_scalaire() As Double
         Dim DisplayNames As String = String.Empty
@@ -42,11 +42,11 @@ Partial Public Class frmMixOptimizer
         Dim VariableIndex As Integer = 0
         Dim ResultValIndex As Integer = 0
         Dim ResultPrice As Decimal = 0
-        ' Each run creates three new zero-byte temporary files, so Notepad can open them even when
-        ' a branch never writes the model.
-        DbgFile = My.Computer.FileSystem.GetTempFileName
-        DbgFileMatrixTxt = My.Computer.FileSystem.GetTempFileName
-        DbgFileMatrixMPS = My.Computer.FileSystem.GetTempFileName
+        ' Each run names three new temporary .TXT files, which the preview form shows when
+        ' CheckBox3 is checked.
+        DbgFile = IO.Path.ChangeExtension(My.Computer.FileSystem.GetTempFileName, ".TXT")
+        DbgFileMatrixTxt = IO.Path.ChangeExtension(My.Computer.FileSystem.GetTempFileName, ".TXT")
+        DbgFileMatrixMPS = IO.Path.ChangeExtension(My.Computer.FileSystem.GetTempFileName, ".TXT")
         Try
             ' Tmp maps a model column to a grid row: column j (1-based) is grid row Tmp(j - 1).
             ' The array is sized for every grid row, but only the first VariableIndex entries are
@@ -313,10 +313,12 @@ Partial Public Class frmMixOptimizer
                 clsLPSolve55.set_outputfile(lp, Nothing)
                 clsLPSolve55.delete_lp(lp)
             Else
+                ' The status is read once, because the infeasible branch frees the model.
+                Dim lpStatus As Integer = clsLPSolve55.get_status(lp)
 
                 ' Status 2 is lp_solve's INFEASIBLE code. The model is written to the debug files,
                 ' the result boxes are emptied and the grid is left unchanged.
-                If clsLPSolve55.get_status(lp) = 2 Then
+                If lpStatus = 2 Then
                     MessageBox.Show("LPSolve 5.5.2.5 says 'solution is infeasible'", ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                     TextBox4.Text = ""
@@ -334,7 +336,7 @@ Partial Public Class frmMixOptimizer
                 End If
 
                 '-----------------solving problem-----------------
-                If clsLPSolve55.get_status(lp) = 0 Then
+                If lpStatus = 0 Then
                     ' The conversion to Decimal throws OverflowException for an objective beyond
                     ' the Decimal range, and the outer handler then shows the message.
                     Dim DecResult As Decimal = CType(clsLPSolve55.get_objective(lp), Decimal)
@@ -959,7 +961,7 @@ Partial Public Class frmMixOptimizer
                                 .Cells(Counter_1 + 5, 1).Text = Format(C1TrueDBGrid2(Counter_2, MixFeed_DM), FeedNavFields_FormatString)
                                 ' Reduced cost of model column Counter_1 + 1.
                                 .Cells(Counter_1 + 5, 2).Text = Format(Dual_Solution(NR + Counter_1 + 1), FeedNavFields_FormatString)
-                                .Cells(Counter_1 + 5, 3).Text = Format(C1TrueDBGrid2(Counter_2, 186), FeedNavFields_FormatString)
+                                .Cells(Counter_1 + 5, 3).Text = Format(C1TrueDBGrid2(Counter_2, MixFeed_Price), FeedNavFields_FormatString)
                                 ' From and Till still hold the objective ranging, read as
                                 ' From(Counter_1) for model column Counter_1 + 1.
                                 .Cells(Counter_1 + 5, 4).Text = Format(From(Counter_1), IIf(Abs(From(Counter_1)) < 10000, FeedNavFields_FormatString, "E1"))
@@ -1148,12 +1150,14 @@ Partial Public Class frmMixOptimizer
             ' before leaving.
             C1TrueDBGrid2.ResumeBinding()
 
-            ' Opens the solver output and the model in LP and MPS form. The last two stay empty
-            ' unless a branch above wrote them.
+            ' Opens the solver output and the model in LP and MPS form in the preview form. The last
+            ' two are missing unless a branch above wrote them, and then the preview stays empty.
             If CheckBox3.Checked = True Then
-                Process.Start("notepad.exe", DbgFile)
-                Process.Start("notepad.exe", DbgFileMatrixTxt)
-                Process.Start("notepad.exe", DbgFileMatrixMPS)
+                For Each tempFile As String In {DbgFile, DbgFileMatrixTxt, DbgFileMatrixMPS}
+                    Dim Preview As New frmPreview
+                    Preview.strFileName = tempFile
+                    Preview.Show()
+                Next
             End If
 
         Catch ex As Exception

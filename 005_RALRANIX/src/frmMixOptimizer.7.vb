@@ -129,9 +129,9 @@ Partial Public Class frmMixOptimizer
             textpagenumbers.Text = "[iif(PageNo=1, ""Page "" & PageNo & "" of "" & PageCount, ""Page "" & PageNo & "" of "" & PageCount)]"
 
             .Cols(0).Width = "75%"
-            .Cols(0).Style.TextAlignHorz = AlignHorzEnum.Left
+            .Cols(0).Style.TextAlignHorz = C1.C1Preview.AlignHorzEnum.Left
             .Cols(1).Width = "25%"
-            .Cols(1).Style.TextAlignHorz = AlignHorzEnum.Right
+            .Cols(1).Style.TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right
 
             .Cells(0, 0).Text = " " & vbCrLf
             .Rows(0).Style.BackColor = Color.White
