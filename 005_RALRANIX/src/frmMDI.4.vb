@@ -502,4 +502,57 @@ Partial Public Class frmMDI
 
     End Sub
 
+    ''' <summary>
+    ''' Saves the simulation and, beside it, its settings file (the file name with S appended). A
+    ''' simulation never saved yet, or a Save As (saveAs True), first asks for a file name, which
+    ''' then becomes the current file and heads the recent list. False when that dialog is cancelled.
+    ''' </summary>
+    Public Function Save(Optional ByVal saveAs As Boolean = False) As Boolean
+        If saveAs Or CommonHelper.FirstSave Then
+            saveFileDialog.Filter = "RALRANIX files (*.RALRANIX)|*.RALRANIX"
+            saveFileDialog.InitialDirectory = Path.GetDirectoryName(CommonHelper.CurrentSimulationFile)
+            saveFileDialog.FileName = Path.GetFileName(CommonHelper.CurrentSimulationFile)
+            If saveFileDialog.ShowDialog() <> DialogResult.OK Then Return False
+
+            ' The untitled file of a first save is only a working copy, which the named file replaces.
+            If CommonHelper.FirstSave And saveFileDialog.FileName <> CommonHelper.CurrentSimulationFile Then CommonHelper.RemoveFile(CommonHelper.CurrentSimulationFile)
+            CommonHelper.CurrentSimulationFile = saveFileDialog.FileName
+            CommonHelper.FirstSave = False
+            addToRecentFilesList(Path.GetFileName(CommonHelper.CurrentSimulationFile), CommonHelper.CurrentSimulationFile)
+            refreshRecentFilesList()
+        End If
+
+        CommonHelper.SaveSimulation(CommonHelper.CurrentSimulationFile)
+        CommonHelper.SerializeSettingsData(New RALRANIXSettings)
+        SetApplicationTitle(True)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' There is no dirty flag: the simulation in memory is serialized as SaveSimulation writes it
+    ''' and compared byte for byte with the current file. A file that cannot be read counts as changed.
+    ''' </summary>
+    Public Function UnsavedChangesExist() As Boolean
+        Try
+            Dim current As New MemoryStream()
+            Using writer As New StreamWriter(current)
+                Dim x As New System.Xml.Serialization.XmlSerializer(GetType(RALRANIXGlobal))
+                x.Serialize(writer, New RALRANIXGlobal)
+            End Using
+            Return Not current.ToArray().SequenceEqual(File.ReadAllBytes(CommonHelper.CurrentSimulationFile))
+        Catch ex As Exception
+            Return True
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Shows again the ration of the stage selected in the map, after its feeds, units or basis changed.
+    ''' </summary>
+    Public Sub ReLoadRations()
+        If frmMap.CurrentNode IsNot Nothing AndAlso TypeOf frmMap.CurrentNode.Tag Is StageInfo Then
+            Dim stage As StageInfo = CType(frmMap.CurrentNode.Tag, StageInfo)
+            frmRation.LoadRation(stage.RationItems, 0)
+        End If
+    End Sub
+
 End Class

@@ -9,8 +9,14 @@ Partial Public Class frmMDI
     Private Delegate Sub ChangeProgress(progress As ProgressBar, value As Integer)
 
     Private Sub frmMDI_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
+        OpenSimulationFile(e.Data.GetData(DataFormats.FileDrop))
+    End Sub
 
-        Dim filePaths As String() = e.Data.GetData(DataFormats.FileDrop)
+    ''' <summary>
+    ''' Opens the first of the given files as the current simulation: the sequence of a file drop,
+    ''' which a recent-file entry also uses.
+    ''' </summary>
+    Private Sub OpenSimulationFile(ByVal filePaths As String())
 
         If filePaths.Count > 0 Then
 
@@ -384,6 +390,95 @@ Partial Public Class frmMDI
             End If
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Applies Settings > Program > AutoOpen: its checks, and the file to open at start when it is
+    ''' Last file.
+    ''' </summary>
+    Private Sub setNewLastFile()
+        Dim userSettings As New RALRANIXSettings
+
+        NewFileToolStripMenuItem.Checked = Not userSettings.UserSettings.OpenLastFile
+        LastFileToolStripMenuItem.Checked = userSettings.UserSettings.OpenLastFile
+        LastFileName = If(userSettings.UserSettings.OpenLastFile, userSettings.UserSettings.LastFileName, String.Empty)
+    End Sub
+
+    Private Sub setAutoSelect()
+        Dim userSettings As New RALRANIXSettings
+
+        CommonHelper.blnAutoSelect = userSettings.UserSettings.AutoSelect
+        AutoSelectToolStripMenuItem.Checked = userSettings.UserSettings.AutoSelect
+    End Sub
+
+    ''' <summary>
+    ''' Applies the stored autosave: the interval entry checked, the timer interval, and Autosave
+    ''' on or off. An interval never chosen (0) is the entry checked by default, 2 minutes.
+    ''' </summary>
+    Private Sub setAutoSaveStatus()
+        Dim userSettings As New RALRANIXSettings
+        Dim items() As ToolStripMenuItem = {MinuteToolStripMenuItem, MinutesToolStripMenuItem, MinutesToolStripMenuItem1, MinutesToolStripMenuItem2, MinutesToolStripMenuItem3}
+        Dim seconds() As Integer = {60, 120, 300, 600, 1200}
+
+        With userSettings.UserSettings.AutoSave
+            If .Interval <= 0 Then .Interval = 120
+            For i As Integer = 0 To items.Length - 1
+                items(i).Checked = (seconds(i) = .Interval)
+            Next
+            timerAutoSave.Interval = .Interval * 1000
+            AutosaveToolStripMenuItem.Checked = .Required
+            timerAutoSave.Enabled = .Required
+        End With
+    End Sub
+
+    Private Sub setToolbarStatus()
+        Dim userSettings As New RALRANIXSettings
+
+        C1ToolBar1.Visible = userSettings.UserSettings.showToolbar
+        ToolbarToolStripMenuItem.Checked = userSettings.UserSettings.showToolbar
+    End Sub
+
+    ''' <summary>
+    ''' Puts a file at the head of the recent list, once, and keeps the ten latest.
+    ''' </summary>
+    Private Sub addToRecentFilesList(ByVal fileName As String, ByVal fileLocation As String)
+        Dim userSettings As New RALRANIXSettings
+
+        With userSettings.UserSettings.RecentFilesList
+            .RemoveAll(Function(recent) recent.FileLocation = fileLocation)
+            .Insert(0, New RecentFiles(fileName, fileLocation, DateTime.Now.ToString))
+            If .Count > 10 Then .RemoveRange(10, .Count - 10)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds File > Recent Files from the recent list; each entry opens its file.
+    ''' </summary>
+    Private Sub refreshRecentFilesList()
+        Dim userSettings As New RALRANIXSettings
+
+        RecentFilesToolStripMenuItem.DropDownItems.Clear()
+        For Each recent As RecentFiles In userSettings.UserSettings.RecentFilesList
+            Dim item As New ToolStripMenuItem(recent.FileName) With {.Tag = recent.FileLocation, .ToolTipText = recent.FileLocation}
+            AddHandler item.Click, AddressOf RecentFile_Click
+            RecentFilesToolStripMenuItem.DropDownItems.Add(item)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A file moved or deleted since is reported and leaves the list.
+    ''' </summary>
+    Private Sub RecentFile_Click(sender As Object, e As EventArgs)
+        Dim fileLocation As String = CStr(CType(sender, ToolStripMenuItem).Tag)
+
+        If File.Exists(fileLocation) Then
+            OpenSimulationFile({fileLocation})
+        Else
+            MessageBox.Show("The file '" & fileLocation & "' was not found.", "Open RALRANIX file", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Dim userSettings As New RALRANIXSettings
+            userSettings.UserSettings.RecentFilesList.RemoveAll(Function(recent) recent.FileLocation = fileLocation)
+            refreshRecentFilesList()
+        End If
     End Sub
 
 
