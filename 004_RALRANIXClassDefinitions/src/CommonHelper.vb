@@ -20,6 +20,12 @@ Partial Public Class CommonHelper
     Public Shared DecimalSeparator As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
 
     Public Shared Conn_Provider As String = String.Empty
+    ' Password part of a feed library connection string: the built-in libraries' password, as GetConnectionString adds it
+    Public Shared ReadOnly Property Conn_UsrPwd As String
+        Get
+            Return "Jet OLEDB:Database Password=" & New CryptoRegLib.clsCrypto().StringDecrypt("", Keytext) & ";"
+        End Get
+    End Property
     ' RALRANIX Feed Library Database name
     Public Shared ReadOnly Master_Database As String = "RALRANIX Feed Library.accdb"
     ' RALRANIX Master Data Extension

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Runtime.InteropServices
 Imports RALRANIX.ClassDefinitions.CommonHelper
 Imports RALRANIX.ClassDefinitions.RALRANIX_DB_Global
@@ -48,7 +48,7 @@ Public Class frmCreateDB
             objCA.Create(Conn_Provider & DatabaseFullPath)
             objTbl.Name = "tblFeeds"
             For Each fld As String In GetFeedLibraryColumnList()
-                If get_IsColumnTypeText(fld) Then
+                If IsColumnTypeText(fld) Then
                     ' Text columns are Unicode with a 100-character limit; every other column is
                     ' single-precision.
                     objTbl.Columns.Append(fld, ADOX.DataTypeEnum.adVarWChar, 100)

@@ -1,7 +1,7 @@
 Imports RALRANIX.Foundation.Classes
 Imports RALRANIX.ClassDefinitions
 Imports System.IO
-Imports System.Data.OleDb
+Imports OleDb
 
 Partial Public Class frmFeedLibraryDatabases
 
