@@ -264,6 +264,37 @@ Partial Public Class CommonHelper
     End Function
 
     ''' <summary>
+    ''' Checks an entered percentage: a number from 0 to 100. Empty or non-numeric text is invalid.
+    ''' </summary>
+    Public Shared Function ValidPercentage(ByVal textVal As String) As Boolean
+        Return ValidRange(textVal, 0, 100)
+    End Function
+
+    ''' <summary>
+    ''' Checks an entered parts-per-million value: a number from 0 to 1,000,000.
+    ''' </summary>
+    Public Shared Function ValidPPM(ByVal textVal As String) As Boolean
+        Return ValidRange(textVal, 0, 1000000)
+    End Function
+
+    ''' <summary>
+    ''' Checks an entered value that has no upper limit: a number of 0 or more.
+    ''' </summary>
+    Public Shared Function ValidPositive(ByVal textVal As String) As Boolean
+        Return ValidRange(textVal, 0, Double.MaxValue)
+    End Function
+
+    ''' <summary>
+    ''' The text is read as the callers then store it: the local separator turned into a point,
+    ''' parsed with the invariant culture, so a text that passes always converts.
+    ''' </summary>
+    Private Shared Function ValidRange(ByVal textVal As String, ByVal minValue As Double, ByVal maxValue As Double) As Boolean
+        Dim dblValue As Double
+        If textVal Is Nothing OrElse Not Double.TryParse(ToPoint(textVal), Globalization.NumberStyles.Float Or Globalization.NumberStyles.AllowThousands, Globalization.CultureInfo.InvariantCulture, dblValue) Then Return False
+        Return dblValue >= minValue AndAlso dblValue <= maxValue
+    End Function
+
+    ''' <summary>
     ''' Replaces the local decimal separator with a point
     ''' </summary>
     ''' <param name="textVal">string to be converted</param>

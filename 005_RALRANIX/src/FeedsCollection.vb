@@ -644,8 +644,6 @@ Public Class FeedsCollection
                     Application.DoEvents()
 
                     frmFeeds.FillFeedProperties(fdi)   ' Puts the values into the LibItem
-                    ' frmFeeds.selectedFeedID is left unchanged here, unlike the FeedBank branch,
-                    ' because an ingredient is not a collection feed.
                     Dim objCurrent As FeedLibItemCal = fdi       ' Cast to FeedLibItemCal
                     frmFeeds.objCurrentFeed = objCurrent
                     objCurrent.Calculate_RALRANIX_Fractions()       ' Must calculate fractions before calling SetDataBinds()
@@ -671,7 +669,6 @@ Public Class FeedsCollection
                     Application.DoEvents()
 
                     frmFeeds.FillFeedProperties(fd.FeedLibItem)   ' Puts the values into the LibItem
-                    frmFeeds.selectedFeedID = feedId                    ' set selected FeedID In Feed Collection
                     Dim objCurrent As FeedLibItemCal = fd.FeedLibItem        ' Cast to FeedLibItemCal
                     frmFeeds.objCurrentFeed = objCurrent
                     objCurrent.Calculate_RALRANIX_Fractions()       ' Must calculate fractions before calling SetDataBinds()

@@ -292,6 +292,30 @@ Partial Public Class frmFeeds
     End Sub
 
 
+    Private Sub loadMixIngredients()
+        Call setupMixIngredientsGrid()
+
+        ' With no mix selected, the ingredient grid and its total are emptied instead of bound.
+        If ListBox1.SelectedIndex < 0 Then
+            DataGridView1.DataBindings.Clear()
+            DataGridView1.DataSource = Nothing
+            DataGridView1.Refresh()
+            DataGridView2.Rows.Clear()
+            Exit Sub
+        End If
+
+        Dim SelectedMix = CType(ListBox1.SelectedItem, FeedMix)
+
+        ' A new BindingSource on every call makes the grid show ingredients added or removed
+        ' since the last load.
+        Dim bs As BindingSource = New BindingSource
+        bs.DataSource = SelectedMix.IngredientFeeds
+        DataGridView1.DataBindings.Clear()
+        DataGridView1.DataSource = bs
+
+        Call loadMixIngredientsSummary(SelectedMix.IngredientFeeds)
+    End Sub
+
     Private Sub loadMixIngredientsSummary(lstFeedIngredients As List(Of FeedIngredient))
         setupMixIngredientsSummary()
         Dim SumDMAmt As Decimal = 0

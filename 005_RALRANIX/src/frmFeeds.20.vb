@@ -421,6 +421,68 @@ Partial Public Class frmFeeds
         DataGridView3.DataSource = Nothing
         DataGridView3.Refresh()
     End Sub
+    Public Sub LoadMixesList()
+        ' The list is rebound to the simulation's mixes, so it shows mixes added, removed or
+        ' renamed since the last load. ListBox1_DrawItem paints each mix by its MixName.
+        Dim globalData As New RALRANIXGlobal
+        ListBox1.DataSource = Nothing
+        ListBox1.DisplayMember = "MixName"
+        ListBox1.DataSource = globalData.FeedMixes
+    End Sub
+    ''' <summary>
+    ''' The feed pages and the feed boxes above them, which only a selected feed or mix
+    ''' ingredient fills. The Mixes page has its own MixTab_Enable and MixTab_Disable.
+    ''' </summary>
+    Private Function FeedNavControls() As Control()
+        Return New Control() {C1DockingTabPage1, C1DockingTabPage2, C1DockingTabPage3, C1DockingTabPage4, C1DockingTabPage5, C1DockingTabPage7,
+                              txtDM, txtCost, txtForage, txtPurchased, C1ComboBox1}
+    End Function
+    Public Sub FeedNavTabs_Enable()
+        For Each c As Control In FeedNavControls()
+            c.Enabled = True
+        Next
+        ' FeedNavFields_ApplyFormat formats the fields only while a feed is shown in them.
+        CommonHelper.FeedNavFields_Active = True
+    End Sub
+    Public Sub FeedNavTabs_Disable()
+        ' The LostFocus handlers write into objCurrentFeed, so the fields are closed while no feed
+        ' is selected.
+        For Each c As Control In FeedNavControls()
+            c.Enabled = False
+        Next
+        CommonHelper.FeedNavFields_Active = False
+    End Sub
+    Public Sub FeedNavFields_Clear()
+        ' Empties every text box of the feed pages and feed boxes, nested group boxes included, the
+        ' feed type and the two feed properties grids.
+        Dim containers As New Stack(Of Control)(FeedNavControls())
+        While containers.Count > 0
+            Dim c As Control = containers.Pop()
+            If TypeOf c Is TextBox Then
+                c.Text = ""
+            ElseIf Not TypeOf c Is UpDownBase Then  ' a spinner's own text box keeps its value
+                For Each child As Control In c.Controls
+                    containers.Push(child)
+                Next
+            End If
+        End While
+        C1ComboBox1.Text = ""
+
+        dgvFeedProperties_1.DataSource = Nothing
+        dgvFeedProperties_2.DataSource = Nothing
+    End Sub
+    Public Sub FillFeedProperties(ByVal objFeed As FeedLibItem)
+        ' Group 1 (description, level 0 and carbohydrates) fills the left grid, and group 2
+        ' (protein, lipids, defensive compounds and minerals) the right one. Each row holds
+        ' Name, Unit and Value; the feed id, the same on every row, and the acronym, the same as
+        ' the name, stay hidden.
+        dgvFeedProperties_1.DataSource = RALRANIXGlobal.GetFeedProperties(objFeed, 1)
+        dgvFeedProperties_2.DataSource = RALRANIXGlobal.GetFeedProperties(objFeed, 2)
+        For Each dgv As DataGridView In New DataGridView() {dgvFeedProperties_1, dgvFeedProperties_2}
+            If dgv.Columns.Contains("FeedID") Then dgv.Columns("FeedID").Visible = False
+            If dgv.Columns.Contains("Acronym") Then dgv.Columns("Acronym").Visible = False
+        Next
+    End Sub
     Private Sub C1Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C1Button8.Click
         'convert the mix composition data to feeds in feed library
         Try
