@@ -19,6 +19,7 @@ Partial Public Class frmFarm
 
     Public Shared LoadingGroup As Boolean
     Public Shared LoadingAnimal As Boolean
+    Public Shared LoadingStage As Boolean
 
     Private Sub C1ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C1ComboBox2.SelectedIndexChanged
         ' This routine was created 9/24/13 to adjust the treeview to match the current selection in the item dropdown

@@ -343,6 +343,32 @@ Partial Public Class frmR
         If RadioButton46.Checked Then CType(StageObj, RNSforR).DMROptimizer = 8
     End Sub
 
+    ''' <summary>
+    ''' The stage picked in C1ComboBox1, whose R options the tabs show and save.
+    ''' </summary>
+    Private objCurrentStageInfo As StageInfo
+    Private blnLoadingRNSforRInfo As Boolean = False
+
+    ''' <summary>
+    ''' getGrAnSt lists one entry per stage in the farm's group, animal and stage order, so the
+    ''' same walk finds the stage at the picked index.
+    ''' </summary>
+    Private Sub C1ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles C1ComboBox1.SelectedIndexChanged
+        Dim objRALRANIX As New RALRANIX.ClassDefinitions.RALRANIXGlobal
+        Dim intCnt As Integer = 0
+
+        objCurrentStageInfo = Nothing
+        For Each objGroup As GroupInfo In objRALRANIX.Farm.Groups
+            For Each objAnimal As AnimalInfo In objGroup.Animals
+                For Each objStage As StageInfo In objAnimal.Stages
+                    If intCnt = C1ComboBox1.SelectedIndex Then objCurrentStageInfo = objStage
+                    intCnt = intCnt + 1
+                Next
+            Next
+        Next
+        LoadRNSforRInfo(objCurrentStageInfo)
+    End Sub
+
     Public Sub LoadRNSforRInfo(ByVal stageObj As StageInfo)
         If stageObj Is Nothing Then Exit Sub
 
