@@ -461,6 +461,13 @@ Partial Public Class frmMixOptimizer
                         If i = 0 Then .Style.BackColor = Color.LightSteelBlue
                     End With
                 Next i
+                ' Property, then Select, moves to the front. Display and data order are the same
+                ' until here, and Property comes before Select in the data.
+                For Each field As String In {"AcronymUnit", "Checked"}
+                    Dim MyColumn As C1.Win.C1TrueDBGrid.C1DisplayColumn = .Splits(0).DisplayColumns(.Columns.IndexOf(.Columns(field)))
+                    .Splits(0).DisplayColumns.RemoveAt(.Columns.IndexOf(.Columns(field)))
+                    .Splits(0).DisplayColumns.Insert(0, MyColumn)
+                Next
 
                 For i As Integer = 0 To .Columns.Count - 1
                     .Splits(0).DisplayColumns(i).Style.VerticalAlignment = C1.Win.C1TrueDBGrid.AlignVertEnum.Center
