@@ -29,6 +29,7 @@ Public Class frmQuickEdit
                 col.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 ' The feed window keeps concentrate as 100 - forage and has no box for it.
                 col.ReadOnly = (item.Name = "Concentrate")
+                If col.ReadOnly Then col.DefaultCellStyle.BackColor = Color_ReadOnly
                 DataGridView1.Columns.Add(col)
             Next
 
