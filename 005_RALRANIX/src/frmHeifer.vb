@@ -43,7 +43,7 @@ Public Class frmHeifer
         Next
         ' A pregnant animal calves when its gestation ends, a cow that is not pregnant one interval
         ' after her last calving. That calving and the later ones are set from it; those before are
-        ' past.
+        ' past and show only their target weight.
         If dblPregnant > 0 Or intLactation > 0 Then
             intFirst = Math.Min(intLactation + 1, 4)
             Dim dblToCalving As Double = If(dblPregnant > 0, GestationDays - dblPregnant, dblInterval * DaysPerMonth - FieldValue(frmFarm.txtDaysMilk))
@@ -61,7 +61,7 @@ Public Class frmHeifer
         For k As Integer = 0 To 4
             Dim dblTarget As Double = aryFractions(k) * dblMature
             Dim blnAhead As Boolean = k >= intFirst AndAlso aryDays(k) > 0
-            DataGridView1.Rows.Add(aryEvents(k), Format(dblAge + aryDays(k) / DaysPerMonth, "0.0"), _
+            DataGridView1.Rows.Add(aryEvents(k), If(blnAhead, Format(dblAge + aryDays(k) / DaysPerMonth, "0.0"), ""), _
                                    Format(dblTarget, CommonHelper.FeedNavFields_FormatString), _
                                    If(blnAhead, Format(aryDays(k), "0"), ""), _
                                    If(blnAhead, Format((dblTarget - dblWeight) / aryDays(k), CommonHelper.FeedNavFields_FormatString), ""))
