@@ -95,7 +95,7 @@ Partial Public Class frmMDI
             Dim last As Boolean
             last = False
             ' A percentage above 100 marks the final step. It is shown as 100, and after a further
-            ' 2000 ms pause the progress thread is aborted. For example, UpdateProgress(101,
+            ' 2000 ms pause the progress panel is closed. For example, UpdateProgress(101,
             ' "Ready") fills the bar and ends the thread about 2.2 s later.
             If percentage > 100 Then
                 last = True
@@ -120,7 +120,9 @@ Partial Public Class frmMDI
 
             If last = True Then
                 Thread.Sleep(2000)
-                threadProgress.Abort()
+                ' Closing ends the panel's ShowDialog and so its thread. Under Mono, Abort
+                ' leaves the window on screen and its exception closes the whole program.
+                objModal.Invoke(New MethodInvoker(AddressOf objModal.Close))
             End If
         End If
     End Sub

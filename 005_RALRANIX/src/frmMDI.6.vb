@@ -189,7 +189,7 @@ Partial Public Class frmMDI
         If CommonHelper.Conn_Provider = String.Empty Then
 
             If objModal.Visible = True Then
-                threadProgress.Abort()
+                objModal.Invoke(New MethodInvoker(AddressOf objModal.Close))
             End If
 
             If MessageBox.Show("A compatible Microsoft Access Database Engine was not found in your computer. Do you want to download and install it?", _
