@@ -13,13 +13,7 @@ Public Class DataFileTests
     Private ReadOnly home As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 
     Shared Sub New()
-        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        Dim n As Integer = Application.StartupPath.Length
-        CommonHelper.path_File_ParametersFile = bin & CommonHelper.path_File_ParametersFile.Substring(n)
-        CommonHelper.path_File_TemplateFile = bin & CommonHelper.path_File_TemplateFile.Substring(n)
-        CommonHelper.path_Default_DatabaseData = bin & CommonHelper.path_Default_DatabaseData.Substring(n)
-        CommonHelper.path_Dir_InBuiltDatabase = bin & CommonHelper.path_Dir_InBuiltDatabase.Substring(n)
-        CommonHelper.path_Dir_Languages = bin & CommonHelper.path_Dir_Languages.Substring(n)
+        TestFolders.UseProgramFilesBesideTests()
     End Sub
 
     Public Sub New()
