@@ -25,6 +25,7 @@ Public Class frmFeedLibrary
             SelectedFeedIndex = cmbBxFeedLibs.SelectedIndex
             dgvFeeds.DataSource = dbRetrieve.GetFeedLibrary("", GetFeedLibConnString, GetFeedLibraryTableName).Tables(0)
             dgvFeeds.Columns(FeedLibrary_FeedID).Visible = False
+            dgvFeeds.Columns(FeedLibrary_FeedName).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Catch ex As Exception
             dgvFeeds.DataSource = Nothing
             Dim errMessage As String = languageResourceManager.GetString("ERR_LOAD_DATA")
