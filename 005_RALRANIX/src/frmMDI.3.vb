@@ -349,7 +349,7 @@ Partial Public Class frmMDI
             'Check the current version with the version hosted. If update is available, a prompt will be given to the user for download.
             Dim updater As New clsWebUpdate
             With updater
-                .url = "https://www.vendor.example/download/"
+                .url = My.Settings.VendorURL
                 .updatefile = "update.txt"
                 .setupfilename = "ralranix_setup.zip"
                 .appname = "ralranix"
@@ -383,7 +383,7 @@ Partial Public Class frmMDI
             Dim RNSforRScriptsWebVersion As WebClient = New WebClient()
             ' Any failure to reach this file falls to the outer Catch and shows a Critical Error
             ' box. Startup has already finished by then.
-            Dim reader As StreamReader = New StreamReader(RNSforRScriptsWebVersion.OpenRead("https://www.vendor.example/download/rscripts/RNSforRScripts.txt"))
+            Dim reader As StreamReader = New StreamReader(RNSforRScriptsWebVersion.OpenRead(My.Settings.VendorURL & "rscripts/RNSforRScripts.txt"))
             Dim strWhatsNew As String
             strWhatsNew = reader.ReadToEnd()
             reader.Close()

@@ -268,7 +268,7 @@ Partial Public Class frmMDI
             obj = New WebUpdate.clsWebUpdate
 
             'Define object
-            obj.url = "https://www.ruminant-system.example/download/"
+            obj.url = My.Settings.RuminantSystemURL
             obj.updatefile = "update.txt"
             obj.setupfilename = "ralranix_setup.zip"
             obj.appname = "ralranix"

@@ -200,7 +200,7 @@ Partial Public Class frmMDI
 
                 If Not System.IO.File.Exists(My.Computer.FileSystem.SpecialDirectories.Desktop & "\2016AccessDatabaseEngine_0-0-0-0.exe") Then
                     With aUpdate
-                        .url = "https://www.vendor-downloads.example/download/support/"
+                        .url = My.Settings.VendorDownloadsURL & "support/"
                         .setupfilename = "2016AccessDatabaseEngine.exe"
                         .appdescription = "2016 Microsoft Access Database Engine (32 bits)"
                         .downloadit = True
@@ -485,7 +485,7 @@ Partial Public Class frmMDI
     Private Sub DownloadRNSforRScripts_Click(sender As Object, e As EventArgs) Handles DownloadRNSforRScripts.Click
 
         Dim wclient As New Net.WebClient
-        Dim sReader As New System.IO.StreamReader(wclient.OpenRead("https://www.vendor-downloads.example/download/rscripts/RNSforRScripts.txt"))
+        Dim sReader As New System.IO.StreamReader(wclient.OpenRead(My.Settings.VendorDownloadsURL & "rscripts/RNSforRScripts.txt"))
 
         Dim txtLastVersion As String = sReader.ReadToEnd()
         sReader.Close()
@@ -506,11 +506,11 @@ Partial Public Class frmMDI
 
                     If Not String.IsNullOrEmpty(strRScript) And Not System.IO.File.Exists(String.Concat(CommonHelper.path_Dir_RNSforRScripts, System.IO.Path.DirectorySeparatorChar, strRScript, ".ZZX")) AndAlso Not System.IO.File.Exists(String.Concat(My.Application.Info.DirectoryPath, System.IO.Path.DirectorySeparatorChar, "Scripts", System.IO.Path.DirectorySeparatorChar, strRScript, ".ZZX")) Then
 
-                        If URLExists(String.Concat("https://www.vendor-downloads.example/download/rscripts/", strRScript, ".zip")) Then
+                        If URLExists(String.Concat(My.Settings.VendorDownloadsURL, "rscripts/", strRScript, ".zip")) Then
 
                             StrTempFile = My.Computer.FileSystem.GetTempFileName()
 
-                            wclient.DownloadFile(String.Concat("https://www.vendor-downloads.example/download/rscripts/", strRScript, ".zip"), StrTempFile)
+                            wclient.DownloadFile(String.Concat(My.Settings.VendorDownloadsURL, "rscripts/", strRScript, ".zip"), StrTempFile)
 
                             Zip.Open(StrTempFile)
                             For Each ze As C1.Zip.C1ZipEntry In Zip.Entries
