@@ -153,6 +153,8 @@ Partial Public Class frmR
                     frmRNSforRPreviewNew.strSolutionLevel = "NA"
                     frmRNSforRPreviewNew.boolProcessRNSr = True
                     frmRNSforRPreviewNew.boolOpenRNSfile = True
+                    frmRNSforRPreviewNew.boolRetrieveGraphs = True
+                    frmRNSforRPreviewNew.boolCreateTOC = True
                 End If
                 ' Each pick opens its own non-modal preview window.
                 frmRNSforRPreviewNew.Show()
