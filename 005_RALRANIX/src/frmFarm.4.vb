@@ -157,8 +157,8 @@ Partial Public Class frmFarm
     End Sub
 
     ''' <summary>
-    ''' There is no Nothing check here. farmObj is dereferenced directly, and Notes must not be
-    ''' Nothing because its Length is read.
+    ''' There is no Nothing check here: farmObj is dereferenced directly. A Nothing note shows as
+    ''' an empty one.
     ''' </summary>
     Public Sub LoadFarmInfo(ByVal farmObj As FarmInfo)
         ' This routine must not change the object -- any changes to it it need to be done in the object class itself (and eventually be made in the .ascx file also)
@@ -246,7 +246,7 @@ Partial Public Class frmFarm
         txtSetnRationName.Text = farmObj.Ration
 
         ' Farm notes
-        Dim farmNote As String = farmObj.Notes
+        Dim farmNote As String = If(farmObj.Notes, "")
 
         ' work on ENTER characters in database being single instead of pair (per advice)
         If (farmNote.Length > 0) And _

@@ -168,6 +168,8 @@ Partial Public Class frmFarm
             Dim settings As New RALRANIXSettings
             NumericUpDown1.Value = settings.UserSettings.DecimalPrecision
 
+            ' SetDataBindings shows the shared weights, so they take this stage's values first.
+            mean = txtBodyWtMean.Text : initial = txtBodyWtInitial.Text : final = txtBodyWtFinal.Text : mature = txtBodyWtMature.Text : srw = txtGradeOtherSRW.Text
             SetDataBindings()
             FarmNavFields_ApplyFormat()
 
@@ -581,12 +583,12 @@ Partial Public Class frmFarm
             currentGlobal.Farm.Unit = CommonHelper.Unit_Metric
 
             ' The ration grid's Amount header is set here directly, apart from the captions
-            ' updated below.
-            frmRation.DataGridView1.Columns("Amount").HeaderText = "kg/day"
+            ' updated below. Before the grid's first load it has no columns yet.
+            If frmRation.DataGridView1.Columns.Contains("Amount") Then frmRation.DataGridView1.Columns("Amount").HeaderText = "kg/day"
         Else
             currentGlobal.Farm.Unit = CommonHelper.Unit_English
 
-            frmRation.DataGridView1.Columns("Amount").HeaderText = "lb/day"
+            If frmRation.DataGridView1.Columns.Contains("Amount") Then frmRation.DataGridView1.Columns("Amount").HeaderText = "lb/day"
         End If
 
         ' Change ration & feed input names.

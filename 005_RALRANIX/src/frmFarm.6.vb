@@ -134,11 +134,11 @@ Partial Public Class frmFarm
     ''' <summary>
     ''' The name is remembered on entry so it can be restored if the box is left empty.
     ''' </summary>
-    Private Sub txtSetnFarmName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSetnFarmName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSetnFarmName.GotFocus
         strFarmName = txtSetnFarmName.Text
     End Sub
 
-    Private Sub txtSetnFarmName_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSetnFarmName_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSetnFarmName.LostFocus
 
         ' The restore comes before the comparison, so a cleared box counts as unchanged and the
         ' map node keeps its name.

@@ -7,7 +7,7 @@ Partial Public Class frmFarm
     Inherits System.Windows.Forms.Form
 
     ' getGrAnSt Gets Group, Animal & Stage
-    Private Sub getGrAnSt()
+    Friend Sub getGrAnSt()
         Dim objGlobal As New RALRANIXGlobal
         Dim grName As String = String.Empty
         Dim anName As String = String.Empty
@@ -298,8 +298,9 @@ Partial Public Class frmFarm
         If frmHeifer.Visible Then
             frmHeifer.UpdateFields()
         End If
-        ' Months are shown with the years in brackets. For example "18" gives "mo (1.5 yr)".
-        lblStage_Age_Unit.Text = String.Format("mo ({0:F1} yr)", Convert.ToInt16(ToPoint(txtStageAge.Text), CultureInfo.InvariantCulture) / 12.0)
+        ' Months are shown with the years in brackets. For example "18" gives "mo (1.5 yr)"; an
+        ' empty box gives 0.
+        lblStage_Age_Unit.Text = String.Format("mo ({0:F1} yr)", Val(ToPoint(txtStageAge.Text)) / 12.0)
     End Sub
 
     Private Sub txtCalvingInterval_TextChanged(sender As Object, e As EventArgs) Handles txtCalvingInterval.TextChanged
@@ -358,7 +359,7 @@ Partial Public Class frmFarm
 
     Private Sub txtBirthWt_LostFocus(sender As Object, e As EventArgs) Handles txtBirthWt.LostFocus
         ' Birth weight is reformatted to the current display precision when focus leaves the box.
-        txtBirthWt.Text = Format(Convert.ToDouble(ToPoint(txtBirthWt.Text), CultureInfo.InvariantCulture), FeedNavFields_FormatString)
+        txtBirthWt.Text = Format(Convert.ToDouble(ToPoint("0" + txtBirthWt.Text), CultureInfo.InvariantCulture), FeedNavFields_FormatString)
     End Sub
 
     Private Sub C1Button1_Click(sender As Object, e As EventArgs) Handles C1Button1.Click

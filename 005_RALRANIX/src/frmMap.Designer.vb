@@ -22,12 +22,17 @@ Partial Class frmMap
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.TreeView1 = New System.Windows.Forms.TreeView()
+        Me.cmsMap = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.AddToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmsMap.SuspendLayout()
         Me.SuspendLayout()
         '
         'TreeView1
         '
         Me.TreeView1.BackColor = System.Drawing.Color.AliceBlue
+        Me.TreeView1.ContextMenuStrip = Me.cmsMap
         Me.TreeView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TreeView1.HideSelection = False
         Me.TreeView1.LabelEdit = True
@@ -35,6 +40,16 @@ Partial Class frmMap
         Me.TreeView1.Name = "TreeView1"
         Me.TreeView1.Size = New System.Drawing.Size(353, 387)
         Me.TreeView1.TabIndex = 0
+        '
+        'cmsMap
+        '
+        Me.cmsMap.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddToolStripMenuItem})
+        Me.cmsMap.Name = "cmsMap"
+        '
+        'AddToolStripMenuItem
+        '
+        Me.AddToolStripMenuItem.Name = "AddToolStripMenuItem"
+        Me.AddToolStripMenuItem.Text = "Add"
         '
         'frmMap
         '
@@ -46,8 +61,11 @@ Partial Class frmMap
         Me.MaximizeBox = False
         Me.Name = "frmMap"
         Me.Text = "Map"
+        Me.cmsMap.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
     Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents cmsMap As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents AddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -35,6 +35,10 @@ Public Class frmMap
 
         CurrentNode = Nothing
         TreeView1.Nodes.Clear()
+        ' frmFarm's tab changes go back to these nodes, which are no longer in the tree.
+        frmFarm.objPreviousGroupNode = Nothing
+        frmFarm.objPreviousAnimalNode = Nothing
+        frmFarm.objPreviousStageNode = Nothing
         If objGlobal.Farm Is Nothing Then Exit Sub
 
         TreeView1.BeginUpdate()
@@ -97,6 +101,13 @@ Public Class frmMap
             Case Else
                 Return Nothing
         End Select
+        ' The defaults are metric: on an English farm they are converted as a unit change does.
+        Dim objGlobal As New RALRANIXGlobal
+        If objGlobal.Farm.Unit = CommonHelper.Unit_English Then
+            objGlobal.Farm.Unit_Previous = CommonHelper.Unit_Metric
+            objChild.ConvertUnits()
+            objGlobal.Farm.Unit_Previous = CommonHelper.Unit_English
+        End If
 
         parentNode.Expand()
         Return AddNode(parentNode.Nodes, objChild)
@@ -174,6 +185,7 @@ Public Class frmMap
             frmRation.SetStageLevelUI(If(node.Tag, objGlobal.Farm).GetType.Name)
 
             ' The quick-jump list ("group/animal/stage") follows the node when it lists its level.
+            frmFarm.getGrAnSt()
             Dim strPath As String = String.Join("/", node.FullPath.Split(Chr(92)), 1, node.Level)
             For i As Integer = 0 To frmFarm.C1ComboBox2.Items.Count - 1
                 If CStr(frmFarm.C1ComboBox2.Items(i)) = strPath Then frmFarm.C1ComboBox2.SelectedIndex = i
@@ -184,6 +196,39 @@ Public Class frmMap
             IgnoreAnGrStSelection = False
             CommonHelper.MapNodeChanged = False
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A right click selects the node the map's menu then acts on.
+    ''' </summary>
+    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
+        If e.Button = MouseButtons.Right Then TreeView1.SelectedNode = e.Node
+    End Sub
+
+    ''' <summary>
+    ''' The menu offers the child level of the selected node: a location under the farm, an animal
+    ''' under a location, a stage under an animal.
+    ''' </summary>
+    Private Sub cmsMap_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsMap.Opening
+        Select Case TypeName(If(TreeView1.SelectedNode Is Nothing, Nothing, TreeView1.SelectedNode.Tag))
+            Case "FarmInfo"
+                AddToolStripMenuItem.Text = "Add location"
+            Case "GroupInfo"
+                AddToolStripMenuItem.Text = "Add animal"
+            Case "AnimalInfo"
+                AddToolStripMenuItem.Text = "Add stage"
+            Case Else
+                e.Cancel = True
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Adds the child, selects it and opens its name for editing, as frmFarm does for a first entry.
+    ''' </summary>
+    Private Sub AddToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddToolStripMenuItem.Click
+        Dim newNode As TreeNode = AddChildNode(TreeView1.SelectedNode)
+        TreeView1.SelectedNode = newNode
+        newNode.BeginEdit()
     End Sub
 
     Private Sub TreeView1_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView1.BeforeLabelEdit

@@ -740,12 +740,12 @@ Public Class frmRation
             If I_Position > 0 Then
                 RationList.RemoveAt(I_Position)
                 RationList.Insert(I_Position - 1, R_Selected)
+                ' List(Of T) raises no change events, so Refresh repaints the grid from the
+                ' reordered list. The selection then follows the moved item.
+                DataGridView1.Refresh()
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(I_Position - 1).Selected = True
             End If
-            ' List(Of T) raises no change events, so Refresh repaints the grid from the reordered
-            ' list. The selection then follows the moved item.
-            DataGridView1.Refresh()
-            DataGridView1.ClearSelection()
-            DataGridView1.Rows(I_Position - 1).Selected = True
         Catch ex As Exception
             Dim msg As String = CommonHelper.languageResourceManager.GetString("ERR_MOVE_RATION")
             If msg Is Nothing Then msg = "An error has occured while moving the selected diet."
@@ -765,12 +765,12 @@ Public Class frmRation
             If I_Position >= 0 And I_Position < RationList.Count - 1 Then
                 RationList.RemoveAt(I_Position)
                 RationList.Insert(I_Position + 1, R_Selected)
+                ' Refresh repaints from the reordered list, and the selection follows the moved
+                ' item down.
+                DataGridView1.Refresh()
+                DataGridView1.ClearSelection()
+                DataGridView1.Rows(I_Position + 1).Selected = True
             End If
-            ' Refresh repaints from the reordered list, and the selection follows the moved item
-            ' down.
-            DataGridView1.Refresh()
-            DataGridView1.ClearSelection()
-            DataGridView1.Rows(I_Position + 1).Selected = True
         Catch ex As Exception
             Dim msg As String = CommonHelper.languageResourceManager.GetString("ERR_MOVE_RATION")
             If msg Is Nothing Then msg = "An error has occured while moving the selected diet."
@@ -1220,6 +1220,7 @@ Public Class frmRation
 
             C1Button3.Enabled = Not blnReadOnly
             C1Button2.Enabled = Not blnReadOnly
+            C1Button1.Enabled = Not blnReadOnly
 
             DataGridView1.Columns("Percentage").DefaultCellStyle.BackColor = Color.White
             DataGridView1.Columns("Amount").DefaultCellStyle.BackColor = Color.White
@@ -1253,6 +1254,14 @@ Public Class frmRation
         Next
 
         loadRationSummary(TotalAmount, TotalPercent)
+    End Sub
+
+    ''' <summary>
+    ''' Adds the feed or mix selected in the Feeds window to the selected stage's ration, as the
+    ''' Feeds window's own "add to ration" does.
+    ''' </summary>
+    Private Sub C1Button1_Click(sender As Object, e As EventArgs) Handles C1Button1.Click
+        frmFeeds.AddFeedItemToRation()
     End Sub
 
     ''' <summary>
