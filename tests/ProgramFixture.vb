@@ -15,6 +15,8 @@ Public Class ProgramFixture
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Main As Form
+    ''' <summary>The simulation the start opened.</summary>
+    Public ReadOnly StartFile As String
     Private ReadOnly closer As New Timer With {.Interval = 200}
 
     Public Sub New()
@@ -33,6 +35,7 @@ Public Class ProgramFixture
         Main = CType(app.GetType().GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(app), Form)
         Main.Show()
         Pump()
+        StartFile = CommonHelper.CurrentSimulationFile
     End Sub
 
     ''' <summary>Lets the windows handle what is queued, as the message loop would.</summary>

@@ -18,7 +18,7 @@ Public Class StartTests
                 Assert.True(child.Visible, child.Name)
             Next
         End With
-        Assert.StartsWith("Untitled", Path.GetFileName(RALRANIX.ClassDefinitions.CommonHelper.CurrentSimulationFile))
+        Assert.StartsWith("Untitled", Path.GetFileName(program.StartFile))
     End Sub
 
 End Class
