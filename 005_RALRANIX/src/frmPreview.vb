@@ -57,8 +57,8 @@ Public Class frmPreview
         Me.Cursor = Cursors.WaitCursor
         Try
             C1PrintDocument1.Export(strPath, True)
-            ' Opens the PDF with whatever program Windows associates with it.
-            System.Diagnostics.Process.Start(strPath)
+            ' Opens the PDF with the program the system's opener (xdg-open) associates with it.
+            System.Diagnostics.Process.Start("xdg-open", """" & strPath & """")
         Catch ex As Exception
             MessageBox.Show("The following error(s) occurred:" & Environment.NewLine & Environment.NewLine & ex.Message, "File Preview", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try

@@ -141,8 +141,8 @@ Public Class frmRNSforRPreview
             Else
 
                 ' .RNSr files are C1DX documents, the format SaveFileasRNSr writes, so both
-                ' extensions load the same way.
-                If boolOpenRNSfile = True Or Path.GetExtension(strFileName).ToLower = ".rnsr" Or Path.GetExtension(strFileName).ToLower = ".c1dx" Then
+                ' extensions load the same way; any other file is shown as text.
+                If Path.GetExtension(strFileName).ToLower = ".rnsr" Or Path.GetExtension(strFileName).ToLower = ".c1dx" Then
                     Me.Cursor = Cursors.WaitCursor
 
                     Me.C1PrintDocument1.Load(Me._strFileName, C1DocumentFormatEnum.C1DX)
@@ -229,7 +229,7 @@ Public Class frmRNSforRPreview
 
             Try
                 Me.C1PrintDocument1.Export(strPDFfileName, True)
-                System.Diagnostics.Process.Start(strPDFfileName)
+                System.Diagnostics.Process.Start("xdg-open", """" + strPDFfileName + """")
             Catch ex As Exception
                 MessageBox.Show("The following error(s) occurred:" + Environment.NewLine + Environment.NewLine + ex.Message, "RALRANIX for R Viewer", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -358,8 +358,8 @@ Public Class frmRNSforRPreview
                 strXMLbrand = String.Empty
 
 
-                If File.Exists(strDocTitle + "\...\Brand\brand.xml") Then
-                    strXMLbrand = strDocTitle + "\...\Brand\brand.xml"
+                If File.Exists(strDocTitle + "\..\Brand\brand.xml") Then
+                    strXMLbrand = strDocTitle + "\..\Brand\brand.xml"
                 ElseIf File.Exists(strDocTitle + "\Brand\brand.xml") Then
                     strXMLbrand = strDocTitle + "\Brand\brand.xml"
                 ElseIf File.Exists(strDocTitle + "\brand.xml") Then
@@ -595,14 +595,13 @@ Public Class frmRNSforRPreview
 
                             ' The pattern has a capturing group, so the brace contents are
                             ' returned as their own array element. Index 1 is the text inside the
-                            ' first {...} on the page, and the graph line must carry its path
-                            ' there.
+                            ' first {...} on the page; a marker with no path leaves it empty.
                             Dim strGraphBreak() As String = System.Text.RegularExpressions.Regex.Split(strLine.Trim, "\{(.*?)\}", System.Text.RegularExpressions.RegexOptions.None)
 
                             Dim strGraphFile As String
                             strGraphFile = String.Empty
 
-                            strGraphFile = strGraphBreak(1)
+                            If strGraphBreak.Length > 1 Then strGraphFile = strGraphBreak(1)
 
                             ' If the recorded path is missing, fall back to the same file name in
                             ' the folder of the file being viewed.
