@@ -189,7 +189,7 @@ Public Class frmFilePreview
                                     End If
                                     .FontSize = 8
                                 End With
-                                If boolOpenRNSfile Or System.IO.Path.GetExtension(strFileName).ToLower = ".rnsr" Or System.IO.Path.GetExtension(strFileName).ToLower = ".c1dx" Then
+                                If System.IO.Path.GetExtension(strFileName).ToLower = ".rnsr" Or System.IO.Path.GetExtension(strFileName).ToLower = ".c1dx" Then
                                     Me.Cursor = Cursors.WaitCursor
                                     Me.C1PrintDocument1.Load(_strFileName, C1DocumentFormatEnum.C1dx) ' Load document from file
                                     Me.C1PrintPreviewControl1.Document = Me.C1PrintDocument1
@@ -351,7 +351,7 @@ Public Class frmFilePreview
         Me.Cursor = Cursors.WaitCursor
         Try
             Me.C1PrintDocument1.Export(strPDFPath, True)
-            Process.Start(strPDFPath)
+            Process.Start("xdg-open", """" & strPDFPath & """")
         Catch ex As Exception
             MessageBox.Show("The following error(s) occurred:" & Environment.NewLine & Environment.NewLine & _
                             ex.Message, "RALRANIX for R Viewer", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -443,7 +443,7 @@ Public Class frmFilePreview
 
                 ' The path is shortened to fit 500 pixels as measured with the preview control's
                 ' device context. It is shown in the footer.
-                Dim compactedFile As String = CompactPath(strRNSrFileName, 500, Me.C1PrintPreviewControl1)
+                Dim compactedFile As String = CommonHelper.CompactPath(strRNSrFileName, 500, Me.C1PrintPreviewControl1)
                 Dim strRNSrDirectory As String = System.IO.Path.GetDirectoryName(strRNSrFileName)
                 Dim strDefSerDir As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
                 Dim strApplicationDirectory As String = Application.StartupPath
@@ -682,9 +682,9 @@ Public Class frmFilePreview
                         ' Because the pattern has a capturing group, Regex.Split also returns the
                         ' captured text, so element (1) is the text inside the first pair of
                         ' braces. Example: "#RetrieveGraph# {plots/a.png}" gives "#RetrieveGraph#
-                        ' ", "plots/a.png", "". A segment with no braces throws here, and the
-                        ' outer handler then stops the whole rebuild.
-                        strChartSource = System.Text.RegularExpressions.Regex.Split(strLine.Trim(), "\{(.*?)\}", System.Text.RegularExpressions.RegexOptions.None)(1)
+                        ' ", "plots/a.png", "". A segment with no braces leaves the source empty.
+                        Dim strChartBreak() As String = System.Text.RegularExpressions.Regex.Split(strLine.Trim(), "\{(.*?)\}", System.Text.RegularExpressions.RegexOptions.None)
+                        If strChartBreak.Length > 1 Then strChartSource = strChartBreak(1)
                         Dim strChartFile As String = GetChartPath(strChartSource)
                         ' When graphs are turned off or the chart file is not found, a text note
                         ' naming the chart source takes the image's place.
