@@ -87,6 +87,8 @@ Namespace C1.C1Preview
         Private ReadOnly _doc As C1PrintDocument
         Private ReadOnly _em As Double
         Private _pageNo, _pageCount As Integer
+        ''' <summary>Height of a page's body; an image box is never taller (0 while the header and footer are measured).</summary>
+        Private _bodyHeight As Double
 
         Friend Sub New(doc As C1PrintDocument)
             _doc = doc
@@ -106,6 +108,7 @@ Namespace C1.C1Preview
             Dim bodyTop As Double = top + Bands(header, docLook, width).Sum(Function(b) b.Height)
             Dim bodyBottom As Double = ph - bottom - Bands(footer, docLook, width).Sum(Function(b) b.Height)
             _pageNo = 0
+            _bodyHeight = bodyBottom - bodyTop
 
             Dim pages As New List(Of PageData)
             Dim page As PageData = Nothing, y As Double, used As Boolean, breakNext As Boolean
@@ -293,6 +296,7 @@ Namespace C1.C1Preview
             Dim scale As Double = Math.Min(1, width / nat.Width)
             Dim w As Double = If(ri.Width Is Nothing, nat.Width * scale, ri.Width.ToPoints(width, _em))
             Dim h As Double = If(ri.Height Is Nothing, nat.Height * scale, ri.Height.ToPoints(width, _em))
+            If _bodyHeight > 0 Then h = Math.Min(h, _bodyHeight)
             Dim b As New Band With {.Height = h}
             Dim x As Double = {0, (width - w) / 2, width - w}(l.ImageHorz)
             ImageItem(b, ri.Image, l, New RectangleF(CSng(x), 0, CSng(w), CSng(h)))
