@@ -296,7 +296,7 @@ Public Class clsWebUpdate
             tempfilename = My.Computer.FileSystem.GetTempFileName
 
             ' Get filename of setup executable to download to
-            tempfilename = Path.GetDirectoryName(tempfilename) & "\" & Path.GetFileNameWithoutExtension(_setupfilename) & "_" & Convert.ToInt32(webappmajor).ToString & "-" & Convert.ToInt32(webappminor).ToString & "-" & Convert.ToInt32(webappbuild).ToString & "-" & Convert.ToInt32(webapprevision).ToString & Path.GetExtension(_setupfilename)
+            tempfilename = Path.GetDirectoryName(tempfilename) & Path.DirectorySeparatorChar & Path.GetFileNameWithoutExtension(_setupfilename) & "_" & Convert.ToInt32(webappmajor).ToString & "-" & Convert.ToInt32(webappminor).ToString & "-" & Convert.ToInt32(webappbuild).ToString & "-" & Convert.ToInt32(webapprevision).ToString & Path.GetExtension(_setupfilename)
 
             objFileStream = New FileStream(tempfilename, FileMode.Create, FileAccess.Write)
 
@@ -336,7 +336,7 @@ Public Class clsWebUpdate
 
             ' Move File to Desktop if requested
             If _savedownloadedfile = True Then
-                _downloadedfile = My.Computer.FileSystem.SpecialDirectories.Desktop & "\" & Path.GetFileName(tempfilename)
+                _downloadedfile = My.Computer.FileSystem.SpecialDirectories.Desktop & Path.DirectorySeparatorChar & Path.GetFileName(tempfilename)
                 If File.Exists(_downloadedfile) Then File.Delete(_downloadedfile)
                 File.Move(tempfilename, _downloadedfile)
             Else
@@ -380,7 +380,7 @@ Public Class clsWebUpdate
 #End Region
 
 #Region "Install Update"
-    Public Function InstallUpdate(Optional ByVal msg As String = "") As Boolean
+    Public Function InstallUpdate(Optional ByRef msg As String = "") As Boolean
         Dim blnInstalled As Boolean = False
         Dim extractedexe As String = ""
         Try
@@ -444,8 +444,8 @@ Public Class clsWebUpdate
     End Function
 
     Private Function GetExtractPath(ByVal ExtractDir As String, ByVal entryName As String) As String
-        Dim basePath As String = Path.GetFullPath(ExtractDir & "\")
-        Dim targetPath As String = Path.GetFullPath(ExtractDir & "\" & entryName)
+        Dim basePath As String = Path.GetFullPath(ExtractDir & Path.DirectorySeparatorChar)
+        Dim targetPath As String = Path.GetFullPath(ExtractDir & Path.DirectorySeparatorChar & entryName)
         If Not targetPath.StartsWith(basePath, StringComparison.OrdinalIgnoreCase) Then
             Throw New IOException("Archive entry '" & entryName & "' lies outside the extraction folder.")
         End If
