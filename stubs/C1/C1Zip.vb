@@ -40,13 +40,14 @@ Namespace C1.Zip
         End Sub
 
         ''' <summary>
-        ''' Writes the entry to destination: a file path, or a folder (ending in a separator) that
+        ''' Writes the entry to destination, making its folder: a file path, or a folder (ending in a separator) that
         ''' receives the entry under its own name.
         ''' </summary>
         Public Sub Extract(ByVal entryName As String, ByVal destination As String)
             If destination.EndsWith(Path.DirectorySeparatorChar) OrElse Directory.Exists(destination) Then
                 destination = Path.Combine(destination, entryName)
             End If
+            Directory.CreateDirectory(Path.GetDirectoryName(destination))
             Using archive As ZipArchive = ZipFile.OpenRead(_zipPath)
                 archive.GetEntry(entryName).ExtractToFile(destination, True)
             End Using
