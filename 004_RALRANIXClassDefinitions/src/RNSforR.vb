@@ -707,8 +707,11 @@ Public Class RNSforR
     ''' Checks that an R engine and an RALRANIX script can be found before a run. Passing "?" as
     ''' RScriptPath or ZZZXFileName asks for automatic selection, and any other value must be an
     ''' existing file. Every failure path and any exception give False.
+    ''' Then R is started on objProcess, in the simulation's folder, as RScript "script"
+    ''' "simulation" "result" /level followed by strSolutionLevel and strArguments, and True is
+    ''' returned with msg naming the result: the simulation's name with .TXT, which the script writes.
     ''' </summary>
-    Public Shared Function runRNSforR(ByVal strSimulationFileName As String, ByVal RScriptPath As String, ByVal ZZZXFileName As String, ByVal strSolutionLevel As String, ByVal msg As String) As Boolean
+    Public Shared Function runRNSforR(ByVal strSimulationFileName As String, ByVal RScriptPath As String, ByVal ZZZXFileName As String, ByVal strSolutionLevel As String, ByRef msg As String, ByVal strArguments As String, ByVal objProcess As Process) As Boolean
         Dim crypto As New clsCrypto()
         Dim strResultFileName As String
         Dim d As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -790,8 +793,18 @@ Public Class RNSforR
                 Exit Function
             End If
 
-            strResultFileName = Path.GetDirectoryName(strSimulationFileName)
+            strResultFileName = Path.Combine(Path.GetDirectoryName(strSimulationFileName), Path.GetFileNameWithoutExtension(strSimulationFileName) & ".TXT")
 
+            With objProcess.StartInfo
+                .FileName = RScriptPath
+                .Arguments = Chr(34) & ZZZXFileName & Chr(34) & " " & Chr(34) & strSimulationFileName & Chr(34) & " " & _
+                             Chr(34) & strResultFileName & Chr(34) & " /level" & strSolutionLevel & strArguments
+                .WorkingDirectory = Path.GetDirectoryName(strSimulationFileName)
+                .UseShellExecute = False
+            End With
+            objProcess.Start()
+            msg = strResultFileName
+            runRNSforR = True
 
         Catch ex As Exception
             ' Any exception, including one thrown by the engine or script searches, ends the check

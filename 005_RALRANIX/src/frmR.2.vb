@@ -122,7 +122,13 @@ Partial Public Class frmR
         If Not p Is Nothing And UserRequestedStop Then
             MessageBox.Show("The process ID " & p.Id & " was killed at: " & p.ExitTime & "." & Environment.NewLine & _
                 "Exit Code: " & p.ExitCode)
+        ElseIf p.ExitCode = 0 And IO.File.Exists(strResultFileName) Then
+            OpenRNSforRResult(strResultFileName, FarmSolutionLevel())
+        Else
+            MessageBox.Show("R ended with exit code " & p.ExitCode & " and no result in " & strResultFileName, "RALRANIX for R", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+        Label5.Visible = False
+        C1ComboBox3_TextChanged(sender, e)
     End Sub
 
     Private Sub C1Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C1Button4.Click
@@ -138,28 +144,32 @@ Partial Public Class frmR
             .Multiselect = False
             .InitialDirectory = strInitialPath
             If .ShowDialog() = DialogResult.OK Then
-                Dim frmRNSforRPreviewNew As New frmRNSforRPreview
-                frmRNSforRPreviewNew.strFileName = .FileName
-                ' .rnsr and .c1dx files open as they are. Any other chosen file, such as .TXT, is
-                ' processed first with solution level "NA". The extension is lower-cased, so its
-                ' case doesn't matter.
-                If IO.Path.GetExtension(OpenFileDialog1.FileName).ToLower = ".rnsr" _
-                    Or IO.Path.GetExtension(OpenFileDialog1.FileName).ToLower = ".c1dx" Then
-                    ' Allows operation on previously created RNSr files or saved C1 export
-                    frmRNSforRPreviewNew.boolProcessRNSr = False
-                    frmRNSforRPreviewNew.boolOpenRNSfile = True
-                Else
-                    ' Executes RNSr file creation and manipulation functions
-                    frmRNSforRPreviewNew.strSolutionLevel = "NA"
-                    frmRNSforRPreviewNew.boolProcessRNSr = True
-                    frmRNSforRPreviewNew.boolOpenRNSfile = True
-                    frmRNSforRPreviewNew.boolRetrieveGraphs = True
-                    frmRNSforRPreviewNew.boolCreateTOC = True
-                End If
-                ' Each pick opens its own non-modal preview window.
-                frmRNSforRPreviewNew.Show()
+                OpenRNSforRResult(.FileName)
             End If
         End With
+    End Sub
+
+    Private Sub OpenRNSforRResult(ByVal strFileName As String, Optional ByVal strSolutionLevel As String = "NA")
+        Dim frmRNSforRPreviewNew As New frmRNSforRPreview
+        frmRNSforRPreviewNew.strFileName = strFileName
+        ' .rnsr and .c1dx files open as they are. Any other file, such as .TXT, is processed first
+        ' with solution level "NA", or the run's. The extension is lower-cased, so its case doesn't
+        ' matter.
+        If IO.Path.GetExtension(strFileName).ToLower = ".rnsr" _
+            Or IO.Path.GetExtension(strFileName).ToLower = ".c1dx" Then
+            ' Allows operation on previously created RNSr files or saved C1 export
+            frmRNSforRPreviewNew.boolProcessRNSr = False
+            frmRNSforRPreviewNew.boolOpenRNSfile = True
+        Else
+            ' Executes RNSr file creation and manipulation functions
+            frmRNSforRPreviewNew.strSolutionLevel = strSolutionLevel
+            frmRNSforRPreviewNew.boolProcessRNSr = True
+            frmRNSforRPreviewNew.boolOpenRNSfile = True
+            frmRNSforRPreviewNew.boolRetrieveGraphs = True
+            frmRNSforRPreviewNew.boolCreateTOC = True
+        End If
+        ' Each pick opens its own non-modal preview window.
+        frmRNSforRPreviewNew.Show()
     End Sub
 
     ''' <summary>
@@ -321,7 +331,7 @@ Partial Public Class frmR
         If RadioButton28.Checked Then CType(StageObj, RNSforR).GrowthProteinEfficiency_Option = 2 '(Default 3)use Ajustment based 7_Growth_Efficiency_Adjustment_042021.xlsm
         If RadioButton29.Checked Then CType(StageObj, RNSforR).GrowthProteinEfficiency_Option = 3 ' NASEM model diet based Growth efficiency (Natural Feed Adjustment)
         CType(StageObj, RNSforR).GrowthProteinEfficiency_UserAAEfficiency = CheckBox19.Checked 'Use Amino acid based Growth protein efficiency
-        CType(StageObj, RNSforR).ForceEmpiricalMPmRequirement = CheckBox20.Checked
+        CType(StageObj, RNSforR).ForceEmpiricalMPmRequirement = CheckBox24.Checked
         If RadioButton30.Checked Then CType(StageObj, RNSforR).ReplacementHeifer_Option = 0
         If RadioButton31.Checked Then CType(StageObj, RNSforR).ReplacementHeifer_Option = 1
         CType(StageObj, RNSforR).ReplacementHeifer_AdjustFatandProtein = CheckBox20.Checked 'Heifer, pregnancy status and age/wt dependent fat requirement, and if they are not directly fed under lactation group then their protein requirement is also believe to be differernt and adjusted
@@ -424,6 +434,7 @@ Partial Public Class frmR
         If CType(stageObj, RNSforR).GrowthProteinEfficiency_Option = 2 Then RadioButton28.Checked = True ' use Ajustment based 7_Growth_Efficiency_Adjustment_042021.xlsm
         If CType(stageObj, RNSforR).GrowthProteinEfficiency_Option = 3 Then RadioButton29.Checked = True ' NASEM model diet based Growth efficiency (Natural Feed Adjustment)
         CheckBox19.Checked = CType(stageObj, RNSforR).GrowthProteinEfficiency_UserAAEfficiency 'Use Amino acid based Growth protein efficiency
+        CheckBox24.Checked = CType(stageObj, RNSforR).ForceEmpiricalMPmRequirement
         If CType(stageObj, RNSforR).ReplacementHeifer_Option = 0 Then RadioButton30.Checked = True 'Don't Adjust for Heifer
         If CType(stageObj, RNSforR).ReplacementHeifer_Option = 1 Then RadioButton31.Checked = True 'Adjust for Heifer fat and Protein
         CheckBox20.Checked = CType(stageObj, RNSforR).ReplacementHeifer_AdjustFatandProtein 'Heifer, pregnancy status and age/wt dependent fat requirement, and if they are not directly fed under lactation group then their protein requirement is also believe to be differernt and adjusted
@@ -463,7 +474,7 @@ Partial Public Class frmR
     RadioButton23.CheckedChanged, RadioButton24.CheckedChanged, RadioButton25.CheckedChanged, C1ComboBox4.SelectedIndexChanged, _
     TextBox4.LostFocus, TextBox5.LostFocus, TextBox6.LostFocus, TextBox7.LostFocus, TextBox8.LostFocus, _
     RadioButton26.CheckedChanged, RadioButton27.CheckedChanged, RadioButton28.CheckedChanged, RadioButton29.CheckedChanged, _
-    CheckBox18.CheckedChanged, CheckBox19.CheckedChanged, CheckBox20.CheckedChanged, RadioButton30.CheckedChanged, _
+    CheckBox18.CheckedChanged, CheckBox19.CheckedChanged, CheckBox20.CheckedChanged, CheckBox24.CheckedChanged, RadioButton30.CheckedChanged, _
     RadioButton31.CheckedChanged, CheckBox21.CheckedChanged, CheckBox22.CheckedChanged, RadioButton32.CheckedChanged, _
     RadioButton33.CheckedChanged, RadioButton34.CheckedChanged, RadioButton35.CheckedChanged, RadioButton36.CheckedChanged, _
     RadioButton37.CheckedChanged, RadioButton38.CheckedChanged, RadioButton39.CheckedChanged, RadioButton40.CheckedChanged, _

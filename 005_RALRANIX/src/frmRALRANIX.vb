@@ -138,6 +138,10 @@ Partial Public Class frmR
 #Region " Fields "
 
     Private Property LaunchedProcess As System.Diagnostics.Process
+    ''' <summary>
+    ''' The result the last run writes (runRNSforR's msg).
+    ''' </summary>
+    Private strResultFileName As String = String.Empty
 
 #End Region
 
