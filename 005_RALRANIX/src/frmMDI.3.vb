@@ -172,7 +172,7 @@ Partial Public Class frmMDI
                         .WindowState = FormWindowState.Normal
                         .LoadUserFeedBank(True, -1)
                         .NumericUpDown1.Value = objSettings.UserSettings.DecimalPrecision
-                        .CheckBox1.Checked = objSettings.UserSettings.ShowMixIngredients
+                        .CheckBox5.Checked = objSettings.UserSettings.ShowMixIngredients
 
                         .LoadMixesList()
                     End With
@@ -305,7 +305,7 @@ Partial Public Class frmMDI
             frm.RegisterNow = False
 
             If frm.CheckReg = True Then
-                If frm.Protectionvalue Is "" Then
+                If frm.Protectionvalue = "" Then
                     Dim found() As Control
                     found = Controls.Find("statusStripMDI", True)
                     If found IsNot Nothing AndAlso found.Length > 0 Then

@@ -408,7 +408,8 @@ Partial Public Class frmMDI
                 ' MsgBoxResult and DialogResult share the numeric values for Yes, No and Cancel,
                 ' so comparing the MessageBox result with MsgBoxResult works.
                 If UserChoice = MsgBoxResult.Yes Then
-                    Save()
+                    ' A cancelled Save dialog keeps the window open, as Cancel does.
+                    e.Cancel = Not Save()
                 ElseIf UserChoice = MsgBoxResult.Cancel Then
                     e.Cancel = True
                 ElseIf UserChoice = MsgBoxResult.No And CommonHelper.FirstSave = True Then
@@ -435,10 +436,6 @@ Partial Public Class frmMDI
         Finally
             Cursor.Current = Cursors.Default
         End Try
-        ' The form is disposed only when the close actually proceeds.
-        If e.Cancel = False Then
-            Me.Dispose()
-        End If
     End Sub
 
     Private Sub OpenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -457,7 +454,8 @@ Partial Public Class frmMDI
         If UnsavedChangesExist() Then
             UserChoice = MessageBox.Show(If(CommonHelper.languageResourceManager.GetString("INFO_SAVE_CHANGES_TO"), "Save changes to") & " " & CommonHelper.CurrentSimulationFile & "?", ApplicationTitle, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If UserChoice = MsgBoxResult.Yes Then
-                Save()
+                ' A cancelled Save dialog leaves the current simulation untouched, as Cancel does.
+                If Not Save() Then Exit Sub
             ElseIf UserChoice = MsgBoxResult.Cancel Then
                 ' Cancel leaves the current simulation untouched.
                 Exit Sub
@@ -510,6 +508,9 @@ Partial Public Class frmMDI
     ''' then becomes the current file and heads the recent list. False when that dialog is cancelled.
     ''' </summary>
     Public Function Save(Optional ByVal saveAs As Boolean = False) As Boolean
+        ' Edits still in the Inputs and Feeds windows go into the simulation first, as before a unit change.
+        frmFarm.SaveInputs()
+        frmFarm.SaveFeeds()
         If saveAs Or CommonHelper.FirstSave Then
             saveFileDialog.Filter = "RALRANIX files (*.RALRANIX)|*.RALRANIX"
             saveFileDialog.InitialDirectory = Path.GetDirectoryName(CommonHelper.CurrentSimulationFile)
@@ -522,6 +523,8 @@ Partial Public Class frmMDI
             CommonHelper.FirstSave = False
             addToRecentFilesList(Path.GetFileName(CommonHelper.CurrentSimulationFile), CommonHelper.CurrentSimulationFile)
             refreshRecentFilesList()
+            ' The map's top node names the file.
+            If frmMap.TreeView1.Nodes.Count > 0 Then frmMap.TreeView1.Nodes(0).Text = Path.GetFileName(CommonHelper.CurrentSimulationFile)
         End If
 
         CommonHelper.SaveSimulation(CommonHelper.CurrentSimulationFile)
@@ -531,11 +534,14 @@ Partial Public Class frmMDI
     End Function
 
     ''' <summary>
-    ''' There is no dirty flag: the simulation in memory is serialized as SaveSimulation writes it
-    ''' and compared byte for byte with the current file. A file that cannot be read counts as changed.
+    ''' There is no dirty flag: the simulation in memory, with the edits still in the Inputs and
+    ''' Feeds windows, is serialized as SaveSimulation writes it and compared byte for byte with the
+    ''' current file. A file that cannot be read counts as changed.
     ''' </summary>
     Public Function UnsavedChangesExist() As Boolean
         Try
+            frmFarm.SaveInputs()
+            frmFarm.SaveFeeds()
             Dim current As New MemoryStream()
             Using writer As New StreamWriter(current)
                 Dim x As New System.Xml.Serialization.XmlSerializer(GetType(RALRANIXGlobal))
@@ -555,6 +561,59 @@ Partial Public Class frmMDI
             Dim stage As StageInfo = CType(frmMap.CurrentNode.Tag, StageInfo)
             frmRation.LoadRation(stage.RationItems, 0)
         End If
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click, C1Command9.Click
+        ' The dialog is shared with Doc Preview and Repair/Compress, which leave their own filter and folder.
+        With openFileDialog
+            .Filter = "RALRANIX files (*.RALRANIX)|*.RALRANIX"
+            .InitialDirectory = CommonHelper.path_Dir_SimulationFile
+            .FileName = ""
+            .Title = "Open"
+            .CheckFileExists = True
+            .Multiselect = False
+        End With
+        If openFileDialog.ShowDialog() = DialogResult.OK Then OpenSimulationFile(openFileDialog.FileNames)
+    End Sub
+
+    Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem.Click, C1Command10.Click
+        Save()
+    End Sub
+
+    Private Sub SaveAsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsToolStripMenuItem.Click, C1Command13.Click
+        Save(True)
+    End Sub
+
+    Private Sub PropertiesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PropertiesToolStripMenuItem.Click
+        Using frmfileProp As New frmFileProperties()
+            frmfileProp.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub RecentFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RecentFilesToolStripMenuItem.Click
+        refreshRecentFilesList()
+    End Sub
+
+    Private Sub AutosaveToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles AutosaveToolStripMenuItem.CheckedChanged
+        Dim userSettings As New RALRANIXSettings
+
+        userSettings.UserSettings.AutoSave.Required = AutosaveToolStripMenuItem.Checked
+        timerAutoSave.Enabled = AutosaveToolStripMenuItem.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Saves unasked only a simulation that has its own file name: one never saved would need the
+    ''' Save dialog.
+    ''' </summary>
+    Private Sub timerAutoSave_Tick(sender As Object, e As EventArgs) Handles timerAutoSave.Tick
+        If Not CommonHelper.FirstSave AndAlso UnsavedChangesExist() Then Save()
+    End Sub
+
+    Private Sub AutoSelectToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AutoSelectToolStripMenuItem.Click
+        Dim userSettings As New RALRANIXSettings
+
+        userSettings.UserSettings.AutoSelect = Not AutoSelectToolStripMenuItem.Checked
+        setAutoSelect()
     End Sub
 
 End Class

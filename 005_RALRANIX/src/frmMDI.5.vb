@@ -20,7 +20,7 @@ Partial Public Class frmMDI
         ' the form, places it and shows it as an MDI child.
         If dForm.Visible = True Then
             If dForm.WindowState = FormWindowState.Minimized Then
-                dForm.WindowState = FormWindowState.Normal
+                RestoreChildWindow(dForm)
                 InputsToolStripMenuItem.Checked = True
                 C1Command3.Pressed = True
                 dForm.BringToFront()
@@ -54,7 +54,7 @@ Partial Public Class frmMDI
         dForm = frmFeeds
         If dForm.Visible = True Then
             If dForm.WindowState = FormWindowState.Minimized Then
-                dForm.WindowState = FormWindowState.Normal
+                RestoreChildWindow(dForm)
                 FeedsToolStripMenuItem.Checked = True
                 C1Command4.Pressed = True
                 dForm.BringToFront()
@@ -78,6 +78,57 @@ Partial Public Class frmMDI
         End If
 
         dForm = Nothing
+    End Sub
+
+    Private Sub MapGASToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MapGASToolStripMenuItem.Click, C1Command1.Click
+        ToggleChildWindow(frmMap, MapGASToolStripMenuItem, C1Command1, 580 * DPIxF, 530 * DPIyF, 0, 0)
+    End Sub
+
+    Private Sub RationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RationToolStripMenuItem.Click, C1Command2.Click
+        ToggleChildWindow(frmRation, RationToolStripMenuItem, C1Command2, 630 * DPIxF, 530 * DPIyF, frmMap.Height, 0)
+    End Sub
+
+    ''' <summary>
+    ''' The RALRANIX for R window, placed as the default layout places it: at the top, its right
+    ''' edge on the Feeds window's.
+    ''' </summary>
+    Private Sub C1Command7_Click(sender As Object, e As EventArgs) Handles C1Command7.Click, RALRANIXForRToolStripMenuItem.Click
+        ToggleChildWindow(frmR, RALRANIXForRToolStripMenuItem, C1Command7, 890 * DPIxF, 1040 * DPIyF, 0, frmFeeds.Left + frmFeeds.Width - CInt(1040 * DPIyF))
+    End Sub
+
+    ''' <summary>
+    ''' Brings a minimized child window back to its size. Under Mono a minimized MDI child set
+    ''' straight to Normal keeps its minimized size; going through Maximized restores it.
+    ''' </summary>
+    Private Sub RestoreChildWindow(dForm As Form)
+        dForm.WindowState = FormWindowState.Maximized
+        dForm.WindowState = FormWindowState.Normal
+    End Sub
+
+    ''' <summary>
+    ''' The toggle of the Inputs and Feeds windows for another child window: a minimized window is
+    ''' restored, a shown one minimized, and a hidden one sized, placed and shown.
+    ''' </summary>
+    Private Sub ToggleChildWindow(dForm As Form, menuItem As ToolStripMenuItem, command As C1Command, height As Integer, width As Integer, top As Integer, left As Integer)
+        If dForm.Visible = True AndAlso dForm.WindowState <> FormWindowState.Minimized Then
+            menuItem.Checked = False
+            command.Pressed = False
+            dForm.WindowState = FormWindowState.Minimized
+        Else
+            menuItem.Checked = True
+            command.Pressed = True
+            If dForm.Visible = True Then
+                RestoreChildWindow(dForm)
+            Else
+                dForm.Height = height
+                dForm.Width = width
+                dForm.Top = top
+                dForm.Left = left
+                dForm.MdiParent = Me
+                dForm.Show()
+            End If
+            dForm.BringToFront()
+        End If
     End Sub
 
     Private Sub FeedLibraryToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles FeedLibraryToolStripMenuItem.Click, C1Command12.Click
@@ -436,7 +487,8 @@ Partial Public Class frmMDI
         ' Only the clicked entry is left checked.
         DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Checked = True
         settingsData.UserSettings.AutoSave.Interval = seconds
-        timerAutoSave.Interval = seconds * 1000
+        ' No interval chosen yet (0) keeps the timer's, as a timer refuses 0.
+        If seconds > 0 Then timerAutoSave.Interval = seconds * 1000
     End Sub
 
     Private Sub DocPreviewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DocPreviewToolStripMenuItem.Click, C1Command5.Click
@@ -465,7 +517,7 @@ Partial Public Class frmMDI
         dForm = frmParms
         If dForm.Visible = True Then
             If dForm.WindowState = FormWindowState.Minimized Then
-                dForm.WindowState = FormWindowState.Normal
+                RestoreChildWindow(dForm)
                 ParametersToolStripMenuItem.Checked = True
                 C1Command6.Pressed = True
                 dForm.BringToFront()
@@ -487,7 +539,7 @@ Partial Public Class frmMDI
         Else
             ' A window hidden while minimized would reappear minimized, so it is restored first.
             If dForm.WindowState = FormWindowState.Minimized Then
-                dForm.WindowState = FormWindowState.Normal
+                RestoreChildWindow(dForm)
             End If
 
             ParametersToolStripMenuItem.Checked = True

@@ -37,7 +37,8 @@ Partial Public Class frmMDI
 
                 Select Case MessageBox.Show(quest & " " & CommonHelper.CurrentSimulationFile & "?", CommonHelper.ApplicationTitle, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     Case vbYes
-                        Save()
+                        ' A cancelled Save dialog leaves the current simulation open, as Cancel does.
+                        If Not Save() Then Exit Sub
                     Case vbCancel
                         Exit Sub
                     Case vbNo
@@ -85,6 +86,7 @@ Partial Public Class frmMDI
 
             addToRecentFilesList(TmprnsString, CommonHelper.CurrentSimulationFile)
             refreshRecentFilesList()
+            SetApplicationTitle(True)
 
             If frmR.Visible = True Then
                 frmR.C1Button5.PerformClick()
