@@ -148,18 +148,18 @@ Partial Public Class frmR
                     MessageBox.Show(result(0), "RALRANIX for R", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If
+        End If
 
-            With Label5
-                .ForeColor = Color.Red
-                .Visible = True
-                .Text = "Locating R scripts (*.ZZX) in your personal folder"
-                .Refresh()
-            End With
+        With Label5
+            .ForeColor = Color.Red
+            .Visible = True
+            .Text = "Locating R scripts (*.ZZX) in your personal folder"
+            .Refresh()
+        End With
 
-            ' Reached only when the ZZZ search returned text. An empty ZZZ result skips the ZZX
-            ' search as well.
-            strText = RNSforR.getZZXfiles(CommonHelper.path_Dir_RNSforRScripts)
+        strText = RNSforR.getZZXfiles(CommonHelper.path_Dir_RNSforRScripts)
 
+        If strText <> String.Empty Then
             result = strText.Split(";"c)
             If result.Count > 1 Then
                 For lengthPool = 0 To result.Count - 1 Step 1
