@@ -553,7 +553,13 @@ Partial Public Class frmMDI
     End Sub
 
     Private Sub FromCPMDairy308ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FromCPMDairy308ToolStripMenuItem.Click
-
+        ' frmImport reads the CPM-Dairy ration file (.ssn) named by CurrentImportFile.
+        importFileDialog.FileName = ""
+        If importFileDialog.ShowDialog() = DialogResult.OK Then
+            CommonHelper.CurrentImportFile = importFileDialog.FileName
+            Dim dForm As New frmImport
+            dForm.Show()
+        End If
     End Sub
 
     ''' <summary>
