@@ -294,7 +294,7 @@ Partial Public Class frmMixOptimizer
                 k_row = 1
                 Do While (p <= n_feed - 1)
                     q = MixFeedSelected(p)
-                    objetiveTable.Cells(p + k_row, 0).Text = C1TrueDBGrid2(q, MixFeed_Name)
+                    objetiveTable.Cells(p + 1, 0).Text = C1TrueDBGrid2(q, MixFeed_Name)
                     p += 1
                     k_row += 1
                 Loop
@@ -304,12 +304,12 @@ Partial Public Class frmMixOptimizer
                 p = 2 * n_feed + 1
                 k_row = 1
                 q = 0
-                ' Because both counters step together, acronyms go on every second row from
-                ' 2*n_feed+2. Example: with 2 feeds they land on rows 6, 8, 10.
+                ' Each acronym goes on its property's maximum row, 2*n_feed+1+k_row, as the maxima
+                ' come before the minima. Example: with 2 feeds and 2 properties, rows 6 and 7.
                 Do While (k_col <= n_prop - 1)
                     q = MixPropSelected(k_col)
-                    objetiveTable.Cells(p + k_col + k_row, 0).Text = Me.C1TrueDBGrid1(q, MixProperty_Acronym)
-                    objetiveTable.Cells(p + k_col + k_row, 0).Style.TextAlignHorz = C1.C1Preview.AlignHorzEnum.Left
+                    objetiveTable.Cells(p + k_row, 0).Text = Me.C1TrueDBGrid1(q, MixProperty_Acronym)
+                    objetiveTable.Cells(p + k_row, 0).Style.TextAlignHorz = C1.C1Preview.AlignHorzEnum.Left
 
                     k_col += 1
                     k_row += 1
@@ -353,7 +353,7 @@ Partial Public Class frmMixOptimizer
                 p = 0
                 For i = 1 To n_feed
                     objetiveTable.Cells(i, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_ub(lp, i), FeedNavFields_FormatString)
-                    objetiveTable.Cells(i + n_feed, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_lb(lp, i), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i + n_feed, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_lb(lp, i + n_feed), FeedNavFields_FormatString)
                 Next
 
                 ' Matches the fixed bound of 1 set on the sum-of-fractions row.

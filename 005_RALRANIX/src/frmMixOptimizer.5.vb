@@ -141,7 +141,8 @@ Partial Public Class frmMixOptimizer
         For Row As Int32 = 0 To frmFeeds.DataGridView1.Rows.Count - 1
             ' Compute DM Amount and Percent for each Feed and insert into the main Nutrition Calculator screen
             DMPercent = Convert.ToDecimal(CommonHelper.ToPoint(CStr(C1TrueDBGrid2.Item(Row, MixFeed_DM))), CultureInfo.InvariantCulture)
-            frmFeeds.DataGridView1.Rows(Row).Cells("DryMatterPercent").Value = DMPercent
+            ' The percent columns are bound to Double fields, which Mono's grid does not convert to.
+            frmFeeds.DataGridView1.Rows(Row).Cells("DryMatterPercent").Value = CDbl(DMPercent)
             DMAmount = (DMPercent * MixAmount) / 100
             frmFeeds.DataGridView1.Rows(Row).Cells("DryMatterAmount").Value = DMAmount
 
@@ -178,7 +179,7 @@ Partial Public Class frmMixOptimizer
             If totalAsFedAmount > 0 Then
                 AsFedPercent = ((AsFedAmount * 100) / totalAsFedAmount)
             End If
-            frmFeeds.DataGridView1.Rows(Row).Cells("AsFedPercent").Value = AsFedPercent
+            frmFeeds.DataGridView1.Rows(Row).Cells("AsFedPercent").Value = CDbl(AsFedPercent)
         Next
 
         ' copy cloned mix Optimizer variables into the current mix Feed Ingredients
@@ -530,14 +531,13 @@ Partial Public Class frmMixOptimizer
         C1TrueDBGrid2.Refresh()
     End Sub
     Private Sub C1TrueDBGrid2_AfterColEdit(sender As Object, e As C1.Win.C1TrueDBGrid.ColEventArgs) Handles C1TrueDBGrid2.AfterColEdit
-        ' These are fixed column indexes, separate from the MixFeed_* lookups. UpdateGrids runs
-        ' for 0, 2 and 4.
-        If e.ColIndex = 0 Or e.ColIndex = 2 Or e.ColIndex = 4 Then
+        ' UpdateGrids runs after an edit of Select, price or DM %.
+        If e.ColIndex = MixFeed_Checked Or e.ColIndex = MixFeed_Price Or e.ColIndex = MixFeed_DM Then
             UpdateGrids()
         End If
-        ' For 0, 2, 7 and 8, CheckBox4 reruns the solver. PerformClick goes through
-        ' C1Button1_Click, so the same radio button selection decides which solver runs.
-        If e.ColIndex = 0 Or e.ColIndex = 2 Or e.ColIndex = 7 Or e.ColIndex = 8 Then
+        ' After an edit of Select, price, Min or Max, CheckBox4 reruns the solver. PerformClick
+        ' goes through C1Button1_Click, so the same radio button selection decides which solver runs.
+        If e.ColIndex = MixFeed_Checked Or e.ColIndex = MixFeed_Price Or e.ColIndex = MixFeed_Min Or e.ColIndex = MixFeed_Max Then
             C1TrueDBGrid2.Refresh()
             If CheckBox4.Checked Then C1Button1.PerformClick()
         End If
