@@ -20,7 +20,7 @@ Partial Public Class frmMDI
         ' the form, places it and shows it as an MDI child.
         If dForm.Visible = True Then
             If dForm.WindowState = FormWindowState.Minimized Then
-                RestoreChildWindow(dForm)
+                RestoreChildWindow(dForm, New Rectangle(frmMap.Width, 0, 1020 * DPIyF, 850 * DPIxF))
                 InputsToolStripMenuItem.Checked = True
                 C1Command3.Pressed = True
                 dForm.BringToFront()
@@ -54,7 +54,7 @@ Partial Public Class frmMDI
         dForm = frmFeeds
         If dForm.Visible = True Then
             If dForm.WindowState = FormWindowState.Minimized Then
-                RestoreChildWindow(dForm)
+                RestoreChildWindow(dForm, New Rectangle(frmRation.Width, 100, 1350 * DPIyF, 930 * DPIxF))
                 FeedsToolStripMenuItem.Checked = True
                 C1Command4.Pressed = True
                 dForm.BringToFront()
@@ -97,12 +97,22 @@ Partial Public Class frmMDI
     End Sub
 
     ''' <summary>
-    ''' Brings a minimized child window back to its size. Under Mono a minimized MDI child set
-    ''' straight to Normal keeps its minimized size; going through Maximized restores it.
+    ''' Brings a minimized child window back. Under Mono a minimized MDI child set to Normal can keep
+    ''' its minimized size: it then gets the bounds its Bounds held while minimized, or when those
+    ''' are the minimized ones too, the given default bounds.
     ''' </summary>
-    Private Sub RestoreChildWindow(dForm As Form)
-        dForm.WindowState = FormWindowState.Maximized
+    Private Sub RestoreChildWindow(dForm As Form, Optional defaultBounds As Rectangle = Nothing)
+        Dim normalBounds As Rectangle = dForm.Bounds
+        Dim minimizedHeight As Integer = SystemInformation.MinimizedWindowSize.Height
+
         dForm.WindowState = FormWindowState.Normal
+        If dForm.Height <= minimizedHeight Then
+            If normalBounds.Height > minimizedHeight Then
+                dForm.Bounds = normalBounds
+            ElseIf Not defaultBounds.IsEmpty Then
+                dForm.Bounds = defaultBounds
+            End If
+        End If
     End Sub
 
     ''' <summary>
@@ -118,7 +128,7 @@ Partial Public Class frmMDI
             menuItem.Checked = True
             command.Pressed = True
             If dForm.Visible = True Then
-                RestoreChildWindow(dForm)
+                RestoreChildWindow(dForm, New Rectangle(left, top, width, height))
             Else
                 dForm.Height = height
                 dForm.Width = width
@@ -410,7 +420,8 @@ Partial Public Class frmMDI
 
     Private Sub WebsiteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WebsiteToolStripMenuItem.Click
         Try
-            System.Diagnostics.Process.Start("https://www.ruminant-system.example/ralranix.html")
+            ' The system's opener (xdg-open) shows the page in the user's browser.
+            System.Diagnostics.Process.Start("xdg-open", "https://www.ruminant-system.example/ralranix.html")
         Catch ex As Exception
             MessageBox.Show("The following error(s) occurred:" & Environment.NewLine & Environment.NewLine & ex.Message, "RALRANIX", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
