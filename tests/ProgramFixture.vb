@@ -1,6 +1,9 @@
 Imports System.Reflection
+Imports Xunit.Abstractions
 Imports System.Windows.Forms
 Imports RALRANIX.ClassDefinitions
+
+<Assembly: TestCollectionOrderer("RALRANIX.Tests.ProgramFirst", "RALRANIX.Tests")>
 
 ''' <summary>
 ''' Starts RALRANIX once for the tests that use its windows, the way its start does: the
@@ -76,6 +79,18 @@ Public Module TestFolders
         CommonHelper.path_Dir_Languages = Path.Combine(bin, "Languages") & Path.DirectorySeparatorChar
     End Sub
 End Module
+
+''' <summary>
+''' Runs the tests of the started program before the others, which point the shared paths and
+''' model elsewhere.
+''' </summary>
+Public Class ProgramFirst
+    Implements ITestCollectionOrderer
+
+    Public Function OrderTestCollections(collections As IEnumerable(Of ITestCollection)) As IEnumerable(Of ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return collections.OrderBy(Function(c) If(c.DisplayName = "Program", 0, 1))
+    End Function
+End Class
 
 <CollectionDefinition("Program")>
 Public Class ProgramCollection
