@@ -183,10 +183,6 @@ Partial Public Class frmMDI
             ' Late-bound COM object. CompactDatabase writes a new file at the destination path and
             ' leaves the source file untouched.
             Dim oJetEngine = CreateObject("JRO.JetEngine")
-            ' The built-in password for the second attempt. It is used only after a compaction
-            ' without a password has failed.
-            Dim strPWDDB As String = New clsCrypto().StringDecrypt("rW/7rLDjPXwceasOLGA73Q==", CommonHelper.Keytext)
-            Dim strOLEDBProviderPWD As String = "Jet OLEDB:Database Password=" & strPWDDB & ";"
 
             Try
                 ' The source and destination strings differ only in the file path, so both use the
@@ -204,6 +200,10 @@ Partial Public Class frmMDI
                 ' shows the error and leaves bRepairDatabase False, so the "cancelled" message
                 ' follows as well.
                 If ex.Message = "Not a valid password." Then
+                    ' The built-in password for the second attempt, decrypted only after a
+                    ' compaction without a password has failed.
+                    Dim strPWDDB As String = New clsCrypto().StringDecrypt("rW/7rLDjPXwceasOLGA73Q==", CommonHelper.Keytext)
+                    Dim strOLEDBProviderPWD As String = "Jet OLEDB:Database Password=" & strPWDDB & ";"
                     Try
                         strConnection1 = CommonHelper.Conn_Provider & str & ";Jet OLEDB:Engine Type=5;" & strOLEDBProviderPWD
                         strConnection2 = CommonHelper.Conn_Provider & strBackupFilePath & ";Jet OLEDB:Engine Type=5;" & strOLEDBProviderPWD
