@@ -903,6 +903,12 @@ Partial Public Class frmFeeds
 
     End Sub
 
+    Private Sub txtAshID_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAshID.GotFocus
+
+        strAshID = txtAshID.Text
+
+    End Sub
+
     Private Sub txtVitA_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVitA.GotFocus
         strVitA = txtVitA.Text
 

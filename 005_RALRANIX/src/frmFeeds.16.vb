@@ -281,7 +281,7 @@ Partial Public Class frmFeeds
 			Else
 				RadioButton1.Checked = True
 			End If
-			txtGnG1Ke.Enabled = RadioButton2.Checked
+			txtGnG1Ke.Enabled = RadioButton1.Checked
 
 			' Only CHOCType 1 selects RadioButton20. Every other value, including zero, selects
 			' RadioButton19.

@@ -80,7 +80,7 @@ Partial Public Class frmFeeds
                 .MinimumWidth = CInt(50 * widthFactor)
                 .Resizable = DataGridViewTriState.True
                 .ReadOnly = False
-                .ValueType = GetType(Decimal)
+                .ValueType = GetType(Double)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .DefaultCellStyle.Format = FeedNavFields_FormatString
             End With
@@ -96,12 +96,15 @@ Partial Public Class frmFeeds
                 .MinimumWidth = CInt(50 * widthFactor)
                 .Resizable = DataGridViewTriState.True
                 .ReadOnly = False
-                .ValueType = GetType(Decimal)
+                .ValueType = GetType(Double)
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .DefaultCellStyle.Format = FeedNavFields_FormatString
             End With
             Me.DataGridView1.Columns.Item("FeedId").Visible = False
             Me.DataGridView1.Columns.Item("DM").Visible = False
+            ' Spreads the grid's width over the visible columns again (Mono keeps the shares it
+            ' gave the two hidden columns until the next layout).
+            Me.DataGridView1.PerformLayout()
             Me.DataGridView1.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
             Me.DataGridView1.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter 'Center header text
             Me.DataGridView1.AllowUserToResizeRows = False
@@ -235,9 +238,9 @@ Partial Public Class frmFeeds
             Dim SumDMAmt As Decimal = 0
             Dim SumAsFedAmt As Decimal = 0
             Dim DMAmt As Decimal = 0
-            Dim DMPct As Decimal = 0
+            Dim DMPct As Double = 0
             Dim AsFedAmt As Decimal = 0
-            Dim AsFedPct As Decimal = 0
+            Dim AsFedPct As Double = 0
             Dim DM As Decimal
             Dim i As Integer
             ' Intermediate values are rounded to 10 decimal places with midpoint-away-from-zero

@@ -8,7 +8,9 @@ Partial Public Class frmFeeds
     Private Sub datagridview1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         Try
             Dim rowIndex As Integer
-            Dim TotalDM, DMAmount, DMAmountRow, DM, TotalAsFed, AsFedAmount, DMPercent, AsFedPercent As Decimal
+            Dim TotalDM, DMAmount, DMAmountRow, DM, TotalAsFed, AsFedAmount As Decimal
+            ' The percentages are Doubles as FeedIngredient holds them; the bound cells take them as they are.
+            Dim DMPercent, AsFedPercent As Double
 
             ' Amounts and percents below are rounded to this many decimal places, with halves
             ' going away from zero. For example, 0.00000000005 becomes 0.0000000001.
@@ -421,6 +423,78 @@ Partial Public Class frmFeeds
         DataGridView3.DataSource = Nothing
         DataGridView3.Refresh()
     End Sub
+    Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' The ingredients, their totals and the composition follow the selected mix.
+        loadMixIngredients()
+        loadMixComposition()
+    End Sub
+    Private Sub C1Button1_Click(sender As Object, e As EventArgs) Handles C1Button1.Click
+        ' A new mix takes the next free name ("New Mix", "New Mix 1", ...) and is selected.
+        Dim mix As New FeedMix
+        RALRANIXGlobal.AddFeedMix(mix)
+        LoadMixesList()
+        LoadUserFeedBank(False, -1)
+        selectMixNode(mix.MixName)
+    End Sub
+    Private Sub C1Button2_Click(sender As Object, e As EventArgs) Handles C1Button2.Click
+        If ListBox1.SelectedIndex < 0 Then
+            MessageBox.Show("Please select a mix to remove.", CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Dim mix As FeedMix = CType(ListBox1.SelectedItem, FeedMix)
+        If MessageBox.Show("The selected mix (" & mix.MixName & ") will also be removed from all the animal stages. Do you want to continue?", CommonHelper.ApplicationTitle, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) <> DialogResult.OK Then Exit Sub
+
+        RALRANIXGlobal.RemoveFeedMix(mix)
+        LoadMixesList()
+        LoadUserFeedBank(False, -1)
+        frmMDI.ReLoadRations()
+    End Sub
+    Private Sub C1Button3_Click(sender As Object, e As EventArgs) Handles C1Button3.Click
+        ' The name is edited in a box laid over the selected mix; leaving the box commits it.
+        If ListBox1.SelectedIndex < 0 Then
+            MessageBox.Show("Please select a mix to rename.", CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+        Dim r As Rectangle = ListBox1.GetItemRectangle(ListBox1.SelectedIndex)
+        txtEditMixName.SetBounds(ListBox1.Left + r.Left + 1, ListBox1.Top + r.Top + 1, r.Width, txtEditMixName.Height)
+        txtEditMixName.Text = CType(ListBox1.SelectedItem, FeedMix).MixName
+        txtEditMixName.Visible = True
+        txtEditMixName.BringToFront()
+        txtEditMixName.Focus()
+        txtEditMixName.SelectAll()
+    End Sub
+    Private Sub txtEditMixName_Leave(sender As Object, e As EventArgs) Handles txtEditMixName.Leave
+        txtEditMixName.Visible = False
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
+
+        Dim mix As FeedMix = CType(ListBox1.SelectedItem, FeedMix)
+        Dim newName As String = txtEditMixName.Text.Trim
+        If newName = "" OrElse newName = mix.MixName Then Exit Sub
+
+        If Not RALRANIXGlobal.RenameFeedMix(mix, newName) Then
+            MessageBox.Show("A mix named '" & newName & "' already exists. Please enter another name.", CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+        LoadMixesList()
+        LoadUserFeedBank(False, -1)
+        selectMixNode(mix.MixName)
+        frmMDI.ReLoadRations()
+    End Sub
+    Private Sub dgvFeedProperties_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles dgvFeedProperties_1.DataBindingComplete, dgvFeedProperties_2.DataBindingComplete
+        ' As datagridview3_DataBindingComplete: each row takes the colour of its nutrient group.
+        ' The grid makes its columns again on each binding: the feed id, the same on every row,
+        ' and the acronym, the same as the name, stay hidden, and values take the set precision.
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+        If Not dgv.Columns.Contains("Value") Then Exit Sub
+        dgv.Columns("FeedID").Visible = False
+        dgv.Columns("Acronym").Visible = False
+        dgv.Columns("Value").DefaultCellStyle.Format = CommonHelper.FeedNavFields_FormatString
+        For Each row As DataGridViewRow In dgv.Rows
+            Dim color As Color = CommonHelper.GetFeedLibColorCode(row.Cells("Name").Value)
+            row.Cells("Name").Style.BackColor = color
+            row.Cells("Value").Style.BackColor = color
+        Next
+    End Sub
     Public Sub LoadMixesList()
         ' The list is rebound to the simulation's mixes, so it shows mixes added, removed or
         ' renamed since the last load. ListBox1_DrawItem paints each mix by its MixName.
@@ -474,14 +548,9 @@ Partial Public Class frmFeeds
     Public Sub FillFeedProperties(ByVal objFeed As FeedLibItem)
         ' Group 1 (description, level 0 and carbohydrates) fills the left grid, and group 2
         ' (protein, lipids, defensive compounds and minerals) the right one. Each row holds
-        ' Name, Unit and Value; the feed id, the same on every row, and the acronym, the same as
-        ' the name, stay hidden.
+        ' Name, Unit and Value (dgvFeedProperties_DataBindingComplete).
         dgvFeedProperties_1.DataSource = RALRANIXGlobal.GetFeedProperties(objFeed, 1)
         dgvFeedProperties_2.DataSource = RALRANIXGlobal.GetFeedProperties(objFeed, 2)
-        For Each dgv As DataGridView In New DataGridView() {dgvFeedProperties_1, dgvFeedProperties_2}
-            If dgv.Columns.Contains("FeedID") Then dgv.Columns("FeedID").Visible = False
-            If dgv.Columns.Contains("Acronym") Then dgv.Columns("Acronym").Visible = False
-        Next
     End Sub
     Private Sub C1Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C1Button8.Click
         'convert the mix composition data to feeds in feed library
@@ -588,6 +657,7 @@ Partial Public Class frmFeeds
     Public Sub setEnergyUnitCaptions()
         ' Only the two net energy labels are updated here.
         Dim globalData As New RALRANIXGlobal
+        If globalData.Farm Is Nothing Then Exit Sub
         Dim FarmUnit As String = globalData.Farm.Unit
         Dim FarmEnergyUnit As String = globalData.Farm.EnergyUnit
         Dim netEnergy As String = Nothing

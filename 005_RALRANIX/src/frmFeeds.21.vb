@@ -598,6 +598,7 @@ Partial Public Class frmFeeds
                         FeedNavFields_Clear()
                         FeedNavTabs_Disable()
                         MixTab_Enable(True)
+                        ListBox1.SelectedItem = currentNode.Tag
 
                     Case "FeedIngredient"
                         Dim fbank As FeedIngredient = CType(currentNode.Tag, FeedIngredient)

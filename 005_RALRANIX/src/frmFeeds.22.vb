@@ -362,13 +362,15 @@ Partial Public Class frmFeeds
                 Dim statusColor As Color = Color.FromArgb(255, 216, 108)
                 ' The fill starts one pixel to the right of the node bounds.
                 e.Graphics.FillRectangle(New SolidBrush(statusColor), e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-                e.Node.NodeFont = New Font(TreeView1.Font, FontStyle.Bold)
+                ' The font is set only when it changes: under Mono each new NodeFont repaints the
+                ' node, which would draw it again without end.
+                If e.Node.NodeFont Is Nothing OrElse Not e.Node.NodeFont.Bold Then e.Node.NodeFont = New Font(TreeView1.Font, FontStyle.Bold)
                 ' Color.Empty leaves the text background unpainted, so the fill drawn above shows
                 ' through.
                 TextRenderer.DrawText(e.Graphics, e.Node.Text, TreeView1.Font, e.Bounds, Color.FromArgb(30, 57, 91), Color.Empty, TextFormatFlags.VerticalCenter)
             Else
                 e.Graphics.FillRectangle(Brushes.White, e.Bounds.X + 1, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-                e.Node.NodeFont = New Font(TreeView1.Font, FontStyle.Regular)
+                If e.Node.NodeFont Is Nothing OrElse e.Node.NodeFont.Bold Then e.Node.NodeFont = New Font(TreeView1.Font, FontStyle.Regular)
                 TextRenderer.DrawText(e.Graphics, e.Node.Text, e.Node.NodeFont, e.Bounds, Color.FromArgb(30, 57, 91), Color.Empty, TextFormatFlags.VerticalCenter)
             End If
         Catch ex As Exception

@@ -146,7 +146,7 @@ Partial Class frmFeeds
         Me.C1SplitterPanel5.Location = New System.Drawing.Point(0, 0)
         Me.C1SplitterPanel5.Name = "C1SplitterPanel5"
         Me.C1SplitterPanel5.Resizable = False
-        Me.C1SplitterPanel5.Size = New System.Drawing.Size(458, 783)
+        Me.C1SplitterPanel5.Size = New System.Drawing.Size(305, 522)
         '
         'C1SplitterPanel6
         '
@@ -154,10 +154,10 @@ Partial Class frmFeeds
         Me.C1SplitterPanel6.Controls.Add(Me.dgvFeedProperties_2)
         resources.ApplyResources(Me.C1SplitterPanel6, "C1SplitterPanel6")
         Me.C1SplitterPanel6.KeepRelativeSize = False
-        Me.C1SplitterPanel6.Location = New System.Drawing.Point(459, 0)
+        Me.C1SplitterPanel6.Location = New System.Drawing.Point(306, 0)
         Me.C1SplitterPanel6.Name = "C1SplitterPanel6"
         Me.C1SplitterPanel6.Resizable = False
-        Me.C1SplitterPanel6.Size = New System.Drawing.Size(423, 783)
+        Me.C1SplitterPanel6.Size = New System.Drawing.Size(282, 522)
         '
         'C1DockingTabPage6
         '

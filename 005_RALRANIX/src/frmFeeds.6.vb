@@ -78,10 +78,8 @@ Partial Public Class frmFeeds
                 End If
             Next
 
-            With Me.dgvFeedProperties_1
-                .Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
-                .Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
-            End With
+            Me.dgvFeedProperties_1.Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
+            Me.dgvFeedProperties_2.Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
 
             With Me.DataGridView1
                 ' Columns exist only once a grid is bound. On an unbound grid the named column

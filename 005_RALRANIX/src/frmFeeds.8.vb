@@ -21,10 +21,10 @@ Partial Public Class frmFeeds
         ' settings combine.
         Dim mfFeedConv As Decimal = 1
 
-        If objGlobal.Farm.Unit = CommonHelper.Unit_English Then
+        If objGlobal.Farm IsNot Nothing AndAlso objGlobal.Farm.Unit = CommonHelper.Unit_English Then
             mfFeedConv = 1 / unitHelper
         End If
-        If objGlobal.Farm.EnergyUnit = EnergyUnit_MJ Then
+        If objGlobal.Farm IsNot Nothing AndAlso objGlobal.Farm.EnergyUnit = EnergyUnit_MJ Then
             mfFeedConv = Convert_McalToMJ(mfFeedConv)
         End If
 
@@ -129,7 +129,7 @@ Partial Public Class frmFeeds
                 ' The tag is matched by type name, so only a tag whose runtime type is named
                 ' StageInfo qualifies. Any other tag zeroes the NE boxes and posts the status
                 ' message.
-                If frmMap.CurrentNode.Tag IsNot Nothing AndAlso frmMap.CurrentNode.Tag.GetType().Name = sinfo.GetType().Name Then
+                If frmMap.CurrentNode IsNot Nothing AndAlso frmMap.CurrentNode.Tag IsNot Nothing AndAlso frmMap.CurrentNode.Tag.GetType().Name = sinfo.GetType().Name Then
                     sinfo = CType(frmMap.CurrentNode.Tag, StageInfo)
 
 
