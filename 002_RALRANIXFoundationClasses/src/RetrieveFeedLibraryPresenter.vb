@@ -247,6 +247,9 @@ Public Class RetrieveFeedLibraryPresenter
             If IsDBNull(row.Row(CommonHelper.FeedLibrary_Forage)) = False Then
                 libraryObject.Forage = CType(row.Row(CommonHelper.FeedLibrary_Forage), Decimal)
             End If
+            If IsDBNull(row.Row("Purchased")) = False Then
+                libraryObject.Purchased = CType(row.Row("Purchased"), Decimal)
+            End If
             If IsDBNull(row.Row(CommonHelper.FeedLibrary_CP)) = False Then
                 libraryObject.CP = CType(row.Row(CommonHelper.FeedLibrary_CP), Decimal)
             End If
@@ -287,6 +290,9 @@ Public Class RetrieveFeedLibraryPresenter
             End If
             If IsDBNull(row.Row(CommonHelper.FeedLibrary_Starch)) = False Then
                 libraryObject.Starch = CType(row.Row(CommonHelper.FeedLibrary_Starch), Decimal)
+            End If
+            If IsDBNull(row.Row(CommonHelper.FeedLibrary_SF)) = False Then
+                libraryObject.SF = CType(row.Row(CommonHelper.FeedLibrary_SF), Decimal)
             End If
             If IsDBNull(row.Row(CommonHelper.FeedLibrary_ADF)) = False Then
                 libraryObject.ADF = CType(row.Row(CommonHelper.FeedLibrary_ADF), Decimal)

@@ -1000,6 +1000,10 @@ Public Class frmImport
                 ' ToTable copies the sorted rows, so the list shows a snapshot of the ranks. Later
                 ' changes to the view or to Rank do not reach it until the list is rebuilt.
                 Dim dtNew As DataTable = dtView.ToTable()
+                ' Only as many of the closest feeds as the Show choice asks for (0: all of them).
+                Do While showButton > 0 AndAlso dtNew.Rows.Count > showButton
+                    dtNew.Rows.RemoveAt(showButton)
+                Loop
 
                 lstBxRALRANIXFeeds.DataBindings.Clear()
                 lstBxRALRANIXFeeds.DataSource = Nothing
@@ -1174,6 +1178,19 @@ Public Class frmImport
         showButton = 10
     End Sub
 
+    Private Sub rdShow_50_CheckedChanged(sender As Object, e As EventArgs) Handles rdShow_50.CheckedChanged
+        If Not rdShow_50.Checked Then Exit Sub
+        showButton = 50
+        ' A ranked list already shown is shown again with the new count.
+        If Not IsNothing(lstBxRALRANIXFeeds.DataSource) Then LoadFeedLibrariesGrid(True)
+    End Sub
+
+    Private Sub rdShow_All_CheckedChanged(sender As Object, e As EventArgs) Handles rdShow_All.CheckedChanged
+        If Not rdShow_All.Checked Then Exit Sub
+        showButton = 0
+        If Not IsNothing(lstBxRALRANIXFeeds.DataSource) Then LoadFeedLibrariesGrid(True)
+    End Sub
+
     Private Sub cmbBxFeedLibs_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbBxFeedLibs.SelectedIndexChanged
 
         Try
@@ -1208,6 +1225,34 @@ Public Class frmImport
         End Try
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Adds the chosen imported feed to the simulation's feeds: the chosen library feed under the
+    ''' imported feed's name, with the imported values wherever the library has that column.
+    ''' </summary>
+    Private Sub btnImport_Click(sender As Object, e As EventArgs) Handles btnImport.Click
+        Dim libraryFeed As DataRowView = TryCast(lstBxRALRANIXFeeds.SelectedItem, DataRowView)
+        If libraryFeed Is Nothing OrElse lstBxImpFeeds.SelectedItem Is Nothing Then Exit Sub
+        Try
+            Dim importedFeed As DataRow = feedTable.Rows.Find(lstBxImpFeeds.SelectedItem)
+            Dim merged As DataTable = libraryFeed.Row.Table.Clone()
+            merged.ImportRow(libraryFeed.Row)
+            For Each column As DataColumn In feedTable.Columns
+                If merged.Columns.Contains(column.ColumnName) AndAlso Not IsDBNull(importedFeed(column)) Then merged.Rows(0)(column.ColumnName) = importedFeed(column)
+            Next
+
+            Dim dbRetrieve As New RetrieveFeedLibraryPresenter
+            Dim added As Boolean = RALRANIXGlobal.AddFeedLibraryItem(dbRetrieve.GetDefaultUserFeedsObj(dbRetrieve.GetFeedLibraryObject(merged.DefaultView(0))))
+            frmFeeds.LoadUserFeedBank(True, -1)
+            If added Then
+                MessageBox.Show(If(languageResourceManager.GetString("INFO_FEED_IMPORT_SUCCESS"), "Successfully Imported the Feeds"), ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show(If(languageResourceManager.GetString("ERR_DUPLICATE_FEEDS_IMPORT"), "We detected a few duplicate feeds and they were not imported"), ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(If(languageResourceManager.GetString("ERR_VB_EXCEPTION"), "An exception has occured.") & Environment.NewLine & ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click

@@ -242,6 +242,30 @@ Namespace ComponentFactory.Krypton.Toolkit
     ''' <summary>SplitContainer already implements ISupportInitialize.</summary>
     Public Class KryptonSplitContainer
         Inherits SplitContainer
+
+        ''' <summary>Krypton's panels (the designer code initializes them), each filling its side.</summary>
+        Public Shadows ReadOnly Property Panel1 As New KryptonSplitterPanel()
+        Public Shadows ReadOnly Property Panel2 As New KryptonSplitterPanel()
+
+        Public Sub New()
+            MyBase.Panel1.Controls.Add(Panel1)
+            MyBase.Panel2.Controls.Add(Panel2)
+        End Sub
+    End Class
+
+    Public Class KryptonSplitterPanel
+        Inherits Panel
+        Implements ISupportInitialize
+
+        Public Sub New()
+            Dock = DockStyle.Fill
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class KryptonListBox
