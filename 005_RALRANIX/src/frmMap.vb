@@ -184,12 +184,7 @@ Public Class frmMap
             frmRation.LoadRation(lstRation)
             frmRation.SetStageLevelUI(If(node.Tag, objGlobal.Farm).GetType.Name)
 
-            ' The quick-jump list ("group/animal/stage") follows the node when it lists its level.
-            frmFarm.getGrAnSt()
-            Dim strPath As String = String.Join("/", node.FullPath.Split(Chr(92)), 1, node.Level)
-            For i As Integer = 0 To frmFarm.C1ComboBox2.Items.Count - 1
-                If CStr(frmFarm.C1ComboBox2.Items(i)) = strPath Then frmFarm.C1ComboBox2.SelectedIndex = i
-            Next
+            SelectInQuickJump(node)
         Catch ex As Exception
             MessageBox.Show(ex.Message, CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -199,17 +194,12 @@ Public Class frmMap
     End Sub
 
     ''' <summary>
-    ''' A right click selects the node the map's menu then acts on.
-    ''' </summary>
-    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
-        If e.Button = MouseButtons.Right Then TreeView1.SelectedNode = e.Node
-    End Sub
-
-    ''' <summary>
-    ''' The menu offers the child level of the selected node: a location under the farm, an animal
-    ''' under a location, a stage under an animal.
+    ''' The menu acts on the node under the pointer, which it selects first, and offers its child
+    ''' level: a location under the farm, an animal under a location, a stage under an animal.
     ''' </summary>
     Private Sub cmsMap_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsMap.Opening
+        Dim node As TreeNode = TreeView1.GetNodeAt(TreeView1.PointToClient(Cursor.Position))
+        If node IsNot Nothing Then TreeView1.SelectedNode = node
         Select Case TypeName(If(TreeView1.SelectedNode Is Nothing, Nothing, TreeView1.SelectedNode.Tag))
             Case "FarmInfo"
                 AddToolStripMenuItem.Text = "Add location"
@@ -229,6 +219,24 @@ Public Class frmMap
         Dim newNode As TreeNode = AddChildNode(TreeView1.SelectedNode)
         TreeView1.SelectedNode = newNode
         newNode.BeginEdit()
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds frmFarm's quick-jump list ("group/animal/stage", from the objects' names) and
+    ''' selects the node's entry when the list shows its level. The caller sets
+    ''' IgnoreAnGrStSelection, so that the list does not select a node in turn.
+    ''' </summary>
+    Private Sub SelectInQuickJump(ByVal node As TreeNode)
+        frmFarm.getGrAnSt()
+        Dim strPath As String = ""
+        Dim pathNode As TreeNode = node
+        Do While pathNode IsNot Nothing AndAlso pathNode.Level > CommonHelper.FARM_LEVEL
+            strPath = pathNode.Tag.Name & If(strPath = "", "", "/" & strPath)
+            pathNode = pathNode.Parent
+        Loop
+        For i As Integer = 0 To frmFarm.C1ComboBox2.Items.Count - 1
+            If CStr(frmFarm.C1ComboBox2.Items(i)) = strPath Then frmFarm.C1ComboBox2.SelectedIndex = i
+        Next
     End Sub
 
     Private Sub TreeView1_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView1.BeforeLabelEdit
@@ -251,6 +259,11 @@ Public Class frmMap
         e.Node.Tag.Name = e.Label
         ' Keeps frmFarm from writing the old farm name back on its next save.
         If e.Node Is FarmNode Then frmFarm.txtSetnFarmName.Text = e.Label
+        ' The edit may end inside a selection, which keeps the flag up itself.
+        Dim blnIgnore As Boolean = IgnoreAnGrStSelection
+        IgnoreAnGrStSelection = True
+        SelectInQuickJump(e.Node)
+        IgnoreAnGrStSelection = blnIgnore
     End Sub
 
     Private Sub frmMap_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -259,6 +259,8 @@ Public Class frmRation
             If DataGridView1.Rows.Count > 0 Then
                 DataGridView1.FirstDisplayedScrollingRowIndex = firstDisplayedRow
             End If
+            ' Under Mono the grid does not repaint by itself for a new data source.
+            DataGridView1.Refresh()
 
             loadRationSummary(TotalAmount, TotalPercent)
         Catch ex As Exception
@@ -277,6 +279,9 @@ Public Class frmRation
             Dim DPIyF As Single = 1
             SetLocation(DPIxF, DPIyF)
             RationGridSetup = True
+            ' The totals columns copy these widths, so they are rebuilt after them; until then the
+            ' width handler leaves them alone.
+            RationSummarySetup = False
             With DataGridView1
                 ' With AutoGenerateColumns off, only the columns added below appear.
                 .AutoGenerateColumns = False
@@ -344,6 +349,9 @@ Public Class frmRation
 
                 .Columns("FeedID").Visible = False
                 .Columns("MixName").Visible = False
+                ' Mono's fill also shares the width out to hidden columns; these take none of it.
+                .Columns("FeedID").AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                .Columns("MixName").AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 
                 ' Heights scale with the DPI factor from SetLocation: 30 becomes 20 at 96 DPI.
                 .ColumnHeadersHeight = 30 * DPIxF
