@@ -9,8 +9,8 @@ Imports RALRANIX.ClassDefinitions
 ''' Starts RALRANIX once for the tests that use its windows, the way its start does: the
 ''' application's OnCreateMainForm names frmMDI's default instance the main form, which is then
 ''' shown. The program's own files are looked for beside this test assembly, the user's folders are
-''' a temporary folder, and every message box is answered by closing it (its text is kept in
-''' Messages).
+''' a temporary folder, and every message box is answered by closing it (its caption and text are
+''' kept in Messages).
 ''' </summary>
 Public Class ProgramFixture
     Implements IDisposable
@@ -53,7 +53,7 @@ Public Class ProgramFixture
     Private Sub CloseMessageBoxes(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & f.Text)
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)) & " " & f.Text)
                 f.Close()
             End If
         Next
