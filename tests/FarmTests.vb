@@ -120,6 +120,21 @@ Public Class FarmTests
     End Sub
 
     <Fact>
+    Public Sub ABoxTypedInWritesIntoNoStageShownBefore()
+        Dim first As TreeNode = NewStage()
+        Dim second As TreeNode = map.AddChildNode(first.Parent)
+        map.TreeView1.SelectedNode = second
+        inputs.Activate()
+        program.Pump(100)
+        inputs.txtStageDays.Focus()
+        inputs.txtStageDays.Text = "45"
+        inputs.txtNumAnimals.Focus()
+
+        Assert.Equal("45", CStr(CType(second.Tag, StageInfo).DaysInStage))
+        Assert.Equal("30", CStr(CType(first.Tag, StageInfo).DaysInStage))
+    End Sub
+
+    <Fact>
     Public Sub TheQuickJumpListSelectsTheStageItNames()
         Dim stage As TreeNode = NewStage()
         stage.Tag.Name = "Jump target" : stage.Text = "Jump target"

@@ -155,6 +155,10 @@ Public Class frmMap
         IgnoreAnGrStSelection = True
         Try
             If CurrentNode IsNot Nothing Then frmFarm.SaveInputs()
+            ' The loads below replace frmFarm's bindings. Under Mono a binding that
+            ' DataBindings.Clear removes still writes its control's value back into its object
+            ' when the control validates, so the old ones are stopped first.
+            StopBindings(frmFarm)
             CurrentNode = node
 
             Select Case TypeName(node.Tag)
@@ -236,6 +240,15 @@ Public Class frmMap
         Loop
         For i As Integer = 0 To frmFarm.C1ComboBox2.Items.Count - 1
             If CStr(frmFarm.C1ComboBox2.Items(i)) = strPath Then frmFarm.C1ComboBox2.SelectedIndex = i
+        Next
+    End Sub
+
+    Private Sub StopBindings(ByVal ctl As Control)
+        For Each ctlBinding As Binding In ctl.DataBindings
+            ctlBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never
+        Next
+        For Each child As Control In ctl.Controls
+            StopBindings(child)
         Next
     End Sub
 

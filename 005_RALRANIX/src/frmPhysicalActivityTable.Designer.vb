@@ -48,7 +48,7 @@ Partial Class frmPhysicalActivityTable
         '
         'colActivity
         '
-        Me.colActivity.FillWeight = 220.0!
+        Me.colActivity.FillWeight = 160.0!
         Me.colActivity.HeaderText = "Physical activity"
         Me.colActivity.Name = "colActivity"
         '
