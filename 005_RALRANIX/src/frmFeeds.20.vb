@@ -497,11 +497,13 @@ Partial Public Class frmFeeds
     End Sub
     Public Sub LoadMixesList()
         ' The list is rebound to the simulation's mixes, so it shows mixes added, removed or
-        ' renamed since the last load. ListBox1_DrawItem paints each mix by its MixName.
+        ' renamed since the last load. ListBox1_DrawItem paints each mix by its MixName. A new
+        ' BindingSource each time: a position kept from the list as it was (Mono) would select a
+        ' mix that is no longer there.
         Dim globalData As New RALRANIXGlobal
         ListBox1.DataSource = Nothing
         ListBox1.DisplayMember = "MixName"
-        ListBox1.DataSource = globalData.FeedMixes
+        ListBox1.DataSource = New BindingSource With {.DataSource = globalData.FeedMixes}
     End Sub
     ''' <summary>
     ''' The feed pages and the feed boxes above them, which only a selected feed or mix
@@ -548,9 +550,11 @@ Partial Public Class frmFeeds
     Public Sub FillFeedProperties(ByVal objFeed As FeedLibItem)
         ' Group 1 (description, level 0 and carbohydrates) fills the left grid, and group 2
         ' (protein, lipids, defensive compounds and minerals) the right one. Each row holds
-        ' Name, Unit and Value (dgvFeedProperties_DataBindingComplete).
-        dgvFeedProperties_1.DataSource = RALRANIXGlobal.GetFeedProperties(objFeed, 1)
-        dgvFeedProperties_2.DataSource = RALRANIXGlobal.GetFeedProperties(objFeed, 2)
+        ' Name, Unit and Value (dgvFeedProperties_DataBindingComplete). The units follow the
+        ' farm's, so without a farm the grids stay empty.
+        Dim noFarm As Boolean = New RALRANIXGlobal().Farm Is Nothing
+        dgvFeedProperties_1.DataSource = If(noFarm, Nothing, RALRANIXGlobal.GetFeedProperties(objFeed, 1))
+        dgvFeedProperties_2.DataSource = If(noFarm, Nothing, RALRANIXGlobal.GetFeedProperties(objFeed, 2))
     End Sub
     Private Sub C1Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C1Button8.Click
         'convert the mix composition data to feeds in feed library

@@ -78,8 +78,9 @@ Partial Public Class frmFeeds
                 End If
             Next
 
-            Me.dgvFeedProperties_1.Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
-            Me.dgvFeedProperties_2.Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
+            ' Unbound (no farm) the property grids have no columns.
+            If Me.dgvFeedProperties_1.DataSource IsNot Nothing Then Me.dgvFeedProperties_1.Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
+            If Me.dgvFeedProperties_2.DataSource IsNot Nothing Then Me.dgvFeedProperties_2.Columns("Value").DefaultCellStyle.Format = RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString
 
             With Me.DataGridView1
                 ' Columns exist only once a grid is bound. On an unbound grid the named column
