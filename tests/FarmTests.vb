@@ -445,7 +445,8 @@ Public Class FarmTests
         Dim answerer As New Timer With {.Interval = 20}
         AddHandler answerer.Tick, Sub()
                                       For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                                          box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "No").PerformClick()
+                                          Dim no As Button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "No")
+                                          If no Is Nothing Then box.Close() Else no.PerformClick()
                                       Next
                                   End Sub
         closer.Stop()
