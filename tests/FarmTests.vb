@@ -234,10 +234,9 @@ Public Class FarmTests
     <Fact>
     Public Sub TheProductionTypeShowsItsStageInputs()
         Dim stage As TreeNode = NewStage()
-        map.TreeView1.SelectedNode = stage.Parent
-        inputs.C1ComboBox8.Text = "Female"
-        inputs.C1ComboBox8.SelectedIndex = 2
-        inputs.C1ComboBox7.Text = (New RALRANIXData).DisplayData.BreedMilk
+        map.TreeView1.SelectedNode = map.FarmNode
+        CType(stage.Parent.Tag, AnimalInfo).Sex = (New RALRANIXData).DisplayData.SexFemale
+        CType(stage.Parent.Tag, AnimalInfo).BreedType = (New RALRANIXData).DisplayData.BreedMilk
         map.TreeView1.SelectedNode = stage
 
         inputs.C1ComboBox14.SelectedItem = (New RALRANIXData).DisplayData.Lactating
@@ -273,8 +272,8 @@ Public Class FarmTests
     <Fact>
     Public Sub TheHeiferCalculatorGivesTheCalvingTargetsOfTheMatureWeight()
         Dim stage As TreeNode = NewStage()
-        map.TreeView1.SelectedNode = stage.Parent
-        inputs.C1ComboBox8.Text = "Female"
+        map.TreeView1.SelectedNode = map.FarmNode
+        CType(stage.Parent.Tag, AnimalInfo).Sex = (New RALRANIXData).DisplayData.SexFemale
         map.TreeView1.SelectedNode = stage
         inputs.C1ComboBox14.SelectedItem = (New RALRANIXData).DisplayData.Replacement
         inputs.txtBodyWtMature.Text = "600"
