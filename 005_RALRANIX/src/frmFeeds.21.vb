@@ -522,6 +522,8 @@ Partial Public Class frmFeeds
             ' Selecting the dragged node raises AfterSelect, which saves the previous feed's input
             ' and rebinds the fields.
             TreeView1.SelectedNode = currentNode
+            ' Under Mono the tree keeps the mouse, so the release over the ration never reaches it.
+            TreeView1.Capture = False
 
             Dim dragButton As MouseButtons = e.Button
         Catch ex As Exception
