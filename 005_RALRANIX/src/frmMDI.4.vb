@@ -560,6 +560,9 @@ Partial Public Class frmMDI
         If frmMap.CurrentNode IsNot Nothing AndAlso TypeOf frmMap.CurrentNode.Tag Is StageInfo Then
             Dim stage As StageInfo = CType(frmMap.CurrentNode.Tag, StageInfo)
             frmRation.LoadRation(stage.RationItems, 0)
+        ElseIf frmMap.CurrentNode IsNot Nothing Then
+            ' The other levels show the sums of their stages' rations, as the map loads them.
+            frmRation.LoadRation(If(frmMap.CurrentNode.Tag, New RALRANIXGlobal().Farm).RationItems(True), 0)
         End If
     End Sub
 
