@@ -346,6 +346,18 @@ Public Class FarmTests
     End Sub
 
     <Fact>
+    Public Sub ARowRemovedAboveAStageLeavesTheRationWindow()
+        Dim stage As StageInfo = StageWithRation(1, 50, 2, 50)
+        map.TreeView1.SelectedNode = map.CurrentNode.Parent
+        Assert.Equal(2, ration.DataGridView1.Rows.Count)
+        ration.DataGridView1.Rows(0).Selected = True
+        ration.RemoveFromRationToolStripMenuItem.PerformClick()
+
+        Assert.Equal(1, stage.RationItems.Count)
+        Assert.Equal(1, ration.DataGridView1.Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub TheRationButtonsOpenOnlyForAStage()
         Dim stage As TreeNode = NewStage()
         map.TreeView1.SelectedNode = stage.Parent
