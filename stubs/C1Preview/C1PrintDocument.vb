@@ -209,6 +209,8 @@ Namespace C1.C1Preview
         End Sub
 
         Public Sub RenderBlock(obj As RenderObject)
+            ' An object stands in the document once: rendering one already added moves it here.
+            Body.Children.Remove(obj)
             Body.Children.Add(obj)
         End Sub
 
