@@ -485,13 +485,6 @@ Partial Public Class CommonHelper
     Public Shared ERROR_Ration_Delete As String = "An error occurred when attempting to delete a ration tied to the node or one of its children.  The node was not deleted."
     Public Shared ERROR_Node_Delete As String = "An error occurred when attempting to delete the node.  The node was not deleted."
     ''' <summary>
-    ''' Shortens the path in place, inserting an ellipsis so it fits dx pixels in the given device
-    ''' context. The StringBuilder must have a capacity of at least MAX_PATH (260) characters.
-    ''' </summary>
-    <System.Runtime.InteropServices.DllImport("shlwapi.dll", EntryPoint:="PathCompactPath", CharSet:=System.Runtime.InteropServices.CharSet.Auto, SetLastError:=True)>
-    Public Shared Function PathCompactPath(hdc As IntPtr, lpszPath As StringBuilder, dx As Integer) As Boolean
-    End Function
-    ''' <summary>
     ''' Saves the feed set to a new file inside the fileLocation folder and returns its full path.
     ''' An existing file is never overwritten; a numbered name is chosen instead.
     ''' </summary>
