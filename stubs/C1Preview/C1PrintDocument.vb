@@ -36,7 +36,7 @@ Namespace C1.C1Preview
     End Enum
 
     ''' <summary>A length: inches, centimetres, characters (the document font's em) or a percentage of the
-    ''' parent's width; made from strings such as "0.5in", "2cm", "12pt" or "75%".</summary>
+    ''' parent's width; made from strings such as "0.5in", "2cm", "5ch" or "75%".</summary>
     Public Class Unit
         Private ReadOnly _value As Double
         Friend ReadOnly Type As UnitTypeEnum
@@ -64,8 +64,6 @@ Namespace C1.C1Preview
             If s.EndsWith("%") Then Return New Unit(number(1), True)
             If s.EndsWith("in") Then Return New Unit(number(2), UnitTypeEnum.Inch)
             If s.EndsWith("cm") Then Return New Unit(number(2), UnitTypeEnum.Cm)
-            If s.EndsWith("mm") Then Return New Unit(number(2) / 10, UnitTypeEnum.Cm)
-            If s.EndsWith("pt") Then Return New Unit(number(2) / 72, UnitTypeEnum.Inch)
             If s.EndsWith("ch") Then Return New Unit(number(2), UnitTypeEnum.Ch)
             Return New Unit(Double.Parse(s, Globalization.CultureInfo.InvariantCulture), UnitTypeEnum.Inch)
         End Operator
@@ -97,9 +95,9 @@ Namespace C1.C1Preview
         Public Property RevisionTime As Date
     End Class
 
-    ''' <summary>Paper size, orientation and margins. Width and Height are in inches and follow Landscape.</summary>
+    ''' <summary>Letter paper (the only size the code sets), orientation and margins. Width and Height are in
+    ''' inches and follow Landscape.</summary>
     Public Class C1PageSettings
-        Friend PaperKind As PaperKind = PaperKind.Letter
         Public Property Landscape As Boolean
         Public Property LeftMargin As Unit = "1in"
         Public Property RightMargin As Unit = "1in"
@@ -111,7 +109,6 @@ Namespace C1.C1Preview
 
         Public Sub New(color As Boolean, paperKind As PaperKind, landscape As Boolean, leftMargin As Unit, rightMargin As Unit, topMargin As Unit, bottomMargin As Unit,
                        paperSource As PaperSourceKind, rawPaperSource As Integer, printerName As String, resolution As PrinterResolutionKind, dpiX As Integer, dpiY As Integer)
-            Me.PaperKind = paperKind
             Me.Landscape = landscape
             Me.LeftMargin = leftMargin
             Me.RightMargin = rightMargin
@@ -119,23 +116,15 @@ Namespace C1.C1Preview
             Me.BottomMargin = bottomMargin
         End Sub
 
-        Friend Function PaperInches() As SizeF
-            Select Case PaperKind
-                Case PaperKind.A4 : Return New SizeF(8.27F, 11.69F)
-                Case PaperKind.Legal : Return New SizeF(8.5F, 14)
-                Case Else : Return New SizeF(8.5F, 11)
-            End Select
-        End Function
-
         Public ReadOnly Property Width As Unit
             Get
-                Return New Unit(If(Landscape, PaperInches().Height, PaperInches().Width), UnitTypeEnum.Inch)
+                Return New Unit(If(Landscape, 11, 8.5), UnitTypeEnum.Inch)
             End Get
         End Property
 
         Public ReadOnly Property Height As Unit
             Get
-                Return New Unit(If(Landscape, PaperInches().Width, PaperInches().Height), UnitTypeEnum.Inch)
+                Return New Unit(If(Landscape, 8.5, 11), UnitTypeEnum.Inch)
             End Get
         End Property
     End Class

@@ -14,7 +14,7 @@ Namespace C1.C1Preview
 
         Friend Sub Save(doc As C1PrintDocument, fileName As String)
             Dim ps As C1PageSettings = doc.PageLayout.PageSettings
-            Dim settings As New XElement("PageSettings", New XAttribute("Paper", ps.PaperKind), New XAttribute("Landscape", ps.Landscape),
+            Dim settings As New XElement("PageSettings", New XAttribute("Landscape", ps.Landscape),
                 New XAttribute("Left", ps.LeftMargin), New XAttribute("Right", ps.RightMargin), New XAttribute("Top", ps.TopMargin), New XAttribute("Bottom", ps.BottomMargin))
             Dim root As New XElement("C1PrintDocument", StyleXml(doc.Style), settings,
                 New XElement("Header", ObjectXml(doc.PageLayout.PageHeader)), New XElement("Footer", ObjectXml(doc.PageLayout.PageFooter)),
@@ -34,7 +34,7 @@ Namespace C1.C1Preview
             ReadStyle(root.Element("Style"), doc.Style)
             Dim s As XElement = root.Element("PageSettings")
             doc.PageLayout.PageSettings = New C1PageSettings() With {
-                .PaperKind = CType([Enum].Parse(GetType(Printing.PaperKind), s.@Paper), Printing.PaperKind), .Landscape = CBool(s.@Landscape),
+                .Landscape = CBool(s.@Landscape),
                 .LeftMargin = s.@Left, .RightMargin = s.@Right, .TopMargin = s.@Top, .BottomMargin = s.@Bottom}
             doc.PageLayout.PageHeader = ReadObject(root.Element("Header").Elements().FirstOrDefault())
             doc.PageLayout.PageFooter = ReadObject(root.Element("Footer").Elements().FirstOrDefault())

@@ -208,8 +208,8 @@ Namespace C1.C1Preview
     ''' <summary>A grid of cells; rows and columns come into being when first touched.</summary>
     Public Class RenderTable
         Inherits RenderObject
-        Public ReadOnly Property Rows As New TableRowCollection()
-        Public ReadOnly Property Cols As New TableColCollection()
+        Public ReadOnly Property Rows As New TableLineCollection(Of TableRow)()
+        Public ReadOnly Property Cols As New TableLineCollection(Of TableCol)()
         Public ReadOnly Property Cells As TableCellCollection
         ''' <summary>The style of every cell, under the column, row and cell styles.</summary>
         Public ReadOnly Property CellStyle As New Style()
@@ -248,10 +248,11 @@ Namespace C1.C1Preview
         End Property
     End Class
 
-    Public Class TableRowCollection
-        Friend ReadOnly List As New List(Of TableRow)
+    ''' <summary>The rows or the columns of a table.</summary>
+    Public Class TableLineCollection(Of T As New)
+        Friend ReadOnly List As New List(Of T)
 
-        Default Public ReadOnly Property Item(index As Integer) As TableRow
+        Default Public ReadOnly Property Item(index As Integer) As T
             Get
                 Ensure(index)
                 Return List(index)
@@ -260,7 +261,7 @@ Namespace C1.C1Preview
 
         Friend Sub Ensure(index As Integer)
             While List.Count <= index
-                List.Add(New TableRow())
+                List.Add(New T())
             End While
         End Sub
 
@@ -269,23 +270,6 @@ Namespace C1.C1Preview
                 Return List.Count
             End Get
         End Property
-    End Class
-
-    Public Class TableColCollection
-        Friend ReadOnly List As New List(Of TableCol)
-
-        Default Public ReadOnly Property Item(index As Integer) As TableCol
-            Get
-                Ensure(index)
-                Return List(index)
-            End Get
-        End Property
-
-        Friend Sub Ensure(index As Integer)
-            While List.Count <= index
-                List.Add(New TableCol())
-            End While
-        End Sub
     End Class
 
     Public Class TableCellCollection
