@@ -841,6 +841,15 @@ Partial Public Class frmMixOptimizer
                 End With
 
 
+                ' These files are written only on an optimal solve. On any other outcome they are
+                ' not written, and the previews opened below stay empty.
+                clsGLPK4_65.glp_write_mps(lp, clsGLPK4_65.GLP_MPS_FILE, IntPtr.Zero, tempmps)
+                clsGLPK4_65.glp_print_sol(lp, tempbase)
+                clsGLPK4_65.glp_write_lp(lp, IntPtr.Zero, tempxlp)
+
+                '#Clear memory
+                clsGLPK4_65.glp_delete_prob(lp)
+
             Else
                 If status = clsGLPK4_65.GLP_UNDEF Then
                     MessageBox.Show("Solution is undefined", "Mix Optimizer - GPLK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -900,17 +909,11 @@ Partial Public Class frmMixOptimizer
             C1PrintDocument2.Clear()
             C1PrintDocument3.Clear()
         End If
-        ' The model, solution and LP files are written whatever the solve outcome was.
-        clsGLPK4_65.glp_write_mps(lp, clsGLPK4_65.GLP_MPS_FILE, IntPtr.Zero, tempmps)
-        clsGLPK4_65.glp_print_sol(lp, tempbase)
-        clsGLPK4_65.glp_write_lp(lp, IntPtr.Zero, tempxlp)
-
-        '#Clear memory
-        clsGLPK4_65.glp_delete_prob(lp)
         C1TrueDBGrid2.ResumeBinding()
 
 
-        ' Opens the model, solution and LP files written above in the preview form.
+        ' Opens the model, solution and LP files written above in the preview form. It runs
+        ' whatever the solve outcome was.
         If CheckBox3.Checked = True Then
             For Each tempFile As String In {tempmps, tempbase, tempxlp}
                 Dim Preview As New frmPreview

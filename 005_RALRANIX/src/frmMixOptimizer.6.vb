@@ -92,7 +92,7 @@ Partial Public Class frmMixOptimizer
             If RadioButton6.Checked Then clsLPSolve55.set_simplextype(lp, clsLPSolve55.lpsolve_simplextypes.SIMPLEX_DUAL_DUAL)
             clsLPSolve55.set_timeout(lp, TextBox2.Text)
             clsLPSolve55.set_epsb(lp, TextBox3.Text)
-            ' print_lp writes into this file, which is the first one opened in Notepad when
+            ' print_lp writes into this file, which is the first one opened in the preview when
             ' CheckBox3 is checked.
             clsLPSolve55.set_outputfile(lp, DbgFile)
             clsLPSolve55.set_timeout(lp, 0)
