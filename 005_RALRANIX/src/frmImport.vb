@@ -1179,16 +1179,11 @@ Public Class frmImport
     End Sub
 
     Private Sub rdShow_50_CheckedChanged(sender As Object, e As EventArgs) Handles rdShow_50.CheckedChanged
-        If Not rdShow_50.Checked Then Exit Sub
         showButton = 50
-        ' A ranked list already shown is shown again with the new count.
-        If Not IsNothing(lstBxRALRANIXFeeds.DataSource) Then LoadFeedLibrariesGrid(True)
     End Sub
 
     Private Sub rdShow_All_CheckedChanged(sender As Object, e As EventArgs) Handles rdShow_All.CheckedChanged
-        If Not rdShow_All.Checked Then Exit Sub
         showButton = 0
-        If Not IsNothing(lstBxRALRANIXFeeds.DataSource) Then LoadFeedLibrariesGrid(True)
     End Sub
 
     Private Sub cmbBxFeedLibs_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbBxFeedLibs.SelectedIndexChanged
