@@ -502,12 +502,33 @@ Partial Public Class frmMDI
         If seconds > 0 Then timerAutoSave.Interval = seconds * 1000
     End Sub
 
-    Private Sub DocPreviewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DocPreviewToolStripMenuItem.Click, C1Command5.Click
+    Private Sub DocPreviewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DocPreviewToolStripMenuItem.Click
         Dim frmRNSr As RALRANIX.frmRNSforRPreview
 
         frmRNSr = New RALRANIX.frmRNSforRPreview
         ' The dialog is shared with the compaction handler. InitialDirectory is not reset here, so
         ' a folder set there stays in effect.
+        With openFileDialog
+            .Filter = "RALRANIX for R (*.RNSr)|*.RNSr|All Files (*.*)|*.*"
+            .Title = "Open"
+            .CheckFileExists = True
+            .Multiselect = False
+        End With
+        If openFileDialog.ShowDialog() = DialogResult.OK Then
+            frmRNSr.strFileName = openFileDialog.FileName
+            frmRNSr.boolProcessRNSr = False
+            frmRNSr.boolOpenRNSfile = False
+            frmRNSr.Show()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Toolbar twin of DocPreviewToolStripMenuItem_Click. Any change must be made in both.
+    ''' </summary>
+    Private Sub C1Command5_Click(sender As Object, e As EventArgs) Handles C1Command5.Click
+        Dim frmRNSr As RALRANIX.frmRNSforRPreview
+
+        frmRNSr = New RALRANIX.frmRNSforRPreview
         With openFileDialog
             .Filter = "RALRANIX for R (*.RNSr)|*.RNSr|All Files (*.*)|*.*"
             .Title = "Open"
