@@ -748,12 +748,12 @@ Public Class frmRation
             If I_Position > 0 Then
                 RationList.RemoveAt(I_Position)
                 RationList.Insert(I_Position - 1, R_Selected)
-                ' List(Of T) raises no change events, so Refresh repaints the grid from the
-                ' reordered list. The selection then follows the moved item.
-                DataGridView1.Refresh()
-                DataGridView1.ClearSelection()
-                DataGridView1.Rows(I_Position - 1).Selected = True
             End If
+            ' List(Of T) raises no change events, so Refresh repaints the grid from the reordered
+            ' list. The selection then follows the moved item.
+            DataGridView1.Refresh()
+            DataGridView1.ClearSelection()
+            DataGridView1.Rows(Math.Max(I_Position - 1, 0)).Selected = True
         Catch ex As Exception
             Dim msg As String = CommonHelper.languageResourceManager.GetString("ERR_MOVE_RATION")
             If msg Is Nothing Then msg = "An error has occured while moving the selected diet."
@@ -773,12 +773,12 @@ Public Class frmRation
             If I_Position >= 0 And I_Position < RationList.Count - 1 Then
                 RationList.RemoveAt(I_Position)
                 RationList.Insert(I_Position + 1, R_Selected)
-                ' Refresh repaints from the reordered list, and the selection follows the moved
-                ' item down.
-                DataGridView1.Refresh()
-                DataGridView1.ClearSelection()
-                DataGridView1.Rows(I_Position + 1).Selected = True
             End If
+            ' Refresh repaints from the reordered list, and the selection follows the moved item
+            ' down.
+            DataGridView1.Refresh()
+            DataGridView1.ClearSelection()
+            DataGridView1.Rows(Math.Min(I_Position + 1, RationList.Count - 1)).Selected = True
         Catch ex As Exception
             Dim msg As String = CommonHelper.languageResourceManager.GetString("ERR_MOVE_RATION")
             If msg Is Nothing Then msg = "An error has occured while moving the selected diet."
