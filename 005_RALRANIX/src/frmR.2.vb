@@ -113,7 +113,8 @@ Partial Public Class frmR
     End Sub
 
     ''' <summary>
-    ''' Exit details are shown only for a stop the user asked for. Other exits pass silently.
+    ''' Exit details are shown for a stop the user asked for. Another exit opens the run's result,
+    ''' or reports that R wrote none.
     ''' </summary>
     Private Sub ProcessExited(ByVal sender As Object, ByVal e As EventArgs)
         Dim p As Process
