@@ -115,6 +115,11 @@ Public Class FeedsTests
     Public Sub AMixOfTwoFeedsGetsItsComposition()
         Dim silage = AddFeed("Mix test silage", 35, 8, 45)
         Dim meal = AddFeed("Mix test meal", 90, 50, 15)
+        ' Values of the library feed itself, carried into the mix by their shares.
+        meal.Purchased = 100
+        meal.TCT = 5
+        meal.SCT = 40
+        meal.Calculate_RALRANIX_Fractions()
         ShowMixesTab()
         form.C1Button1.PerformClick()
         Dim mix As FeedMix = sim.FeedMixes.Last()
@@ -144,6 +149,7 @@ Public Class FeedsTests
         Assert.Equal(100.0, CDbl(form.DataGridView2.Rows(0).Cells(2).Value), 6)
         Dim cp As FeedMixProperty = mix.MixComposition.First(Function(p) p.Name = "CP")
         Assert.Equal(0.6 * 8 + 0.4 * 50, CDbl(cp.Value), 3)
+        Assert.Equal(40D, mix.MixComposition.First(Function(p) p.Name = "SCT").Value)
         Assert.Contains(form.DataGridView3.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells("Name").Value) = "CP")
         Assert.Empty(program.Messages)
 
@@ -152,6 +158,8 @@ Public Class FeedsTests
         Dim converted = sim.Feeds.Last()
         Assert.StartsWith(mix.MixName & "_", converted.FeedName)
         Assert.Equal(CDbl(cp.Value), CDbl(converted.CP), 3)
+        Assert.Equal(40D, converted.Purchased)
+        Assert.Equal(2D, converted.TCT)
         Assert.Same(converted, RALRANIX.frmFeeds.objCurrentFeed)
     End Sub
 

@@ -29,9 +29,8 @@ Imports System.Xml.Serialization
 
         'copy everything from feedlibitem to new feedingredient object
         With objFeedLibItem
-            ' A property added to FeedLibItemCal must be added to this copy list and to the one in
-            ' the other constructor. Otherwise new ingredients silently keep that property's
-            ' default.
+            ' Every stored property of FeedLibItem is copied, here and in the other constructor. A
+            ' property added to it must be added to both lists.
             Me.FeedID = .FeedID
             Me.FeedName = .FeedName
             Me.FeedType = .FeedType
@@ -39,6 +38,7 @@ Imports System.Xml.Serialization
             Me.DM = .DM
             Me.Concentrate = .Concentrate
             Me.Forage = .Forage
+            Me.Purchased = .Purchased
             Me.TDN_1x = .TDN_1x
             Me.NEm_Beef = .NEm_Beef
             Me.NEg_Beef = .NEg_Beef
@@ -189,6 +189,13 @@ Imports System.Xml.Serialization
             Me.VitA_BioAvail = .VitA_BioAvail
             Me.VitD_BioAvail = .VitD_BioAvail
             Me.VitE_BioAvail = .VitE_BioAvail
+            Me.TCT = .TCT
+            Me.SCT = .SCT
+            Me.PCT = .PCT
+            Me.FCT = .FCT
+            Me.Alkaloids = .Alkaloids
+            Me.Terpenoids = .Terpenoids
+            Me.ODC = .ODC
             ' The derived values were not copied, so the ingredient is marked as not calculated
             ' even when the source was calculated. Later code can rely on this flag to know the
             ' derived values still need computing.
@@ -227,6 +234,7 @@ Imports System.Xml.Serialization
             Me.DM = .DM
             Me.Concentrate = .Concentrate
             Me.Forage = .Forage
+            Me.Purchased = .Purchased
             Me.TDN_1x = .TDN_1x
             Me.NEm_Beef = .NEm_Beef
             Me.NEg_Beef = .NEg_Beef
@@ -377,6 +385,13 @@ Imports System.Xml.Serialization
             Me.VitA_BioAvail = .VitA_BioAvail
             Me.VitD_BioAvail = .VitD_BioAvail
             Me.VitE_BioAvail = .VitE_BioAvail
+            Me.TCT = .TCT
+            Me.SCT = .SCT
+            Me.PCT = .PCT
+            Me.FCT = .FCT
+            Me.Alkaloids = .Alkaloids
+            Me.Terpenoids = .Terpenoids
+            Me.ODC = .ODC
 
             'additional calculated properties copied from feedlibitemcalc
             Me.Acetic_NFC = .Acetic_NFC
@@ -539,6 +554,10 @@ Imports System.Xml.Serialization
             Me.NEm_Goats_Level_1 = .NEm_Goats_Level_1
             Me.NEg_Goats_Level_1 = .NEg_Goats_Level_1
             Me.NEl_Goats_Level_1 = .NEl_Goats_Level_1
+            Me.SCT_DM = .SCT_DM
+            Me.PCT_DM = .PCT_DM
+            Me.FCT_DM = .FCT_DM
+            Me.TDC_DM = .TDC_DM
             ' RUPID is copied only by this constructor; the other constructor leaves it at its
             ' default.
             Me.RUPID = .RUPID
