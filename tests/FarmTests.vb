@@ -77,12 +77,16 @@ Public Class FarmTests
     End Sub
 
     <Fact>
-    Public Sub ANewStageOnAnEnglishFarmGetsItsDefaultsInPounds()
+    Public Sub ANewLocationAndStageOnAnEnglishFarmGetTheirDefaultsConvertedOnce()
         Dim farm As FarmInfo = map.FarmNode.Tag
         ration.RadioButton4.Checked = True
         Try
-            Dim stage As StageInfo = NewStage().Tag
+            Dim stageNode As TreeNode = NewStage()
+            Dim stage As StageInfo = stageNode.Tag
             Assert.Equal(CommonHelper.Convert_KgToLb(350), stage.BodyWeightMean, 3)
+            Dim group As GroupInfo = stageNode.Parent.Parent.Tag
+            Assert.Equal(68D, group.TemperatureCurrent)
+            Assert.Equal(CommonHelper.Convert_MetersToFeet(1), group.WalkVertical, 2)
         Finally
             ration.RadioButton3.Checked = True
         End Try

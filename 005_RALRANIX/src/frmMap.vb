@@ -102,11 +102,18 @@ Public Class frmMap
                 Return Nothing
         End Select
         ' The defaults are metric: on an English farm they are converted as a unit change does.
+        ' A group's walking distances come from the activity table, which is in the farm's unit
+        ' already: they are taken from it again, as choosing an activity does.
         Dim objGlobal As New RALRANIXGlobal
         If objGlobal.Farm.Unit = CommonHelper.Unit_English Then
             objGlobal.Farm.Unit_Previous = CommonHelper.Unit_Metric
             objChild.ConvertUnits()
             objGlobal.Farm.Unit_Previous = CommonHelper.Unit_English
+            If TypeOf objChild Is GroupInfo Then
+                Dim objParams As EnvironParameters = New RALRANIXData().DisplayData.EnvironParams(objChild.PhysicalActivityType)
+                objChild.WalkHorizontal = Decimal.Parse(objParams.WalkingFlat)
+                objChild.WalkVertical = Decimal.Parse(objParams.WalkingSlope)
+            End If
         End If
 
         parentNode.Expand()
