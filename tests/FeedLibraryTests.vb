@@ -200,9 +200,14 @@ Public Class FeedLibraryTests
             Assert.NotNull(RALRANIX_DB_Global.GetDatabase(1))
 
             rows = frm.dgFeedLibraries.Rows.Cast(Of DataGridViewRow)().ToList()
-            rows.First(Function(r) CStr(r.Cells("LibraryLocation").Value) = library).Cells(0).Value = True
+            ' The user library is the last row, selected as a click selects it.
+            Assert.Equal(library, CStr(rows.Last().Cells("LibraryLocation").Value))
+            frm.dgFeedLibraries.CurrentCell = rows.Last().Cells(0)
+            rows.Last().Cells(0).Value = True
             Answering(Nothing, Nothing, AddressOf frm.btnRemove.PerformClick)
             Assert.Null(Registered(library))
+            Assert.DoesNotContain(program.Messages, Function(m) m.Contains("Populating"))
+            Assert.Equal(RALRANIX_DB_Global.GetDatabaseList().Count, frm.dgFeedLibraries.Rows.Count)
             frm.Close()
         End Using
         Dim saved As String = File.ReadAllText(CommonHelper.path_File_DatabaseData)

@@ -31,12 +31,13 @@ Partial Public Class frmFeedLibraryDatabases
     Sub PopulateFeedLibraries()
         Try
             dgFeedLibraries.AutoGenerateColumns = False
-            ' Clearing the source first forces a rebind, even if the same list object comes back.
+            ' The list is bound through a new BindingSource each time: a position kept from the
+            ' list as it was (Mono) would point past a removed last row.
             ' With AutoGenerateColumns off, only the designer columns show, matched by
             ' DataPropertyName.
             dgFeedLibraries.DataSource = Nothing
             dgFeedLibraries.DataBindings.Clear()
-            dgFeedLibraries.DataSource = RALRANIX_DB_Global.GetDatabaseList()
+            dgFeedLibraries.DataSource = New BindingSource With {.DataSource = RALRANIX_DB_Global.GetDatabaseList()}
 
         Catch ee As Exception
             Dim eMsg = CommonHelper.languageResourceManager.GetString("ERR_FEEDLIB_POPULATE")
