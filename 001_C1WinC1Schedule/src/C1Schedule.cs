@@ -305,7 +305,7 @@ namespace C1.Win.C1Schedule
 					_selectedDates.Add(tmp[0]);
 					for (int i = 1; i < tmp.Count; i++ )
 					{
-						if (_selectedDates[i - 1] != tmp[i])
+						if (_selectedDates[_selectedDates.Count - 1] != tmp[i])
 						{
 							_selectedDates.Add(tmp[i]);
 						}
@@ -2886,7 +2886,10 @@ namespace C1.Win.C1Schedule
 			_fireChangedEvent = false;
 			for (int i = _selectedAppointments.Count - 1; i >= 0; i--)
 			{
-				RemoveAppointmentInternal(_selectedAppointments[i]);
+				if (i < _selectedAppointments.Count)
+				{
+					RemoveAppointmentInternal(_selectedAppointments[i]);
+				}
 			}
 			this.OnSelectedAppointmentsChanged(new SelectedAppointmentsChangedEventArgs(null));
 			_fireChangedEvent = true;
@@ -4086,7 +4089,7 @@ namespace C1.Win.C1Schedule
 
 		internal void View_MouseWheel(object sender, MouseEventArgs e)
 		{
-			Element el = GetUnderlyingElement(e.Location);
+			Element el = GetUnderlyingElement(sender is Control ? ((Control)sender).PointToScreen(e.Location) : Control.MousePosition);
 			if (el is UI.ColumnHeaderPanel)
 			{
 				el.OnMouseWheel(e);
