@@ -491,10 +491,12 @@ namespace C1.Win.C1Schedule.UI
 
         protected override void ShiftLater(Appointment appointment)
         {
-            if (!appointment.AllDayEvent)
+            if (appointment.AllDayEvent)
             {
-                this.ShiftBy(appointment, this.px.TimeScale);
+                this.ShiftStartForward(appointment);
+                return;
             }
+            this.ShiftBy(appointment, this.px.TimeScale);
         }
         private void ShiftBy(Appointment appointment, TimeSpan offset)
         {
