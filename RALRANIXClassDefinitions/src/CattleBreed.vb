@@ -62,7 +62,7 @@
          Get
             ' A new list is built on each call, so adding to or removing from it leaves the
             ' catalogue unchanged. The order here must match GetBreedNames.
-            Dim l As New List(Of Breed) From {
+            Return New List(Of Breed) From {
                Angus,
                Aryshire,
                Braford,
@@ -98,7 +98,6 @@
                Simmental,
                SouthDevon,
                Tarentaise}
-            Return l
          End Get
       End Property
 
@@ -107,7 +106,7 @@
          Get
             ' Entries follow the same order as GetBreedsDataList, so the index of a selected name
             ' finds its breed in that list. If any breed is Nothing, reading .Name throws.
-            Dim l As New List(Of String) From {
+            Return New List(Of String) From {
                Angus.Name,
                Aryshire.Name,
                Braford.Name,
@@ -143,7 +142,6 @@
                Simmental.Name,
                SouthDevon.Name,
                Tarentaise.Name}
-            Return l
          End Get
       End Property
 

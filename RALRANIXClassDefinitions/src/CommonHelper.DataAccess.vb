@@ -32,8 +32,7 @@ Partial Public Class CommonHelper
                 End If
             End If
             If objRALRANIXGlobal.Farm Is Nothing Then
-                Dim objFarmInfo As FarmInfo = New FarmInfo(True)
-                objRALRANIXGlobal.Farm = objFarmInfo
+                objRALRANIXGlobal.Farm = New FarmInfo(True)
                 saveRequired = True
             End If
             objRALRANIXData = RALRANIXDataSet("deserialize")

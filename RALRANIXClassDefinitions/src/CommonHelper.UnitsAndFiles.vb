@@ -12,12 +12,12 @@ Partial Public Class CommonHelper
     ''' <summary>
     ''' Retrives the sort order for the given feed property
     ''' </summary>
-    ''' <param name="SortOrder">Feed Property to Sort</param>
+    ''' <param name="feedProperty">Feed Property to Sort</param>
     ''' <returns>Returns the sort order, or 100 if the property is unknown</returns>
-    Public Shared Function GetFeedPropertySortOrder(ByVal SortOrder As String) As Integer
+    Public Shared Function GetFeedPropertySortOrder(ByVal feedProperty As String) As Integer
         ' Known properties map to 1 to 56. Unknown names get 100, so they sort after all known
         ' ones.
-        Select Case SortOrder
+        Select Case feedProperty
             Case "DM"
                 Return 1
             Case "CP"

@@ -488,7 +488,7 @@ Partial Public Class CommonHelper
     ''' Saves the feed set to a new file inside the fileLocation folder and returns its full path.
     ''' An existing file is never overwritten; a numbered name is chosen instead.
     ''' </summary>
-    Public Shared Function SerializeRALRANIXFeedsData(ByRef objRALRANIXFeedss As RALRANIXFeeds, fileLocation As String) As String
+    Public Shared Function SerializeRALRANIXFeedsData(ByRef objRALRANIXFeeds As RALRANIXFeeds, fileLocation As String) As String
         Dim objStreamWriter As StreamWriter = Nothing
         Dim objRALRANIXGlobal As New RALRANIXGlobal
         Try
@@ -510,8 +510,8 @@ Partial Public Class CommonHelper
             File.SetAttributes(filePath, FileAttributes.Normal)
 
             ' The serializer is built for the runtime type of the object passed in.
-            Dim x As New XmlSerializer(objRALRANIXFeedss.GetType)
-            x.Serialize(objStreamWriter, objRALRANIXFeedss)
+            Dim x As New XmlSerializer(objRALRANIXFeeds.GetType)
+            x.Serialize(objStreamWriter, objRALRANIXFeeds)
 
             ' The Finally block runs before the path reaches the caller, so the file is flushed
             ' and closed by then.
@@ -534,21 +534,21 @@ Partial Public Class CommonHelper
     ''' </summary>
     Public Shared Function DeSerializeRALRANIXFeedsData(filePath As String) As RALRANIXFeeds
         Dim objStreamReader As StreamReader = Nothing
-        Dim objRALRANIXFeedss As New RALRANIXFeeds
+        Dim objRALRANIXFeeds As New RALRANIXFeeds
         Try
 
             ' False is detectEncodingFromByteOrderMarks, so the file is read as UTF-8. That
             ' matches the default encoding of the StreamWriter used when saving.
             objStreamReader = New StreamReader(filePath, False)
 
-            Dim x As New XmlSerializer(objRALRANIXFeedss.GetType)
-            objRALRANIXFeedss = CType(x.Deserialize(objStreamReader), RALRANIXFeeds)
-            Return objRALRANIXFeedss
+            Dim x As New XmlSerializer(objRALRANIXFeeds.GetType)
+            objRALRANIXFeeds = CType(x.Deserialize(objStreamReader), RALRANIXFeeds)
+            Return objRALRANIXFeeds
 
         Catch ex As Exception
             ' This is the same default instance created above, because the assignment from
             ' Deserialize never happened.
-            Return objRALRANIXFeedss
+            Return objRALRANIXFeeds
         Finally
             If (objStreamReader IsNot Nothing) Then
                 objStreamReader.Close

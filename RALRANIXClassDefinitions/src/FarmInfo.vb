@@ -45,10 +45,7 @@ Public Class FarmInfo
         UserResponsible = Environment.UserName
         Ration = ""
         Notes = ""
-        Dim _Key As RegistryKey
-        _Key = Registry.LocalMachine
-        Organization = CompanyName _
-            (_Key)
+        Organization = CompanyName(Registry.LocalMachine)
         Checked = False
     End Sub
     ''' <summary>
@@ -69,10 +66,7 @@ Public Class FarmInfo
             UserResponsible = Environment.UserName
             Ration = ""
             Notes = ""
-            Dim _Key As RegistryKey
-            _Key = Registry.LocalMachine
-            Organization = CompanyName _
-                (_Key)
+            Organization = CompanyName(Registry.LocalMachine)
             Checked = False
         End If
     End Sub
@@ -317,9 +311,8 @@ NextPart:
     ''' This overwrites the stored user and organization with those of the machine it runs on.
     ''' </summary>
     Public Sub RefreshMachineData()
-        Dim _Key As RegistryKey = Registry.LocalMachine
         UserResponsible = Environment.UserName
-        Organization = CompanyName(_Key)
+        Organization = CompanyName(Registry.LocalMachine)
     End Sub
     ''' <summary>
     ''' The feed is removed from every group, not just one.

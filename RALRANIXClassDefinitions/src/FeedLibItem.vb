@@ -2040,9 +2040,9 @@ Public Class FeedLibItem
     Private _SCT As Decimal
     Private _PCT As Decimal
     Private _FCT As Decimal
-    Private _Alkaloids As Decimal 'RALRANIX4.1 Producers Request
-    Private _Terpenoids As Decimal 'RALRANIX4.1 Producers Request
-    Private _ODC As Decimal 'RALRANIX4.2 LBM0047F Other DM Content
+    Private _Alkaloids As Decimal
+    Private _Terpenoids As Decimal
+    Private _ODC As Decimal
 
     ''' <summary>
     ''' The display text is the feed name only. For an item built with the parameterless
@@ -2061,16 +2061,16 @@ Public Class FeedLibItem
         ' not update Unit_Previous itself, so each further call while the two still differ
         ' rescales the values again. A Unit that is neither Unit_Metric nor Unit_English
         ' passes the check but matches no branch, so nothing changes.
-        Dim Global1 As New RALRANIXGlobal()
+        Dim objRALRANIXGlobal As New RALRANIXGlobal()
         'Do conversion if needed
-        If Global1.Farm.Unit <> Global1.Farm.Unit_Previous Then
+        If objRALRANIXGlobal.Farm.Unit <> objRALRANIXGlobal.Farm.Unit_Previous Then
             ' One factor serves both directions: the metric branch multiplies by it and the
             ' English branch divides by it, so the two branches undo each other. kgFactor is
             ' Decimal, so the NE and vitamin products stay in Decimal arithmetic, unlike the
             ' price.
             Dim kgFactor As Decimal
             kgFactor = Convert_KgToLb(1)
-            If Global1.Farm.Unit = Unit_Metric Then 'Metric
+            If objRALRANIXGlobal.Farm.Unit = Unit_Metric Then 'Metric
                 ' 1.1023 is a Double literal, so the product is computed in Double and
                 ' converted back to Decimal on assignment. That implicit narrowing needs
                 ' Option Strict Off. Example: a price of 2.00 becomes 2.2046, and the English
@@ -2099,7 +2099,7 @@ Public Class FeedLibItem
                 _VitA = _VitA * kgFactor
                 _VitD = _VitD * kgFactor
                 _VitE = _VitE * kgFactor
-            ElseIf Global1.Farm.Unit = Unit_English Then 'English
+            ElseIf objRALRANIXGlobal.Farm.Unit = Unit_English Then 'English
                 ' This branch is the inverse of the metric branch above. It uses the same
                 ' 1.1023 and kgFactor, divided instead of multiplied, and the price again
                 ' passes through Double.
@@ -2131,9 +2131,9 @@ Public Class FeedLibItem
     ''' the vitamins are not touched.
     ''' </summary>
     Public Sub ConvertEnergyUnits()
-        Dim Global1 As New RALRANIXGlobal()
-        If Global1.Farm.EnergyUnit <> Global1.Farm.EnergyUnit_Previous Then
-            If Global1.Farm.EnergyUnit = EnergyUnit_MJ Then 'MJ
+        Dim objRALRANIXGlobal As New RALRANIXGlobal()
+        If objRALRANIXGlobal.Farm.EnergyUnit <> objRALRANIXGlobal.Farm.EnergyUnit_Previous Then
+            If objRALRANIXGlobal.Farm.EnergyUnit = EnergyUnit_MJ Then 'MJ
                 NEm_Beef = Convert_McalToMJ(NEm_Beef)
                 NEg_Beef = Convert_McalToMJ(NEg_Beef)
                 NEl_Beef = Convert_McalToMJ(NEl_Beef)
@@ -2146,7 +2146,7 @@ Public Class FeedLibItem
                 NEm_Sheep = Convert_McalToMJ(NEm_Sheep)
                 NEg_Sheep = Convert_McalToMJ(NEg_Sheep)
                 NEl_Sheep = Convert_McalToMJ(NEl_Sheep)
-            ElseIf Global1.Farm.EnergyUnit = EnergyUnit_Mcal Then 'Mcal
+            ElseIf objRALRANIXGlobal.Farm.EnergyUnit = EnergyUnit_Mcal Then 'Mcal
                 ' This branch converts the same twelve properties as the MJ branch, so no NE
                 ' value is left in the other unit after switching back.
                 NEm_Beef = Convert_MJToMcal(NEm_Beef)

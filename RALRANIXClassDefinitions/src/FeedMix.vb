@@ -192,8 +192,7 @@ Public Class FeedMix
                         priceProp = True
                     End If
 
-                    Dim mixProperty As New FeedMixProperty(complexProperty.Name, priceProp)
-                    MixComposition.Add(mixProperty)
+                    MixComposition.Add(New FeedMixProperty(complexProperty.Name, priceProp))
                 End If
 
             End With
@@ -853,7 +852,7 @@ Public Class FeedMix
         '      p. 450–493.
         '--------------------------------------------------------------------------
 
-        Dim Bqk, M1, LeuCHO, kd_total As Decimal
+        Dim Bqk, M1, ingrRUP, Bqk_total As Decimal
         Dim kd_CHO_A1_total As Decimal = 0
         Dim kd_CHO_A2_total As Decimal = 0
         Dim kd_CHO_A3_total As Decimal = 0
@@ -880,7 +879,7 @@ Public Class FeedMix
 
         For Each ingredient As FeedIngredient In IngredientFeeds
 
-            Dim kp_CHO_A1, kp_CHO_A2, kp_CHO_A3, kp_CHO_A4, kp_CHO_B1, kp_CHO_B2, kp_CHO_B3, kd_Prot_A, kd_Prot_B1, kd_Prot_B2, kd_Prot_B3 As Decimal
+            Dim kd_CHO_A1, kd_CHO_A2, kd_CHO_A3, kd_CHO_A4, kd_CHO_B1, kd_CHO_B2, kd_CHO_B3, kd_Prot_A, kd_Prot_B1, kd_Prot_B2, kd_Prot_B3 As Decimal
 
             Dim ingrMixDM As Decimal = ingredient.DryMatterPercent
 
@@ -901,31 +900,31 @@ Public Class FeedMix
                 ' share * content * kd / (kd + M1). Example: share 60, CHO_A1_DM 20, kd 20, M1
                 ' 3.26 give 0.6 * 20 * 20 / 23.26 ≈ 10.32. Any exception, such as Decimal division
                 ' by zero when kd + M1 is 0, is swallowed and the assignment is skipped.
-                kp_CHO_A1 = ((ingrMixDM / 100 * ingredient.CHO_A1_DM) * ingredient.CHO_A1_kd / (ingredient.CHO_A1_kd + M1))
+                kd_CHO_A1 = ((ingrMixDM / 100 * ingredient.CHO_A1_DM) * ingredient.CHO_A1_kd / (ingredient.CHO_A1_kd + M1))
             Catch ex As Exception
             End Try
             Try
-                kp_CHO_A2 = ((ingrMixDM / 100 * ingredient.CHO_A2_DM) * ingredient.CHO_A2_kd / (ingredient.CHO_A2_kd + M1))
+                kd_CHO_A2 = ((ingrMixDM / 100 * ingredient.CHO_A2_DM) * ingredient.CHO_A2_kd / (ingredient.CHO_A2_kd + M1))
             Catch ex As Exception
             End Try
             Try
-                kp_CHO_A3 = ((ingrMixDM / 100 * ingredient.CHO_A3_DM) * ingredient.CHO_A3_kd / (ingredient.CHO_A3_kd + M1))
+                kd_CHO_A3 = ((ingrMixDM / 100 * ingredient.CHO_A3_DM) * ingredient.CHO_A3_kd / (ingredient.CHO_A3_kd + M1))
             Catch ex As Exception
             End Try
             Try
-                kp_CHO_A4 = ((ingrMixDM / 100 * ingredient.CHO_A4_DM) * ingredient.CHO_A4_kd / (ingredient.CHO_A4_kd + M1))
+                kd_CHO_A4 = ((ingrMixDM / 100 * ingredient.CHO_A4_DM) * ingredient.CHO_A4_kd / (ingredient.CHO_A4_kd + M1))
             Catch ex As Exception
             End Try
             Try
-                kp_CHO_B1 = ((ingrMixDM / 100 * ingredient.CHO_B1_DM) * ingredient.CHO_B1_kd / (ingredient.CHO_B1_kd + M1))
+                kd_CHO_B1 = ((ingrMixDM / 100 * ingredient.CHO_B1_DM) * ingredient.CHO_B1_kd / (ingredient.CHO_B1_kd + M1))
             Catch ex As Exception
             End Try
             Try
-                kp_CHO_B2 = ((ingrMixDM / 100 * ingredient.CHO_B2_DM) * ingredient.CHO_B2_kd / (ingredient.CHO_B2_kd + M1))
+                kd_CHO_B2 = ((ingrMixDM / 100 * ingredient.CHO_B2_DM) * ingredient.CHO_B2_kd / (ingredient.CHO_B2_kd + M1))
             Catch ex As Exception
             End Try
             Try
-                kp_CHO_B3 = ((ingrMixDM / 100 * ingredient.CHO_B3_DM) * ingredient.CHO_B3_kd / (ingredient.CHO_B3_kd + M1))
+                kd_CHO_B3 = ((ingrMixDM / 100 * ingredient.CHO_B3_DM) * ingredient.CHO_B3_kd / (ingredient.CHO_B3_kd + M1))
             Catch ex As Exception
             End Try
             Try
@@ -947,14 +946,14 @@ Public Class FeedMix
 
             ' DM-share-weighted sum of Bqk across ingredients. Example: 60% at 0.980 plus 40% at
             ' 0.820 gives 0.588 + 0.328 = 0.916.
-            kd_total += ((ingrMixDM / 100) * Bqk)
-            kd_CHO_A1_total += kp_CHO_A1
-            kd_CHO_A2_total += kp_CHO_A2
-            kd_CHO_A3_total += kp_CHO_A3
-            kd_CHO_A4_total += kp_CHO_A4
-            kd_CHO_B1_total += kp_CHO_B1
-            kd_CHO_B2_total += kp_CHO_B2
-            kd_CHO_B3_total += kp_CHO_B3
+            Bqk_total += ((ingrMixDM / 100) * Bqk)
+            kd_CHO_A1_total += kd_CHO_A1
+            kd_CHO_A2_total += kd_CHO_A2
+            kd_CHO_A3_total += kd_CHO_A3
+            kd_CHO_A4_total += kd_CHO_A4
+            kd_CHO_B1_total += kd_CHO_B1
+            kd_CHO_B2_total += kd_CHO_B2
+            kd_CHO_B3_total += kd_CHO_B3
             kd_Prot_A_total += kd_Prot_A
             kd_Prot_B1_total += kd_Prot_B1
             kd_Prot_B2_total += kd_Prot_B2
@@ -963,46 +962,46 @@ Public Class FeedMix
             ' Undegraded protein from this ingredient, in mix-DM terms: its CP share minus the
             ' degraded A, B1, B2 and B3 amounts. Fraction C is not subtracted, so all of it counts
             ' as undegraded. Example: 0.6 * 18 = 10.8 minus 7.5 degraded gives 3.3.
-            LeuCHO = (ingrMixDM / 100 * ingredient.CP) - (kd_Prot_A + kd_Prot_B1 + kd_Prot_B2 + kd_Prot_B3)
+            ingrRUP = (ingrMixDM / 100 * ingredient.CP) - (kd_Prot_A + kd_Prot_B1 + kd_Prot_B2 + kd_Prot_B3)
 
             ' Each amino acid value is read as a percentage of the ingredient's protein and
             ' applied to its undegraded amount. The totals are later divided by _RUPtotal to give
             ' % RUP.
-            _TotalMet += (LeuCHO * ingredient.Met) / 100
-            _TotalLys += (LeuCHO * ingredient.Lys) / 100
-            _TotalArg += (LeuCHO * ingredient.Arg) / 100
-            _TotalThr += (LeuCHO * ingredient.Thr) / 100
-            _TotalLeu += (LeuCHO * ingredient.Leu) / 100
-            _TotalIle += (LeuCHO * ingredient.Ile) / 100
-            _TotalVal += (LeuCHO * ingredient.Val) / 100
-            _TotalHis += (LeuCHO * ingredient.His) / 100
-            _TotalPhe += (LeuCHO * ingredient.Phe) / 100
-            _TotalTrp += (LeuCHO * ingredient.Trp) / 100
+            _TotalMet += (ingrRUP * ingredient.Met) / 100
+            _TotalLys += (ingrRUP * ingredient.Lys) / 100
+            _TotalArg += (ingrRUP * ingredient.Arg) / 100
+            _TotalThr += (ingrRUP * ingredient.Thr) / 100
+            _TotalLeu += (ingrRUP * ingredient.Leu) / 100
+            _TotalIle += (ingrRUP * ingredient.Ile) / 100
+            _TotalVal += (ingrRUP * ingredient.Val) / 100
+            _TotalHis += (ingrRUP * ingredient.His) / 100
+            _TotalPhe += (ingrRUP * ingredient.Phe) / 100
+            _TotalTrp += (ingrRUP * ingredient.Trp) / 100
 
-            _RUPtotal += LeuCHO
+            _RUPtotal += ingrRUP
 
         Next
 
         ' Adjusted kq (for feed mix)
-        AdjMixkp = Kp * kd_total
+        AdjMixkp = Kp * Bqk_total
         ' AF keeps the same weighted Bqk sum, and AdjMixkp is Kp scaled by it. Example: 3.33 *
         ' 0.916 ≈ 3.05.
-        AF = kd_total
+        AF = Bqk_total
 
 
         '--------------------------------------------------------------------------
         '   Calculate Fractional Degradation Rates
         '-------------------------------------------------------------------------- 
 
-        For Each kp_FeedMixProperty In MixComposition.FindAll(AddressOf FilterProperties_Kd)
+        For Each kd_FeedMixProperty In MixComposition.FindAll(AddressOf FilterProperties_Kd)
 
             Try
 
                 ' Reset first so that any swallowed failure below leaves 0 rather than a value
                 ' from an earlier calculation.
-                kp_FeedMixProperty.Value = 0
+                kd_FeedMixProperty.Value = 0
 
-                Select Case kp_FeedMixProperty.Name
+                Select Case kd_FeedMixProperty.Name
 
                     Case CommonHelper.FeedLibrary_CHO_A1_kd
                         Try
@@ -1011,80 +1010,80 @@ Public Class FeedMix
                             ' Example: r = 10.32 / 12 = 0.86 and AdjMixkp 3.05 give 3.05 * 0.86 /
                             ' 0.14 ≈ 18.7. A zero _CHO_A1_DM or r = 1 throws on Decimal division,
                             ' and the value stays 0.
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A1_total / _CHO_A1_DM)) / (1 - (kd_CHO_A1_total / _CHO_A1_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A1_total / _CHO_A1_DM)) / (1 - (kd_CHO_A1_total / _CHO_A1_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_CHO_A2_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A2_total / _CHO_A2_DM)) / (1 - (kd_CHO_A2_total / _CHO_A2_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A2_total / _CHO_A2_DM)) / (1 - (kd_CHO_A2_total / _CHO_A2_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_CHO_A3_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A3_total / _CHO_A3_DM)) / (1 - (kd_CHO_A3_total / _CHO_A3_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A3_total / _CHO_A3_DM)) / (1 - (kd_CHO_A3_total / _CHO_A3_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_CHO_A4_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A4_total / _CHO_A4_DM)) / (1 - (kd_CHO_A4_total / _CHO_A4_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_A4_total / _CHO_A4_DM)) / (1 - (kd_CHO_A4_total / _CHO_A4_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_CHO_C_kd
                         ' CHO C and Prot C always get a mix kd of 0.
-                        kp_FeedMixProperty.Value = 0
+                        kd_FeedMixProperty.Value = 0
 
                     Case CommonHelper.FeedLibrary_CHO_B1_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_B1_total / _CHO_B1_DM)) / (1 - (kd_CHO_B1_total / _CHO_B1_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_B1_total / _CHO_B1_DM)) / (1 - (kd_CHO_B1_total / _CHO_B1_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_CHO_B2_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_B2_total / _CHO_B2_DM)) / (1 - (kd_CHO_B2_total / _CHO_B2_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_B2_total / _CHO_B2_DM)) / (1 - (kd_CHO_B2_total / _CHO_B2_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_CHO_B3_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_B3_total / _CHO_B3_DM)) / (1 - (kd_CHO_B3_total / _CHO_B3_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_CHO_B3_total / _CHO_B3_DM)) / (1 - (kd_CHO_B3_total / _CHO_B3_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_Prot_A_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_A_total / _Prot_A_DM)) / (1 - (kd_Prot_A_total / _Prot_A_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_A_total / _Prot_A_DM)) / (1 - (kd_Prot_A_total / _Prot_A_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_Prot_B1_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_B1_total / _Prot_B1_DM)) / (1 - (kd_Prot_B1_total / _Prot_B1_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_B1_total / _Prot_B1_DM)) / (1 - (kd_Prot_B1_total / _Prot_B1_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_Prot_B2_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_B2_total / _Prot_B2_DM)) / (1 - (kd_Prot_B2_total / _Prot_B2_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_B2_total / _Prot_B2_DM)) / (1 - (kd_Prot_B2_total / _Prot_B2_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_Prot_B3_kd
                         Try
-                            kp_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_B3_total / _Prot_B3_DM)) / (1 - (kd_Prot_B3_total / _Prot_B3_DM)))
+                            kd_FeedMixProperty.Value = ((AdjMixkp * (kd_Prot_B3_total / _Prot_B3_DM)) / (1 - (kd_Prot_B3_total / _Prot_B3_DM)))
                         Catch ex As Exception
                         End Try
 
                     Case CommonHelper.FeedLibrary_Prot_C_kd
-                        kp_FeedMixProperty.Value = 0
+                        kd_FeedMixProperty.Value = 0
 
                 End Select
 
-                kp_FeedMixProperty.Value = FormatNumber(kp_FeedMixProperty.Value, 3, , , TriState.False)
+                kd_FeedMixProperty.Value = FormatNumber(kd_FeedMixProperty.Value, 3, , , TriState.False)
 
             Catch ex As Exception
 

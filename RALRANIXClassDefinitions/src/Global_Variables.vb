@@ -198,7 +198,7 @@ Public Class RALRANIXGlobal
         Try
             For Each feed As FeedLibItemCal In _lstFeedLibItem
                 If feedID = feed.FeedID Then
-                    Return CDec(Decimal.Round(feed.DM, 3))
+                    Return Decimal.Round(feed.DM, 3)
                 End If
             Next
             Return 0
@@ -211,7 +211,7 @@ Public Class RALRANIXGlobal
         Try
             For Each feed As FeedLibItemCal In _lstFeedLibItem
                 If feedID = feed.FeedID Then
-                    Return CDec(Decimal.Round(feed.FeedPrice, 3))
+                    Return Decimal.Round(feed.FeedPrice, 3)
                 End If
             Next
             Return 0
@@ -223,7 +223,7 @@ Public Class RALRANIXGlobal
         Try
             For Each feed As FeedLibItemCal In _lstFeedLibItem
                 If feedID = feed.FeedID Then
-                    Return CDec(Decimal.Round(feed.Forage, 3))
+                    Return Decimal.Round(feed.Forage, 3)
                 End If
             Next
             Return 0
@@ -238,10 +238,9 @@ Public Class RALRANIXGlobal
     ''' </summary>
     Public Shared Function RemoveFeedItem(ByVal feedID As String) As Boolean
         Try
-            Dim objRALRANIXSettings As New RALRANIXGlobal
-            Dim feedLibItem As FeedLibItemCal = GetFeedLibraryItemByID(CInt(feedID))
-            _lstFeedLibItem.Remove(feedLibItem)
-            For Each objGroupInfo As GroupInfo In objRALRANIXSettings.Farm.Groups
+            Dim objRALRANIXGlobal As New RALRANIXGlobal
+            _lstFeedLibItem.Remove(GetFeedLibraryItemByID(CInt(feedID)))
+            For Each objGroupInfo As GroupInfo In objRALRANIXGlobal.Farm.Groups
                 For Each objAnimalInfo As AnimalInfo In objGroupInfo.Animals
                     For Each objStageInfo As StageInfo In objAnimalInfo.Stages
                         Dim lstRationInfo As New List(Of RationInfo)
@@ -367,8 +366,8 @@ Public Class RALRANIXGlobal
     Public Shared Function RemoveFeedMix(ByRef objFeedMix As FeedMix) As Boolean
         If objFeedMix IsNot Nothing Then
             _lstFeedMixes.Remove(objFeedMix)
-            Dim objRALRANIXSettings As New RALRANIXGlobal
-            For Each objGroupInfo As GroupInfo In objRALRANIXSettings.Farm.Groups
+            Dim objRALRANIXGlobal As New RALRANIXGlobal
+            For Each objGroupInfo As GroupInfo In objRALRANIXGlobal.Farm.Groups
                 For Each objAnimalInfo As AnimalInfo In objGroupInfo.Animals
                     For Each objStageInfo As StageInfo In objAnimalInfo.Stages
                         Dim lstRationInfo As New List(Of RationInfo)

@@ -36,8 +36,7 @@ Public Class RALRANIX_DB_Global
 		' The ID is the current maximum plus one, so it is 1 on an empty list. After the
 		' highest ID is removed, that ID can be given out again.
 		Dim intDatabaseID As Integer = GetNextDatabaseID()
-		Dim objAppDB As New ApplicationDatabase(intDatabaseID, databaseLocation, libraryName, isOptional, tableName)
-		lstApplicationDatabases.Add(objAppDB)
+		lstApplicationDatabases.Add(New ApplicationDatabase(intDatabaseID, databaseLocation, libraryName, isOptional, tableName))
 	End Sub
 
 	Public Shared Function GetDatabase(ByVal databaseLocation As String, ByVal libraryName As String, ByVal tableName As String) As ApplicationDatabase

@@ -547,7 +547,7 @@ Public Class RNSforR
         Dim strProgramFilesx64 As String = GetProgramFilesX64Directory()
         ' This holds the current user's LocalApplicationData folder, which is searched as the
         ' third root.
-        Dim strProgramFilesx86_32BIT As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        Dim strLocalAppData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
 
         Dim localFiles As Collections.ObjectModel.ReadOnlyCollection(Of String)
         Dim localSubDirectories As Collections.ObjectModel.ReadOnlyCollection(Of String)
@@ -653,8 +653,8 @@ Public Class RNSforR
             End If
 
 
-            If Directory.Exists(strProgramFilesx86_32BIT & "\Programs\R\") Then
-                localSubDirectories = My.Computer.FileSystem.GetDirectories(strProgramFilesx86_32BIT & "\Programs\R\")
+            If Directory.Exists(strLocalAppData & "\Programs\R\") Then
+                localSubDirectories = My.Computer.FileSystem.GetDirectories(strLocalAppData & "\Programs\R\")
                 For i = 0 To localSubDirectories.Count - 1
                     strAppPath_32 = localSubDirectories(i) & "\bin\i386\"
                     If Directory.Exists(strAppPath_32) Then

@@ -615,14 +615,14 @@ Public Class StageInfo
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub ConvertUnits()
-        Dim rs As New RALRANIXGlobal
+        Dim objRALRANIXGlobal As New RALRANIXGlobal
         ' Conversion runs only when the farm unit differs from Unit_Previous. This method never
         ' updates Unit_Previous, so a second call before it is brought in line converts every
         ' value again.
-        If rs.Farm.Unit <> rs.Farm.Unit_Previous Then
+        If objRALRANIXGlobal.Farm.Unit <> objRALRANIXGlobal.Farm.Unit_Previous Then
             ' The direction comes from the new unit only. If Unit is neither Unit_English nor
             ' Unit_Metric, nothing is converted even though the guard was passed.
-            If rs.Farm.Unit = Unit_English Then
+            If objRALRANIXGlobal.Farm.Unit = Unit_English Then
                 ' Unit changed from Metric to English.
                 ' USE Convert_KgToLb instead of Convert_LbToKg for the attributes below
                 Me.BirthWeight = Convert_KgToLb(Me.BirthWeight)
@@ -636,7 +636,7 @@ Public Class StageInfo
                 ' the body weights.
                 Me.ObsADG = Convert_KgToLb(Me.ObsADG)
 
-            ElseIf rs.Farm.Unit = Unit_Metric Then
+            ElseIf objRALRANIXGlobal.Farm.Unit = Unit_Metric Then
                 ' Unit changed from English to Metric
                 Me.BirthWeight = Convert_LbToKg(Me.BirthWeight)
                 Me.MilkProduction = Convert_LbToKg(Me.MilkProduction)
@@ -651,9 +651,9 @@ Public Class StageInfo
             ' Feed amounts follow the same unit test as the stage values, so the stage and its
             ' ration always switch direction together.
             For Each ration As RationInfo In RationItems
-                If rs.Farm.Unit = Unit_English Then
+                If objRALRANIXGlobal.Farm.Unit = Unit_English Then
                     ration.FeedAmount = Convert_KgToLb(ration.FeedAmount)
-                ElseIf rs.Farm.Unit = Unit_Metric Then
+                ElseIf objRALRANIXGlobal.Farm.Unit = Unit_Metric Then
                     ration.FeedAmount = Convert_LbToKg(ration.FeedAmount)
                 End If
             Next
@@ -671,8 +671,7 @@ Public Class StageInfo
         If GetRation(vFeedID) Is Nothing Then
             ' The display name is looked up in the feed library from the id at the moment of
             ' adding. The amount starts at 0 and must be set by the caller.
-            Dim aRation As New RationInfo(vFeedID, 0.0, RALRANIXGlobal.GetFeedLibraryFeedName(vFeedID), 0)
-            Me.RationItems.Add(aRation)
+            Me.RationItems.Add(New RationInfo(vFeedID, 0.0, RALRANIXGlobal.GetFeedLibraryFeedName(vFeedID), 0))
         End If
     End Function
     ''' <summary>
@@ -685,8 +684,7 @@ Public Class StageInfo
         ' An existing mix of the same name is left as it is, so a mix name appears at most once in
         ' the list.
         If GetRation(mixName) Is Nothing Then
-            Dim aRation As New RationInfo(mixName, 0.0, 0)
-            Me.RationItems.Add(aRation)
+            Me.RationItems.Add(New RationInfo(mixName, 0.0, 0))
         End If
     End Function
     ''' <summary>
