@@ -15,7 +15,6 @@ Public Class RetrieveFeedLibraryPresenter
     ''' </summary>
     Public Function GetFeedLibrary(ByVal feedType As String, ByVal connString As String, ByVal tblFeedLibName As String) As DataSet
         Dim ds As New DataSet
-        Dim strQuery As String
         Dim conn As OleDb.OleDbConnection = Nothing
         Dim da As OleDb.OleDbDataAdapter
         Dim dbFullPath As String = ""
@@ -44,8 +43,7 @@ Public Class RetrieveFeedLibraryPresenter
 
                 ' tblFeedLibName goes into the SQL text verbatim, so it must be the exact name of
                 ' a table in the opened database.
-                strQuery = "SELECT * FROM " & tblFeedLibName
-                da = New OleDb.OleDbDataAdapter(strQuery, conn)
+                da = New OleDb.OleDbDataAdapter("SELECT * FROM " & tblFeedLibName, conn)
                 Dim cb As OleDb.OleDbCommandBuilder = New OleDb.OleDbCommandBuilder(da)
                 ' The connection is opened here, before Fill, so a password failure is raised at
                 ' this point and caught below.
@@ -98,7 +96,7 @@ Public Class RetrieveFeedLibraryPresenter
     ''' ByRef.
     ''' </summary>
     Public Function ExportFeedItem(ByRef feedItem As FeedBank, ByVal databaseFullPath As String, ByVal tableName As String) As Integer
-        Dim connString As String, sql As String
+        Dim sql As String
         Dim objConn As OleDb.OleDbConnection = Nothing
 
         Dim numFeedID As Integer = 0
@@ -107,8 +105,7 @@ Public Class RetrieveFeedLibraryPresenter
             ' The connection string is CommonHelper.Conn_Provider followed directly by the path,
             ' so Conn_Provider must end where the data source value begins. No password prompt is
             ' offered here, unlike GetFeedLibrary.
-            connString = CommonHelper.Conn_Provider & databaseFullPath
-            objConn = New OleDb.OleDbConnection(connString)
+            objConn = New OleDb.OleDbConnection(CommonHelper.Conn_Provider & databaseFullPath)
 
             'First retrieve next available ID
             sql = "SELECT MAX(ID) FROM " & tableName

@@ -231,7 +231,7 @@ Public Class frmFilePreview
                                 Me.Cursor = Cursors.WaitCursor
                                 ' A distinct name keeps an existing .RNSr file beside the source
                                 ' from being overwritten.
-                                strRNSrFileName = getDistinctFilename(strNewRNSrFile.ToString)
+                                strRNSrFileName = getDistinctFilename(strNewRNSrFile)
                                 ' The document must be built before it is saved. The save then
                                 ' points strFileName at the new .RNSr file.
                                 Call ProcessRNSrDoc()
@@ -320,8 +320,7 @@ Public Class frmFilePreview
                                 End If
                                 .FontSize = 8
                             End With
-                            Dim strNewRNSrFile As String = System.IO.Path.GetDirectoryName(strFileName) & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr"
-                            strRNSrFileName = getDistinctFilename(strNewRNSrFile.ToString)
+                            strRNSrFileName = getDistinctFilename(System.IO.Path.GetDirectoryName(strFileName) & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr")
                             Call ProcessRNSrDoc()
                             Call SaveFileasRNSr()
                         End If
@@ -700,8 +699,8 @@ Public Class frmFilePreview
                             myImage.Style.ImageAlign.StretchVert = True
                             ' InvariantCulture keeps "." as the decimal separator whatever the
                             ' user's locale, so the "in" unit string parses the same everywhere.
-                            myImage.Width = myWidth.ToString(System.Globalization.CultureInfo.InvariantCulture) & "in".ToString(System.Globalization.CultureInfo.InvariantCulture)
-                            myImage.Height = myHeight.ToString(System.Globalization.CultureInfo.InvariantCulture) & "in".ToString(System.Globalization.CultureInfo.InvariantCulture)
+                            myImage.Width = myWidth.ToString(System.Globalization.CultureInfo.InvariantCulture) & "in"
+                            myImage.Height = myHeight.ToString(System.Globalization.CultureInfo.InvariantCulture) & "in"
                             ' Landscape charts are rotated 90 degrees to fit the portrait print
                             ' area. RotateFlip changes only the in-memory bitmap, not the file.
                             If myImage.Image.Width > myImage.Image.Height Then

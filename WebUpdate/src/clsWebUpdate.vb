@@ -204,9 +204,8 @@ Public Class clsWebUpdate
                         strElements = Split(strEntries(entriesindex), ",")
                         If strElements(0).ToLower.Trim = _appname.ToLower.Trim Then
                             ' Get app name and version number
-                            Dim op As String = strElements(1)
                             Dim verstring() As String
-                            verstring = Split(op, ".")
+                            verstring = Split(strElements(1), ".")
                             If UBound(verstring) + 1 >= 1 Then If verstring(0) <> "" Then webappmajor = Convert.ToInt32(verstring(0))
                             If UBound(verstring) + 1 >= 2 Then If verstring(1) <> "" Then webappminor = Convert.ToInt32(verstring(1))
                             If UBound(verstring) + 1 >= 3 Then If verstring(2) <> "" Then webappbuild = Convert.ToInt32(verstring(2))
@@ -296,7 +295,7 @@ Public Class clsWebUpdate
             tempfilename = My.Computer.FileSystem.GetTempFileName
 
             ' Get filename of setup executable to download to
-            tempfilename = Path.GetDirectoryName(tempfilename) & Path.DirectorySeparatorChar & Path.GetFileNameWithoutExtension(_setupfilename) & "_" & Convert.ToInt32(webappmajor).ToString & "-" & Convert.ToInt32(webappminor).ToString & "-" & Convert.ToInt32(webappbuild).ToString & "-" & Convert.ToInt32(webapprevision).ToString & Path.GetExtension(_setupfilename)
+            tempfilename = Path.GetDirectoryName(tempfilename) & Path.DirectorySeparatorChar & Path.GetFileNameWithoutExtension(_setupfilename) & "_" & webappmajor.ToString & "-" & webappminor.ToString & "-" & webappbuild.ToString & "-" & webapprevision.ToString & Path.GetExtension(_setupfilename)
 
             objFileStream = New FileStream(tempfilename, FileMode.Create, FileAccess.Write)
 

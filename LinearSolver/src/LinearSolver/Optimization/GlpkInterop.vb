@@ -448,8 +448,7 @@ Public Class GlpkInterop
  ''' ArgumentNullException.
  ''' </summary>
  Public Shared Function str2bytes(ByVal name As String) As Byte()
- Dim b() As Byte = System.Text.Encoding.GetEncoding(1252).GetBytes(name)
- Return b
+ Return System.Text.Encoding.GetEncoding(1252).GetBytes(name)
  End Function
 
 
