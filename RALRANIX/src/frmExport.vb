@@ -78,14 +78,14 @@ Public Class frmExport
             For Each i As Integer In C1TrueDBGrid1.SelectedRows
                 ' Rows with a null DatabaseId, or one that converts to False, are skipped.
                 If Not C1TrueDBGrid1.Columns("DatabaseId").CellValue(i) Is DBNull.Value AndAlso CBool(C1TrueDBGrid1.Columns("DatabaseId").CellValue(i)) = True Then
-                    Dim stxr As String = CStr(C1TrueDBGrid1.Columns("LibraryName").CellValue(i))
+                    Dim libraryName As String = CStr(C1TrueDBGrid1.Columns("LibraryName").CellValue(i))
                     Dim fpath As String = CStr(C1TrueDBGrid1.Columns("Location").CellValue(i))
                     Dim tableName As String = CStr(C1TrueDBGrid1.Columns("TableName").CellValue(i))
 
                     ' A result above zero counts as success; zero or less shows the failure
                     ' message.
                     If retrieveFeedLib.ExportFeedItem(_feedRow, fpath, tableName) > 0 Then
-                        MessageBox.Show(Trim(If(ClassDefinitions.CommonHelper.languageResourceManager.GetString("INFO_FEEDITEM_EXPORT_SUCESS"), "The selected Feed Item was successfully exported to the Feed Library")) & " " & stxr & ".", ClassDefinitions.CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        MessageBox.Show(Trim(If(ClassDefinitions.CommonHelper.languageResourceManager.GetString("INFO_FEEDITEM_EXPORT_SUCESS"), "The selected Feed Item was successfully exported to the Feed Library")) & " " & libraryName & ".", ClassDefinitions.CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
                         MessageBox.Show(If(ClassDefinitions.CommonHelper.languageResourceManager.GetString("ERR_FEED_EXPORT"), "Feed Export Failed."), ClassDefinitions.CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If

@@ -30,14 +30,14 @@ Partial Public Class frmFarm
 
         Dim ralranixGlobal As New RALRANIXGlobal
 
-        Dim FarmName As String = String.Empty
         Dim GroupName As String = String.Empty
-        Dim StageName As String = String.Empty
         Dim AnimalName As String = String.Empty
-        Dim GroupKey As String = String.Empty
-        Dim FarmKey As String = String.Empty
-        Dim StageKey As String = String.Empty
+        Dim StageName As String = String.Empty
+        Dim AnimalPath As String = String.Empty
         Dim AnimalKey As String = String.Empty
+        Dim GroupKey As String = String.Empty
+        Dim StagePath As String = String.Empty
+        Dim StageKey As String = String.Empty
         Dim blnFound As Boolean = False
 
         ' When nothing is selected, the key scan is skipped, but the tree search below still runs
@@ -50,42 +50,41 @@ Partial Public Class frmFarm
 
                 With ralranixGlobal
                     ' The scan has no early exit, so if two entries build the same name, the last
-                    ' one wins. With no match, the keys keep their initial empty values. FarmTmp
-                    ' holds a GroupInfo from .Farm.Groups and GroupTmp holds an AnimalInfo.
-                    For intFarm As Integer = 0 To .Farm.Groups.Count - 1
-                        Dim FarmTmp As GroupInfo = .Farm.Groups(intFarm)
-                        FarmName = FarmTmp.Name
+                    ' one wins. With no match, the keys keep their initial empty values.
+                    For intGroup As Integer = 0 To .Farm.Groups.Count - 1
+                        Dim objGroup As GroupInfo = .Farm.Groups(intGroup)
+                        GroupName = objGroup.Name
 
                         If Me.RadioButton1.Checked = True Then
-                            If FarmName = C1ComboBox2.SelectedItem.ToString Then
-                                FarmKey = FarmName
+                            If GroupName = C1ComboBox2.SelectedItem.ToString Then
+                                GroupKey = GroupName
                             End If
                         End If
 
-                        For intGroup As Integer = 0 To FarmTmp.Animals.Count - 1
-                            Dim GroupTmp As AnimalInfo = FarmTmp.Animals(intGroup)
-                            GroupName = GroupTmp.Name
-                            AnimalName = FarmName & "/" & GroupName
+                        For intAnimal As Integer = 0 To objGroup.Animals.Count - 1
+                            Dim objAnimal As AnimalInfo = objGroup.Animals(intAnimal)
+                            AnimalName = objAnimal.Name
+                            AnimalPath = GroupName & "/" & AnimalName
 
                             If Me.RadioButton2.Checked = True Then
 
-                                If AnimalName = C1ComboBox2.SelectedItem.ToString Then
-                                    FarmKey = FarmName
+                                If AnimalPath = C1ComboBox2.SelectedItem.ToString Then
                                     GroupKey = GroupName
+                                    AnimalKey = AnimalName
                                 End If
                             End If
-                            For intStage As Integer = 0 To GroupTmp.Stages.Count - 1
-                                StageName = GroupTmp.Stages(intStage).Name
+                            For intStage As Integer = 0 To objAnimal.Stages.Count - 1
+                                StageName = objAnimal.Stages(intStage).Name
                                 ' Keys are the level names joined by "/", e.g.
                                 ' "North/Heifers/Early". The dropdown text must use exactly this
                                 ' form to match at the depth chosen by RadioButton1, 2 or 3.
-                                StageKey = FarmName & "/" & GroupName & "/" & StageName
+                                StagePath = GroupName & "/" & AnimalName & "/" & StageName
                                 If Me.RadioButton3.Checked = True Then
-                                    If StageKey = C1ComboBox2.SelectedItem.ToString Then
+                                    If StagePath = C1ComboBox2.SelectedItem.ToString Then
 
-                                        FarmKey = FarmName
                                         GroupKey = GroupName
-                                        AnimalKey = StageName
+                                        AnimalKey = AnimalName
+                                        StageKey = StageName
                                         blnFound = True
                                     End If
                                 End If
@@ -110,34 +109,34 @@ Partial Public Class frmFarm
             Do Until blnFound = True
                 ' Only the children of the second root node are searched. A tree with fewer than
                 ' two roots makes Nodes(1) throw, and the Catch below absorbs that.
-                For Each MyTN As TreeNode In frmMap.TreeView1.Nodes(1).Nodes
+                For Each groupNode As TreeNode In frmMap.TreeView1.Nodes(1).Nodes
 
 
-                    ' Find farm if it's defined
-                    If MyTN.Text.ToString = FarmKey Then
+                    ' Find group if it's defined
+                    If groupNode.Text.ToString = GroupKey Then
                         ' Each level is highlighted only when its own radio button is checked, so
                         ' the selected node ends up at the depth the radio buttons choose.
                         If RadioButton1.Checked = True Then
                             ' Just highlight on map
-                            frmMap.TreeView1.SelectedNode = MyTN
+                            frmMap.TreeView1.SelectedNode = groupNode
 
                         End If
 
-                        ' Find group if it's defined
-                        For Each MyAN As TreeNode In MyTN.Nodes
-                            If MyAN.Text.ToString = GroupKey Then
+                        ' Find animal if it's defined
+                        For Each animalNode As TreeNode In groupNode.Nodes
+                            If animalNode.Text.ToString = AnimalKey Then
 
                                 If Me.RadioButton2.Checked = True Then
                                     ' Just highlight on map
-                                    frmMap.TreeView1.SelectedNode = MyAN
+                                    frmMap.TreeView1.SelectedNode = animalNode
                                 End If
 
-                                ' Find animal if it's defined
-                                For Each MyGN As TreeNode In MyAN.Nodes
-                                    If MyGN.Text.ToString = AnimalKey Then
+                                ' Find stage if it's defined
+                                For Each stageNode As TreeNode In animalNode.Nodes
+                                    If stageNode.Text.ToString = StageKey Then
                                         If Me.RadioButton3.Checked = True Then
                                             ' Just highlight on map
-                                            frmMap.TreeView1.SelectedNode = MyGN
+                                            frmMap.TreeView1.SelectedNode = stageNode
                                             blnFound = True
                                         End If
 

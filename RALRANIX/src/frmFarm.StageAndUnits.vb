@@ -40,20 +40,20 @@ Partial Public Class frmFarm
 
             localbindingSource = New BindingSource(stageObj, "")
 
-            Dim txtName As C1.Win.C1Input.C1ComboBox
-            txtName = Me.C1ComboBox14
-            txtName.Items.Clear()
-            txtName.Items.AddRange(ralranixDataCollection.DisplayData.GetProductionTypes(animalObj.Sex))
+            Dim cmbProdType As C1.Win.C1Input.C1ComboBox
+            cmbProdType = Me.C1ComboBox14
+            cmbProdType.Items.Clear()
+            cmbProdType.Items.AddRange(ralranixDataCollection.DisplayData.GetProductionTypes(animalObj.Sex))
             ' With only one production type for this sex it is preselected. The items are filled
             ' before the binding is added so SelectedItem can match ProductionType.
-            If txtName.Items.Count = 1 Then
-                txtName.Text = txtName.Items(0)
+            If cmbProdType.Items.Count = 1 Then
+                cmbProdType.Text = cmbProdType.Items(0)
             End If
             ' WinForms throws if a second binding is added to the same control property, so every
             ' binding is cleared before it is re-added for the new object.
-            txtName.DataBindings.Clear()
-            txtName.DataBindings.Add("SelectedItem", localbindingSource, "ProductionType")
-            txtName = Nothing
+            cmbProdType.DataBindings.Clear()
+            cmbProdType.DataBindings.Add("SelectedItem", localbindingSource, "ProductionType")
+            cmbProdType = Nothing
 
             Me.txtStageAge.DataBindings.Clear()
             Me.txtStageAge.DataBindings.Add("Text", localbindingSource, "Age")
@@ -347,9 +347,7 @@ Partial Public Class frmFarm
         ' Combo items are added in langArray order after Clear, so index i in the combo is the
         ' same entry as langArray(i).
         For i As Integer = 0 To langArray.Count - 1
-            Dim lang As String = langArray.Item(i).Display
-
-            Me.C1ComboBox3.Items.Add(lang)
+            Me.C1ComboBox3.Items.Add(langArray.Item(i).Display)
             If langArray.Item(i).Display = settings.UserSettings.Language Then
                 Me.C1ComboBox3.Text = C1ComboBox3.Items.Item(i)
             End If

@@ -48,7 +48,7 @@ Partial Public Class frmFarm
 
             ' The branch tests below are plain string comparisons against DisplayData values, so a
             ' combo item has to equal its DisplayData string exactly to pick a layout.
-            Dim StageNameValue As String = C1ComboBox14.SelectedItem 'get from combobox instead of the object
+            Dim strProdType As String = C1ComboBox14.SelectedItem 'get from combobox instead of the object
             ' For cattle, GroupBox19 on the left holds pregnancy and calving, and GroupBox20 on
             ' the right holds lactation. GroupBox18 and GroupBox23 hold growth.
             If objCurrentAnimalInfo.Species = RalranixDisplay.DisplayData.SpeciesCattle Then
@@ -56,7 +56,7 @@ Partial Public Class frmFarm
                 ' Meat and dual-purpose cows in lactation get all four pregnancy rows. On the
                 ' right they get only lactation number and days in milk, and milk yield, fat and
                 ' protein stay hidden.
-                If StageNameValue = RalranixDisplay.DisplayData.Lactating And (objCurrentAnimalInfo.BreedType = RalranixDisplay.DisplayData.BreedMeat Or objCurrentAnimalInfo.BreedType = RalranixDisplay.DisplayData.BreedDualPurpose) Then
+                If strProdType = RalranixDisplay.DisplayData.Lactating And (objCurrentAnimalInfo.BreedType = RalranixDisplay.DisplayData.BreedMeat Or objCurrentAnimalInfo.BreedType = RalranixDisplay.DisplayData.BreedDualPurpose) Then
                     Dim t As String
                     ' When the lookup returns Nothing, the English text keeps the label from
                     ' showing blank.
@@ -208,7 +208,7 @@ Partial Public Class frmFarm
                         .Location = New Point(40 * ratioV, 225 * ratioH)
                     End With
 
-                ElseIf StageNameValue = RalranixDisplay.DisplayData.Lactating And objCurrentAnimalInfo.BreedType = RalranixDisplay.DisplayData.BreedMilk Then
+                ElseIf strProdType = RalranixDisplay.DisplayData.Lactating And objCurrentAnimalInfo.BreedType = RalranixDisplay.DisplayData.BreedMilk Then
                     Dim t As String
                     t = languageResourceManager.GetString("LBL_BIRTH_WT_CALF")
                     If IsNothing(t) Then
@@ -347,7 +347,7 @@ Partial Public Class frmFarm
                     End With
 
 
-                ElseIf StageNameValue = RalranixDisplay.DisplayData.GrowFinish And (objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexMale OrElse objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexCastrateMale) Then
+                ElseIf strProdType = RalranixDisplay.DisplayData.GrowFinish And (objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexMale OrElse objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexCastrateMale) Then
                     With GroupBox18
                         .Visible = True
                         .Width = 458 * ratioH
@@ -403,7 +403,7 @@ Partial Public Class frmFarm
                         .Location = New Point(275 * ratioV, 35 * ratioV)
                     End With
 
-                ElseIf (StageNameValue = RalranixDisplay.DisplayData.Dry) Then
+                ElseIf (strProdType = RalranixDisplay.DisplayData.Dry) Then
 
                     Dim t As String
                     t = languageResourceManager.GetString("LBL_BIRTH_WT_CALF")
@@ -538,7 +538,7 @@ Partial Public Class frmFarm
                         .Location = New Point(40 * ratioV, 225 * ratioH)
                     End With
 
-                ElseIf StageNameValue = RalranixDisplay.DisplayData.Replacement Then
+                ElseIf strProdType = RalranixDisplay.DisplayData.Replacement Then
                     If RadioButton15.Checked = True And txtBCSInitial.Text <> "" And txtBCSFinal.Text <> "" Then
                         txtBCSMean.Text = ((Convert.ToDouble(ToPoint(txtBCSInitial.Text), CultureInfo.InvariantCulture) + Convert.ToDouble(ToPoint(txtBCSFinal.Text), CultureInfo.InvariantCulture)) / 2).ToString()
                     End If
@@ -636,7 +636,7 @@ Partial Public Class frmFarm
                 ' Only females get a layout for lactating, dry and replacement. GroupBox19 shrinks
                 ' to 113 px and holds two rows, days pregnant and birth weight. Birth weight moves
                 ' up into the Y 73 slot that calving interval uses for cattle.
-                If StageNameValue = RalranixDisplay.DisplayData.Lactating And objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexFemale Then
+                If strProdType = RalranixDisplay.DisplayData.Lactating And objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexFemale Then
                     ' The outer species test ensures that one of the two label choices below
                     ' always applies.
                     Dim strBirthWeight As String = ""
@@ -796,7 +796,7 @@ Partial Public Class frmFarm
 
 
 
-                ElseIf StageNameValue = RalranixDisplay.DisplayData.Dry And objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexFemale Then
+                ElseIf strProdType = RalranixDisplay.DisplayData.Dry And objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexFemale Then
 
                     Dim strBirthWeight As String = ""
                     If objCurrentAnimalInfo.Species = RalranixDisplay.DisplayData.SpeciesSheep Then
@@ -870,7 +870,7 @@ Partial Public Class frmFarm
                         .Location = New Drawing.Point(276 * ratioV, 149 * ratioH)
                     End With
 
-                ElseIf StageNameValue = RalranixDisplay.DisplayData.Replacement And objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexFemale Then
+                ElseIf strProdType = RalranixDisplay.DisplayData.Replacement And objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexFemale Then
 
                     Dim strBirthWeight As String = ""
                     If objCurrentAnimalInfo.Species = RalranixDisplay.DisplayData.SpeciesSheep Then
@@ -961,7 +961,7 @@ Partial Public Class frmFarm
                         .Location = New Point(275 * ratioV, 35 * ratioV)
                     End With
 
-                ElseIf StageNameValue = RalranixDisplay.DisplayData.GrowFinish And (objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexMale OrElse objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexCastrateMale) Then
+                ElseIf strProdType = RalranixDisplay.DisplayData.GrowFinish And (objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexMale OrElse objCurrentAnimalInfo.Sex = RalranixDisplay.DisplayData.SexCastrateMale) Then
 
                     With GroupBox23
                         .Visible = True

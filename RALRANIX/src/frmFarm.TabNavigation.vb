@@ -159,9 +159,9 @@ Partial Public Class frmFarm
                                             ' animal node the previous stage must belong to that
                                             ' animal.
                                             If AnimalNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(2) And CheckNodeText(frmMap.CurrentNode.FullPath, 2, objPreviousStageNode.FullPath.Split(Chr(92))(2)) Then
-                                                Dim GenNode As TreeNode
-                                                For Each GenNode In AnimalNode.Nodes
-                                                    If GenNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(3) Then
+                                                Dim StageNode As TreeNode
+                                                For Each StageNode In AnimalNode.Nodes
+                                                    If StageNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(3) Then
                                                         Found = True
                                                         Exit For
                                                     End If
@@ -235,9 +235,9 @@ Partial Public Class frmFarm
                                     If GroupNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(1) And CheckNodeText(frmMap.CurrentNode.FullPath, 1, objPreviousStageNode.FullPath.Split(Chr(92))(1)) Then
                                         For Each AnimalNode In GroupNode.Nodes
                                             If AnimalNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(2) And CheckNodeText(frmMap.CurrentNode.FullPath, 2, objPreviousStageNode.FullPath.Split(Chr(92))(2)) Then
-                                                Dim GenNode As TreeNode
-                                                For Each GenNode In AnimalNode.Nodes
-                                                    If GenNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(3) Then
+                                                Dim StageNode As TreeNode
+                                                For Each StageNode In AnimalNode.Nodes
+                                                    If StageNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(3) Then
                                                         Found = True
                                                         Exit For
                                                     End If
@@ -294,9 +294,9 @@ Partial Public Class frmFarm
                                     If GroupNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(1) And CheckNodeText(frmMap.CurrentNode.FullPath, 1, objPreviousStageNode.FullPath.Split(Chr(92))(1)) Then
                                         For Each AnimalNode In GroupNode.Nodes
                                             If AnimalNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(2) And CheckNodeText(frmMap.CurrentNode.FullPath, 2, objPreviousStageNode.FullPath.Split(Chr(92))(2)) Then
-                                                Dim GenNode As TreeNode
-                                                For Each GenNode In AnimalNode.Nodes
-                                                    If GenNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(3) Then
+                                                Dim StageNode As TreeNode
+                                                For Each StageNode In AnimalNode.Nodes
+                                                    If StageNode.Text = objPreviousStageNode.FullPath.Split(Chr(92))(3) Then
                                                         Found = True
                                                         Exit For
                                                     End If

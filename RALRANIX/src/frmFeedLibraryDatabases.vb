@@ -55,7 +55,7 @@ Partial Public Class frmFeedLibraryDatabases
             Dim fname As String = LibraryPath.Substring(LibraryPath.LastIndexOf(Path.DirectorySeparatorChar) + 1)
             Dim fSrcFile As String = fname.Substring(0, fname.LastIndexOf("."))
             Dim sConn As String
-            Dim ds As OleDbConnection
+            Dim conn As OleDbConnection
             Dim cmd As New OleDbCommand
             Dim rs As OleDb.OleDbDataReader
             Dim udtTable As DataTable = Nothing
@@ -80,10 +80,10 @@ Partial Public Class frmFeedLibraryDatabases
                         Else
                             sConn = CommonHelper.Conn_Provider & LibraryPath & ";Jet OLEDB:Database Password=" & dbPassword
                         End If
-                        ds = New OleDbConnection(sConn)
+                        conn = New OleDbConnection(sConn)
 
-                        ds.Open()
-                        udtTable = ds.GetSchema("Tables", restriction)
+                        conn.Open()
+                        udtTable = conn.GetSchema("Tables", restriction)
 
 
                         ' Several tables: the user chooses one. One table: it is used directly.
@@ -104,7 +104,7 @@ Partial Public Class frmFeedLibraryDatabases
                             Exit Do
                         End If
 
-                        cmd.Connection = ds
+                        cmd.Connection = conn
                         ' Closing brackets are doubled so the name stays inside the quotes, e.g.
                         ' Feed]Lib becomes [Feed]]Lib].
                         cmd.CommandText = "SELECT * FROM [" & Replace(feedLibraryTable, "]", "]]") & "]"
@@ -135,7 +135,7 @@ Partial Public Class frmFeedLibraryDatabases
                             Cnt = Cnt + 1
                         Loop
 
-                        ds.Close()
+                        conn.Close()
                         If validColumnFound = False Then
                             Dim eMsg1 = CommonHelper.languageResourceManager.GetString("ERR_INVALID_COLUMN_FOUND")
                             If IsNothing(eMsg1) Then

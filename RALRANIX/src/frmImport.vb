@@ -24,7 +24,7 @@ Public Class frmImport
     ''' </summary>
     Private dsFeedList As DataSet
 
-    Dim showButton As Integer
+    Dim showCount As Integer
 
     Private Sub frmImport_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
@@ -793,7 +793,7 @@ Public Class frmImport
                 ' Each feed takes two lines, a name line followed by a value line. A file that
                 ' ends early makes ReadLine return Nothing and the next Split throw.
                 For loopCount As Integer = 1 To countName
-                    Dim feedCnt As DataRow = MyDataset.Tables("ImportFeeds").NewRow()
+                    Dim feedRow As DataRow = MyDataset.Tables("ImportFeeds").NewRow()
                     lineIn = sr.ReadLine
                     ' The name is the third token of the name line. A name that contains spaces is
                     ' cut down to one word, and that word is what goes into the list and the
@@ -808,21 +808,21 @@ Public Class frmImport
                     ' throws IndexOutOfRangeException.
                     arrFeedsImport = lineIn.Split(" "c, ControlChars.Tab)
 
-                    feedCnt.Item(FeedLibrary_FeedName) = feedName
+                    feedRow.Item(FeedLibrary_FeedName) = feedName
                     ' Token 0 of the value line is never read; fields start at token 1.
-                    feedCnt.Item(FeedLibrary_UnitPrice) = arrFeedsImport(1)
-                    feedCnt.Item(FeedLibrary_Concentrate) = arrFeedsImport(2)
-                    feedCnt.Item(FeedLibrary_Forage) = arrFeedsImport(3)
-                    feedCnt.Item(FeedLibrary_DM) = arrFeedsImport(4)
-                    feedCnt.Item(FeedLibrary_ADF) = arrFeedsImport(5)
-                    feedCnt.Item(FeedLibrary_NDF) = arrFeedsImport(6)
-                    feedCnt.Item(FeedLibrary_peNDF) = arrFeedsImport(7)
-                    feedCnt.Item(FeedLibrary_CP) = arrFeedsImport(8)
-                    feedCnt.Item(FeedLibrary_SP) = arrFeedsImport(9)
-                    feedCnt.Item(FeedLibrary_NPN) = arrFeedsImport(10)
-                    feedCnt.Item(FeedLibrary_ADIP) = arrFeedsImport(11)
-                    feedCnt.Item(FeedLibrary_NDIP) = arrFeedsImport(12)
-                    feedCnt.Item(FeedLibrary_NFC) = arrFeedsImport(13)
+                    feedRow.Item(FeedLibrary_UnitPrice) = arrFeedsImport(1)
+                    feedRow.Item(FeedLibrary_Concentrate) = arrFeedsImport(2)
+                    feedRow.Item(FeedLibrary_Forage) = arrFeedsImport(3)
+                    feedRow.Item(FeedLibrary_DM) = arrFeedsImport(4)
+                    feedRow.Item(FeedLibrary_ADF) = arrFeedsImport(5)
+                    feedRow.Item(FeedLibrary_NDF) = arrFeedsImport(6)
+                    feedRow.Item(FeedLibrary_peNDF) = arrFeedsImport(7)
+                    feedRow.Item(FeedLibrary_CP) = arrFeedsImport(8)
+                    feedRow.Item(FeedLibrary_SP) = arrFeedsImport(9)
+                    feedRow.Item(FeedLibrary_NPN) = arrFeedsImport(10)
+                    feedRow.Item(FeedLibrary_ADIP) = arrFeedsImport(11)
+                    feedRow.Item(FeedLibrary_NDIP) = arrFeedsImport(12)
+                    feedRow.Item(FeedLibrary_NFC) = arrFeedsImport(13)
 
                     ' The Acetic value is NFC times the percentage in token 14, divided by 100.
                     ' For example, 40 and 5 give 2. The Double results are narrowed to Decimal
@@ -830,117 +830,117 @@ Public Class frmImport
                     ' decimal separator.
                     Dim NFC1 As Decimal = Convert.ToDouble(arrFeedsImport(13))
                     Dim NFCper As Decimal = Convert.ToDouble(arrFeedsImport(14))
-                    Dim NFC As Decimal = (NFC1 * NFCper) / 100
-                    feedCnt.Item(FeedLibrary_Acetic) = NFC.ToString
+                    Dim acetic As Decimal = (NFC1 * NFCper) / 100
+                    feedRow.Item(FeedLibrary_Acetic) = acetic.ToString
                     ' Tokens 15 to 17 are not read.
-                    feedCnt.Item(FeedLibrary_Lignin) = arrFeedsImport(18)
-                    feedCnt.Item(FeedLibrary_Ash) = arrFeedsImport(19)
-                    feedCnt.Item(FeedLibrary_Met) = arrFeedsImport(20)
-                    feedCnt.Item(FeedLibrary_Lys) = arrFeedsImport(21)
-                    feedCnt.Item(FeedLibrary_Arg) = arrFeedsImport(22)
-                    feedCnt.Item(FeedLibrary_Thr) = arrFeedsImport(23)
-                    feedCnt.Item(FeedLibrary_Leu) = arrFeedsImport(24)
-                    feedCnt.Item(FeedLibrary_Ile) = arrFeedsImport(25)
-                    feedCnt.Item(FeedLibrary_Val) = arrFeedsImport(26)
-                    feedCnt.Item(FeedLibrary_His) = arrFeedsImport(27)
-                    feedCnt.Item(FeedLibrary_Phe) = arrFeedsImport(28)
-                    feedCnt.Item(FeedLibrary_Trp) = arrFeedsImport(29)
+                    feedRow.Item(FeedLibrary_Lignin) = arrFeedsImport(18)
+                    feedRow.Item(FeedLibrary_Ash) = arrFeedsImport(19)
+                    feedRow.Item(FeedLibrary_Met) = arrFeedsImport(20)
+                    feedRow.Item(FeedLibrary_Lys) = arrFeedsImport(21)
+                    feedRow.Item(FeedLibrary_Arg) = arrFeedsImport(22)
+                    feedRow.Item(FeedLibrary_Thr) = arrFeedsImport(23)
+                    feedRow.Item(FeedLibrary_Leu) = arrFeedsImport(24)
+                    feedRow.Item(FeedLibrary_Ile) = arrFeedsImport(25)
+                    feedRow.Item(FeedLibrary_Val) = arrFeedsImport(26)
+                    feedRow.Item(FeedLibrary_His) = arrFeedsImport(27)
+                    feedRow.Item(FeedLibrary_Phe) = arrFeedsImport(28)
+                    feedRow.Item(FeedLibrary_Trp) = arrFeedsImport(29)
                     ' Tokens 30 and 32 are not read.
-                    feedCnt.Item(FeedLibrary_EE) = arrFeedsImport(31)
-                    feedCnt.Item(FeedLibrary_TFA) = arrFeedsImport(33)
-                    feedCnt.Item(FeedLibrary_Glycerol) = arrFeedsImport(34)
-                    feedCnt.Item(FeedLibrary_Pigment) = arrFeedsImport(35)
-                    feedCnt.Item(FeedLibrary_C12_0) = arrFeedsImport(36)
-                    feedCnt.Item(FeedLibrary_C14_0) = arrFeedsImport(37)
-                    feedCnt.Item(FeedLibrary_C16_0) = arrFeedsImport(38)
-                    feedCnt.Item(FeedLibrary_C16_1) = arrFeedsImport(39)
-                    feedCnt.Item(FeedLibrary_C18_0) = arrFeedsImport(40)
-                    feedCnt.Item(FeedLibrary_C18_1_Trans) = arrFeedsImport(41)
-                    feedCnt.Item(FeedLibrary_C18_1_Cis) = arrFeedsImport(42)
-                    feedCnt.Item(FeedLibrary_C18_2) = arrFeedsImport(43)
-                    feedCnt.Item(FeedLibrary_C18_3) = arrFeedsImport(44)
-                    feedCnt.Item(FeedLibrary_OtherLipid) = arrFeedsImport(45)
-                    feedCnt.Item(FeedLibrary_C12_0_ID) = arrFeedsImport(46)
-                    feedCnt.Item(FeedLibrary_C14_0_ID) = arrFeedsImport(47)
-                    feedCnt.Item(FeedLibrary_C16_0_ID) = arrFeedsImport(48)
-                    feedCnt.Item(FeedLibrary_C16_1_ID) = arrFeedsImport(49)
-                    feedCnt.Item(FeedLibrary_C18_0_ID) = arrFeedsImport(50)
-                    feedCnt.Item(FeedLibrary_C18_1_Trans_ID) = arrFeedsImport(51)
-                    feedCnt.Item(FeedLibrary_C18_1_Cis_ID) = arrFeedsImport(52)
-                    feedCnt.Item(FeedLibrary_C18_2_ID) = arrFeedsImport(53)
-                    feedCnt.Item(FeedLibrary_C18_3_ID) = arrFeedsImport(54)
-                    feedCnt.Item(FeedLibrary_Other_Lipids_ID) = arrFeedsImport(55)
-                    feedCnt.Item(FeedLibrary_C12_0NL_ID) = arrFeedsImport(56)
-                    feedCnt.Item(FeedLibrary_C14_0NL_ID) = arrFeedsImport(57)
-                    feedCnt.Item(FeedLibrary_C16_0NL_ID) = arrFeedsImport(58)
-                    feedCnt.Item(FeedLibrary_C16_1NL_ID) = arrFeedsImport(59)
-                    feedCnt.Item(FeedLibrary_C18_0NL_ID) = arrFeedsImport(60)
-                    feedCnt.Item(FeedLibrary_C18_1_TransNL_ID) = arrFeedsImport(61)
-                    feedCnt.Item(FeedLibrary_C18_1_CisNL_ID) = arrFeedsImport(62)
-                    feedCnt.Item(FeedLibrary_C18_2NL_ID) = arrFeedsImport(63)
-                    feedCnt.Item(FeedLibrary_C18_3NL_ID) = arrFeedsImport(64)
-                    feedCnt.Item(FeedLibrary_Other_LipidsNL_ID) = arrFeedsImport(65)
-                    feedCnt.Item(FeedLibrary_Ca) = arrFeedsImport(66)
-                    feedCnt.Item(FeedLibrary_P) = arrFeedsImport(67)
-                    feedCnt.Item(FeedLibrary_Mg) = arrFeedsImport(68)
-                    feedCnt.Item(FeedLibrary_K) = arrFeedsImport(69)
-                    feedCnt.Item(FeedLibrary_S) = arrFeedsImport(70)
-                    feedCnt.Item(FeedLibrary_Na) = arrFeedsImport(71)
-                    feedCnt.Item(FeedLibrary_Cl) = arrFeedsImport(72)
-                    feedCnt.Item(FeedLibrary_Fe) = arrFeedsImport(73)
-                    feedCnt.Item(FeedLibrary_Zn) = arrFeedsImport(74)
-                    feedCnt.Item(FeedLibrary_Cu) = arrFeedsImport(75)
-                    feedCnt.Item(FeedLibrary_Mn) = arrFeedsImport(76)
-                    feedCnt.Item(FeedLibrary_Se) = arrFeedsImport(77)
-                    feedCnt.Item(FeedLibrary_Co) = arrFeedsImport(78)
-                    feedCnt.Item(FeedLibrary_I) = arrFeedsImport(79)
-                    feedCnt.Item(FeedLibrary_Ca_BioAvail) = arrFeedsImport(80)
-                    feedCnt.Item(FeedLibrary_P_BioAvail) = arrFeedsImport(81)
-                    feedCnt.Item(FeedLibrary_Mg_BioAvail) = arrFeedsImport(82)
-                    feedCnt.Item(FeedLibrary_K_BioAvail) = arrFeedsImport(83)
-                    feedCnt.Item(FeedLibrary_S_BioAvail) = arrFeedsImport(84)
-                    feedCnt.Item(FeedLibrary_Na_BioAvail) = arrFeedsImport(85)
-                    feedCnt.Item(FeedLibrary_Cl_BioAvail) = arrFeedsImport(86)
-                    feedCnt.Item(FeedLibrary_Fe_BioAvail) = arrFeedsImport(87)
-                    feedCnt.Item(FeedLibrary_Zn_BioAvail) = arrFeedsImport(88)
-                    feedCnt.Item(FeedLibrary_Cu_BioAvail) = arrFeedsImport(89)
-                    feedCnt.Item(FeedLibrary_Mn_BioAvail) = arrFeedsImport(90)
-                    feedCnt.Item(FeedLibrary_Se_BioAvail) = arrFeedsImport(91)
-                    feedCnt.Item(FeedLibrary_Co_BioAvail) = arrFeedsImport(92)
-                    feedCnt.Item(FeedLibrary_I_BioAvail) = arrFeedsImport(93)
-                    feedCnt.Item(FeedLibrary_VitA) = arrFeedsImport(94)
-                    feedCnt.Item(FeedLibrary_VitD) = arrFeedsImport(95)
-                    feedCnt.Item(FeedLibrary_VitE) = arrFeedsImport(96)
-                    feedCnt.Item(FeedLibrary_CHO_A1_kd) = arrFeedsImport(97)
-                    feedCnt.Item(FeedLibrary_CHO_A2_kd) = arrFeedsImport(98)
-                    feedCnt.Item(FeedLibrary_CHO_B1_kd) = arrFeedsImport(99)
-                    feedCnt.Item(FeedLibrary_CHO_B2_kd) = arrFeedsImport(100)
-                    feedCnt.Item(FeedLibrary_CHO_B3_kd) = arrFeedsImport(101)
-                    feedCnt.Item(FeedLibrary_Prot_A_kd) = arrFeedsImport(102)
-                    feedCnt.Item(FeedLibrary_Prot_B1_kd) = arrFeedsImport(103)
-                    feedCnt.Item(FeedLibrary_Prot_B2_kd) = arrFeedsImport(104)
-                    feedCnt.Item(FeedLibrary_Prot_B3_kd) = arrFeedsImport(105)
-                    feedCnt.Item(FeedLibrary_LipolysisRate) = arrFeedsImport(106)
-                    feedCnt.Item(FeedLibrary_AdjFactor) = arrFeedsImport(107)
-                    feedCnt.Item(FeedLibrary_CHO_A1_ID) = arrFeedsImport(108)
-                    feedCnt.Item(FeedLibrary_CHO_A2_ID) = arrFeedsImport(109)
-                    feedCnt.Item(FeedLibrary_CHO_B1_ID) = arrFeedsImport(110)
-                    feedCnt.Item(FeedLibrary_CHO_B2_ID) = arrFeedsImport(111)
-                    feedCnt.Item(FeedLibrary_CHO_B3_ID) = arrFeedsImport(112)
-                    feedCnt.Item(FeedLibrary_CHO_C_ID) = arrFeedsImport(113)
-                    feedCnt.Item(FeedLibrary_Prot_A_ID) = arrFeedsImport(114)
-                    feedCnt.Item(FeedLibrary_Prot_B1_ID) = arrFeedsImport(115)
-                    feedCnt.Item(FeedLibrary_Prot_B2_ID) = arrFeedsImport(116)
-                    feedCnt.Item(FeedLibrary_Prot_B3_ID) = arrFeedsImport(117)
-                    feedCnt.Item(FeedLibrary_Prot_C_ID) = arrFeedsImport(118)
+                    feedRow.Item(FeedLibrary_EE) = arrFeedsImport(31)
+                    feedRow.Item(FeedLibrary_TFA) = arrFeedsImport(33)
+                    feedRow.Item(FeedLibrary_Glycerol) = arrFeedsImport(34)
+                    feedRow.Item(FeedLibrary_Pigment) = arrFeedsImport(35)
+                    feedRow.Item(FeedLibrary_C12_0) = arrFeedsImport(36)
+                    feedRow.Item(FeedLibrary_C14_0) = arrFeedsImport(37)
+                    feedRow.Item(FeedLibrary_C16_0) = arrFeedsImport(38)
+                    feedRow.Item(FeedLibrary_C16_1) = arrFeedsImport(39)
+                    feedRow.Item(FeedLibrary_C18_0) = arrFeedsImport(40)
+                    feedRow.Item(FeedLibrary_C18_1_Trans) = arrFeedsImport(41)
+                    feedRow.Item(FeedLibrary_C18_1_Cis) = arrFeedsImport(42)
+                    feedRow.Item(FeedLibrary_C18_2) = arrFeedsImport(43)
+                    feedRow.Item(FeedLibrary_C18_3) = arrFeedsImport(44)
+                    feedRow.Item(FeedLibrary_OtherLipid) = arrFeedsImport(45)
+                    feedRow.Item(FeedLibrary_C12_0_ID) = arrFeedsImport(46)
+                    feedRow.Item(FeedLibrary_C14_0_ID) = arrFeedsImport(47)
+                    feedRow.Item(FeedLibrary_C16_0_ID) = arrFeedsImport(48)
+                    feedRow.Item(FeedLibrary_C16_1_ID) = arrFeedsImport(49)
+                    feedRow.Item(FeedLibrary_C18_0_ID) = arrFeedsImport(50)
+                    feedRow.Item(FeedLibrary_C18_1_Trans_ID) = arrFeedsImport(51)
+                    feedRow.Item(FeedLibrary_C18_1_Cis_ID) = arrFeedsImport(52)
+                    feedRow.Item(FeedLibrary_C18_2_ID) = arrFeedsImport(53)
+                    feedRow.Item(FeedLibrary_C18_3_ID) = arrFeedsImport(54)
+                    feedRow.Item(FeedLibrary_Other_Lipids_ID) = arrFeedsImport(55)
+                    feedRow.Item(FeedLibrary_C12_0NL_ID) = arrFeedsImport(56)
+                    feedRow.Item(FeedLibrary_C14_0NL_ID) = arrFeedsImport(57)
+                    feedRow.Item(FeedLibrary_C16_0NL_ID) = arrFeedsImport(58)
+                    feedRow.Item(FeedLibrary_C16_1NL_ID) = arrFeedsImport(59)
+                    feedRow.Item(FeedLibrary_C18_0NL_ID) = arrFeedsImport(60)
+                    feedRow.Item(FeedLibrary_C18_1_TransNL_ID) = arrFeedsImport(61)
+                    feedRow.Item(FeedLibrary_C18_1_CisNL_ID) = arrFeedsImport(62)
+                    feedRow.Item(FeedLibrary_C18_2NL_ID) = arrFeedsImport(63)
+                    feedRow.Item(FeedLibrary_C18_3NL_ID) = arrFeedsImport(64)
+                    feedRow.Item(FeedLibrary_Other_LipidsNL_ID) = arrFeedsImport(65)
+                    feedRow.Item(FeedLibrary_Ca) = arrFeedsImport(66)
+                    feedRow.Item(FeedLibrary_P) = arrFeedsImport(67)
+                    feedRow.Item(FeedLibrary_Mg) = arrFeedsImport(68)
+                    feedRow.Item(FeedLibrary_K) = arrFeedsImport(69)
+                    feedRow.Item(FeedLibrary_S) = arrFeedsImport(70)
+                    feedRow.Item(FeedLibrary_Na) = arrFeedsImport(71)
+                    feedRow.Item(FeedLibrary_Cl) = arrFeedsImport(72)
+                    feedRow.Item(FeedLibrary_Fe) = arrFeedsImport(73)
+                    feedRow.Item(FeedLibrary_Zn) = arrFeedsImport(74)
+                    feedRow.Item(FeedLibrary_Cu) = arrFeedsImport(75)
+                    feedRow.Item(FeedLibrary_Mn) = arrFeedsImport(76)
+                    feedRow.Item(FeedLibrary_Se) = arrFeedsImport(77)
+                    feedRow.Item(FeedLibrary_Co) = arrFeedsImport(78)
+                    feedRow.Item(FeedLibrary_I) = arrFeedsImport(79)
+                    feedRow.Item(FeedLibrary_Ca_BioAvail) = arrFeedsImport(80)
+                    feedRow.Item(FeedLibrary_P_BioAvail) = arrFeedsImport(81)
+                    feedRow.Item(FeedLibrary_Mg_BioAvail) = arrFeedsImport(82)
+                    feedRow.Item(FeedLibrary_K_BioAvail) = arrFeedsImport(83)
+                    feedRow.Item(FeedLibrary_S_BioAvail) = arrFeedsImport(84)
+                    feedRow.Item(FeedLibrary_Na_BioAvail) = arrFeedsImport(85)
+                    feedRow.Item(FeedLibrary_Cl_BioAvail) = arrFeedsImport(86)
+                    feedRow.Item(FeedLibrary_Fe_BioAvail) = arrFeedsImport(87)
+                    feedRow.Item(FeedLibrary_Zn_BioAvail) = arrFeedsImport(88)
+                    feedRow.Item(FeedLibrary_Cu_BioAvail) = arrFeedsImport(89)
+                    feedRow.Item(FeedLibrary_Mn_BioAvail) = arrFeedsImport(90)
+                    feedRow.Item(FeedLibrary_Se_BioAvail) = arrFeedsImport(91)
+                    feedRow.Item(FeedLibrary_Co_BioAvail) = arrFeedsImport(92)
+                    feedRow.Item(FeedLibrary_I_BioAvail) = arrFeedsImport(93)
+                    feedRow.Item(FeedLibrary_VitA) = arrFeedsImport(94)
+                    feedRow.Item(FeedLibrary_VitD) = arrFeedsImport(95)
+                    feedRow.Item(FeedLibrary_VitE) = arrFeedsImport(96)
+                    feedRow.Item(FeedLibrary_CHO_A1_kd) = arrFeedsImport(97)
+                    feedRow.Item(FeedLibrary_CHO_A2_kd) = arrFeedsImport(98)
+                    feedRow.Item(FeedLibrary_CHO_B1_kd) = arrFeedsImport(99)
+                    feedRow.Item(FeedLibrary_CHO_B2_kd) = arrFeedsImport(100)
+                    feedRow.Item(FeedLibrary_CHO_B3_kd) = arrFeedsImport(101)
+                    feedRow.Item(FeedLibrary_Prot_A_kd) = arrFeedsImport(102)
+                    feedRow.Item(FeedLibrary_Prot_B1_kd) = arrFeedsImport(103)
+                    feedRow.Item(FeedLibrary_Prot_B2_kd) = arrFeedsImport(104)
+                    feedRow.Item(FeedLibrary_Prot_B3_kd) = arrFeedsImport(105)
+                    feedRow.Item(FeedLibrary_LipolysisRate) = arrFeedsImport(106)
+                    feedRow.Item(FeedLibrary_AdjFactor) = arrFeedsImport(107)
+                    feedRow.Item(FeedLibrary_CHO_A1_ID) = arrFeedsImport(108)
+                    feedRow.Item(FeedLibrary_CHO_A2_ID) = arrFeedsImport(109)
+                    feedRow.Item(FeedLibrary_CHO_B1_ID) = arrFeedsImport(110)
+                    feedRow.Item(FeedLibrary_CHO_B2_ID) = arrFeedsImport(111)
+                    feedRow.Item(FeedLibrary_CHO_B3_ID) = arrFeedsImport(112)
+                    feedRow.Item(FeedLibrary_CHO_C_ID) = arrFeedsImport(113)
+                    feedRow.Item(FeedLibrary_Prot_A_ID) = arrFeedsImport(114)
+                    feedRow.Item(FeedLibrary_Prot_B1_ID) = arrFeedsImport(115)
+                    feedRow.Item(FeedLibrary_Prot_B2_ID) = arrFeedsImport(116)
+                    feedRow.Item(FeedLibrary_Prot_B3_ID) = arrFeedsImport(117)
+                    feedRow.Item(FeedLibrary_Prot_C_ID) = arrFeedsImport(118)
                     ' Tokens 119 to 122 are not read.
-                    feedCnt.Item(FeedLibrary_EE_ID) = arrFeedsImport(123)
+                    feedRow.Item(FeedLibrary_EE_ID) = arrFeedsImport(123)
 
 
                     ' FeedName is the primary key, so a second feed with the same name throws
                     ' ConstraintException here. Nothing in this method catches it. By that point
                     ' the name is already in importFeeds.
-                    feedTable.Rows.Add(feedCnt)
+                    feedTable.Rows.Add(feedRow)
 
                 Next
             End If
@@ -1001,8 +1001,8 @@ Public Class frmImport
                 ' changes to the view or to Rank do not reach it until the list is rebuilt.
                 Dim dtNew As DataTable = dtView.ToTable()
                 ' Only as many of the closest feeds as the Show choice asks for (0: all of them).
-                Do While showButton > 0 AndAlso dtNew.Rows.Count > showButton
-                    dtNew.Rows.RemoveAt(showButton)
+                Do While showCount > 0 AndAlso dtNew.Rows.Count > showCount
+                    dtNew.Rows.RemoveAt(showCount)
                 Loop
 
                 lstBxRALRANIXFeeds.DataBindings.Clear()
@@ -1170,20 +1170,19 @@ Public Class frmImport
     Private Sub lstBxImpFeeds_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lstBxImpFeeds.SelectedIndexChanged
         ' The items are the names from LoadImportedFeeds, which match the FeedName key that
         ' rankFeeds looks up.
-        Dim selectedFeed As String = (lstBxImpFeeds.SelectedItem).ToString
-        rankFeeds(selectedFeed)
+        rankFeeds(lstBxImpFeeds.SelectedItem.ToString)
     End Sub
 
     Private Sub rdShow_10_CheckedChanged(sender As Object, e As EventArgs) Handles rdShow_10.CheckedChanged
-        showButton = 10
+        showCount = 10
     End Sub
 
     Private Sub rdShow_50_CheckedChanged(sender As Object, e As EventArgs) Handles rdShow_50.CheckedChanged
-        showButton = 50
+        showCount = 50
     End Sub
 
     Private Sub rdShow_All_CheckedChanged(sender As Object, e As EventArgs) Handles rdShow_All.CheckedChanged
-        showButton = 0
+        showCount = 0
     End Sub
 
     Private Sub cmbBxFeedLibs_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbBxFeedLibs.SelectedIndexChanged

@@ -497,14 +497,14 @@ Partial Public Class frmMDI
             If txtLastVersion <> "" Then
 
                 Dim strTempLastVersion As String = txtLastVersion.Replace(Environment.NewLine, ";")
-                Dim vaccines() As String = strTempLastVersion.Split(";")
+                Dim arrScripts() As String = strTempLastVersion.Split(";")
 
                 Dim stringClosingMsg As String = String.Empty
 
                 Dim Zip As New C1.Zip.C1ZipFile()
                 Dim StrTempFile As String = String.Empty
 
-                For Each strRScript As String In vaccines
+                For Each strRScript As String In arrScripts
 
                     If Not String.IsNullOrEmpty(strRScript) And Not System.IO.File.Exists(String.Concat(CommonHelper.path_Dir_RNSforRScripts, System.IO.Path.DirectorySeparatorChar, strRScript, ".ZZX")) AndAlso Not System.IO.File.Exists(String.Concat(My.Application.Info.DirectoryPath, System.IO.Path.DirectorySeparatorChar, "Scripts", System.IO.Path.DirectorySeparatorChar, strRScript, ".ZZX")) Then
 

@@ -156,7 +156,7 @@ Partial Public Class frmMDI
     End Sub
 
     Private Sub RepairCompressToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RepairCompressToolStripMenuItem.Click
-        Dim str As String = String.Empty
+        Dim strDatabasePath As String = String.Empty
         Dim strConnection1 As String = ""
         Dim strConnection2 As String = ""
         Dim PWD As String = ""
@@ -171,7 +171,7 @@ Partial Public Class frmMDI
 
         If openFileDialog.ShowDialog() = DialogResult.OK Then
             'Get the database path
-            str = openFileDialog.FileName
+            strDatabasePath = openFileDialog.FileName
 
             ' Get a temp database name to work with
             Dim strBackupFilePath As String = System.IO.Path.GetTempFileName()
@@ -187,7 +187,7 @@ Partial Public Class frmMDI
             Try
                 ' The source and destination strings differ only in the file path, so both use the
                 ' same provider and engine type.
-                strConnection1 = CommonHelper.Conn_Provider & str & ";Jet OLEDB:Engine Type=5"
+                strConnection1 = CommonHelper.Conn_Provider & strDatabasePath & ";Jet OLEDB:Engine Type=5"
                 strConnection2 = CommonHelper.Conn_Provider & strBackupFilePath & ";Jet OLEDB:Engine Type=5"
 
                 'Compact db withOUT password
@@ -205,7 +205,7 @@ Partial Public Class frmMDI
                     Dim strPWDDB As String = New clsCrypto().StringDecrypt("rW/7rLDjPXwceasOLGA73Q==", CommonHelper.Keytext)
                     Dim strOLEDBProviderPWD As String = "Jet OLEDB:Database Password=" & strPWDDB & ";"
                     Try
-                        strConnection1 = CommonHelper.Conn_Provider & str & ";Jet OLEDB:Engine Type=5;" & strOLEDBProviderPWD
+                        strConnection1 = CommonHelper.Conn_Provider & strDatabasePath & ";Jet OLEDB:Engine Type=5;" & strOLEDBProviderPWD
                         strConnection2 = CommonHelper.Conn_Provider & strBackupFilePath & ";Jet OLEDB:Engine Type=5;" & strOLEDBProviderPWD
 
                         'Compact db with password
@@ -220,7 +220,7 @@ Partial Public Class frmMDI
                             ' the user cancels or the error branch exits.
                             Do
                                 Try
-                                    strConnection1 = CommonHelper.Conn_Provider & str & ";Jet OLEDB:Engine Type=5;Jet OLEDB:Database Password=" & PWD & ";"
+                                    strConnection1 = CommonHelper.Conn_Provider & strDatabasePath & ";Jet OLEDB:Engine Type=5;Jet OLEDB:Database Password=" & PWD & ";"
                                     strConnection2 = CommonHelper.Conn_Provider & strBackupFilePath & ";Jet OLEDB:Engine Type=5;Jet OLEDB:Database Password=" & PWD & ";"
 
                                     'Compact db with password
@@ -284,14 +284,14 @@ Partial Public Class frmMDI
             ' nothing is changed and no message is shown.
             If bRepairDatabase Then
                 'Check for the files (Temp and the selected file from the dialog)
-                If File.Exists(strBackupFilePath) AndAlso File.Exists(str) Then
+                If File.Exists(strBackupFilePath) AndAlso File.Exists(strDatabasePath) Then
                     'Delete the original file from the dialog
                     Try
                         ' The original is deleted before the copy. If File.Copy then fails, the
                         ' compacted database survives only at strBackupFilePath.
-                        File.Delete(str)
+                        File.Delete(strDatabasePath)
                         'Copy the temp file to the original file location with the original filename
-                        File.Copy(strBackupFilePath, str)
+                        File.Copy(strBackupFilePath, strDatabasePath)
                         'Delete the temp file
                         File.Delete(strBackupFilePath)
                         MessageBox.Show("Database was compressed and repaired successfully.", "Compress & Repair", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -317,7 +317,7 @@ Partial Public Class frmMDI
 
     Private Sub UpdateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateToolStripMenuItem.Click
         Dim strmsg As String
-        Dim strResult As DialogResult
+        Dim dlgResult As DialogResult
         Dim blnError As Boolean
         Dim blnresult As Boolean
         Dim obj As WebUpdate.clsWebUpdate
@@ -356,8 +356,8 @@ Partial Public Class frmMDI
                         strmsg = Environment.NewLine & Environment.NewLine & obj.webmessage
                     End If
 
-                    strResult = MessageBox.Show("Do you want to download and install the latest version?" & strmsg, "Update RALRANIX", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-                    If strResult = DialogResult.Yes Then
+                    dlgResult = MessageBox.Show("Do you want to download and install the latest version?" & strmsg, "Update RALRANIX", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                    If dlgResult = DialogResult.Yes Then
                         blnresult = False
 
                         ' A download path from the server replaces the base URL for the download
@@ -374,8 +374,8 @@ Partial Public Class frmMDI
                                 MessageBox.Show("The download and installation failed", "Update RALRANIX", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             End If
                         Else
-                            strResult = MessageBox.Show("The download was successful and the installation will start soon. This instance will be closed. Do you want to save the simulation file?", "Update RALRANIX", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-                            If strResult = DialogResult.Yes Then
+                            dlgResult = MessageBox.Show("The download was successful and the installation will start soon. This instance will be closed. Do you want to save the simulation file?", "Update RALRANIX", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                            If dlgResult = DialogResult.Yes Then
                                 ' The save prompt appears only when there are unsaved changes.
                                 ' Cancel leaves without closing.
                                 If UnsavedChangesExist() Then

@@ -437,8 +437,8 @@ Partial Public Class frmMDI
     Private Sub SetLocation(Optional ByRef DPIxF As Single = 1, Optional ByRef DPIyF As Single = 1)
         Dim g As System.Drawing.Graphics = Me.CreateGraphics()
 
-        DPIxF = CSng(g.DpiX / (1.0F * 96 * 1.5F))
-        DPIyF = CSng(g.DpiY / (1.0F * 96 * 1.5F))
+        DPIxF = g.DpiX / (1.0F * 96 * 1.5F)
+        DPIyF = g.DpiY / (1.0F * 96 * 1.5F)
     End Sub
     ''' <summary>
     ''' Records every move and resize, so the values always hold the latest bounds, including while

@@ -13,7 +13,7 @@ Public Class frmPrev
         End Set
     End Property
 
-    Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmPrev_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not File.Exists(_txtFile) Then
             MessageBox.Show("File '" & _txtFile & "' not found.", "RALRANIX for R", MessageBoxButtons.OK)
             Me.Dispose()

@@ -97,9 +97,9 @@ Public Class frmPreview
 
                     ' The bracketed expression is evaluated on each page, e.g. page 2 of a 5-page
                     ' document shows "Page 2 of 5".
-                    Dim foo As New RenderText("[iif(PageNo=1, ""Page "" & PageNo & "" of "" & PageCount, ""Page "" & PageNo & "" of "" & PageCount)]")
+                    Dim rtPageFooter As New RenderText("[iif(PageNo=1, ""Page "" & PageNo & "" of "" & PageCount, ""Page "" & PageNo & "" of "" & PageCount)]")
 
-                    With foo
+                    With rtPageFooter
                         ' The leading line break leaves one blank line between the body text and
                         ' the footer.
                         .Text = Environment.NewLine + .Text
@@ -108,7 +108,7 @@ Public Class frmPreview
                     End With
 
                     ' The footer and body must be set before Generate, which lays out the pages.
-                    .PageLayout.PageFooter = foo
+                    .PageLayout.PageFooter = rtPageFooter
                     .Body.Children.Add(r)
                     .Generate()
                     C1PrintPreviewControl1.Document = C1PrintDocument1

@@ -114,7 +114,7 @@ Partial Public Class frmR
         '# LOAD R SCRIPT paths #
         '#######################
         Dim strText, result() As String
-        Dim lengthPool As Long
+        Dim index As Long
 
         strText = String.Empty
         ' Both lists are rebuilt from scratch on every scan, so entries picked by hand earlier are
@@ -138,8 +138,8 @@ Partial Public Class frmR
             ' search and shown to the user. More than one entry is a path list, and blank pieces
             ' are dropped.
             If result.Count > 1 Then
-                For lengthPool = 0 To result.Count - 1 Step 1
-                    If result(lengthPool).Trim <> "" Then Me.C1ComboBox3.Items.Add(result(lengthPool))
+                For index = 0 To result.Count - 1 Step 1
+                    If result(index).Trim <> "" Then Me.C1ComboBox3.Items.Add(result(index))
                 Next
             Else
                 If IO.File.Exists(result(0)) Then
@@ -162,8 +162,8 @@ Partial Public Class frmR
         If strText <> String.Empty Then
             result = strText.Split(";"c)
             If result.Count > 1 Then
-                For lengthPool = 0 To result.Count - 1 Step 1
-                    If result(lengthPool).Trim <> "" Then Me.C1ComboBox3.Items.Add(result(lengthPool))
+                For index = 0 To result.Count - 1 Step 1
+                    If result(index).Trim <> "" Then Me.C1ComboBox3.Items.Add(result(index))
                 Next
             Else
                 If IO.File.Exists(result(0)) Then
@@ -195,8 +195,8 @@ Partial Public Class frmR
         If strText <> String.Empty Then
             result = strText.Split(";")
             If result.Count > 1 Then
-                For lengthPool = 0 To result.Count - 1 Step 1
-                    If result(lengthPool).Trim <> "" Then Me.C1ComboBox2.Items.Add(result(lengthPool))
+                For index = 0 To result.Count - 1 Step 1
+                    If result(index).Trim <> "" Then Me.C1ComboBox2.Items.Add(result(index))
                 Next
             Else
                 If System.IO.File.Exists(result(0)) Then

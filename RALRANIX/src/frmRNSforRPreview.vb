@@ -256,11 +256,11 @@ Public Class frmRNSforRPreview
         Try
 
             If File.Exists(_strFileName) Then
-                Dim curLine As String = My.Computer.FileSystem.ReadAllText(_strFileName)
+                Dim strFileText As String = My.Computer.FileSystem.ReadAllText(_strFileName)
 
-                Dim strDocText As New RenderText
+                Dim rtDocText As New RenderText
 
-                strDocText.Text = curLine
+                rtDocText.Text = strFileText
 
                 With Me.C1PrintDocument1
                     .Clear()
@@ -280,7 +280,7 @@ Public Class frmRNSforRPreview
                     End With
 
                     .PageLayout.PageFooter = rtPageFooter
-                    .Body.Children.Add(strDocText)
+                    .Body.Children.Add(rtDocText)
                     .Reflow()
 
                     Me.C1PrintPreviewControl1.Document = Me.C1PrintDocument1
@@ -425,15 +425,15 @@ Public Class frmRNSforRPreview
                     ' This variable holds the page height in inches. The margins centre a 10 in by
                     ' 6.5 in frame on the page. For an 8.5 x 11 in page: top and bottom are (11 -
                     ' 10) / 2 = 0.5 in, and left and right are (8.5 - 6.5) / 2 = 1 in.
-                    Dim sngFrameWidth As Single = .ConvertUnit(.PageLayout.PageSettings.Height, UnitTypeEnum.Inch)
+                    Dim sngPageHeight As Single = .ConvertUnit(.PageLayout.PageSettings.Height, UnitTypeEnum.Inch)
                     ' Invariant culture keeps "." as the decimal separator in the unit string
                     ' whatever the user's locale.
-                    .PageLayout.PageSettings.TopMargin = ((sngFrameWidth - 10) / 2).ToString(CultureInfo.InvariantCulture) + "in"
-                    .PageLayout.PageSettings.BottomMargin = ((sngFrameWidth - 10) / 2).ToString(CultureInfo.InvariantCulture) + "in"
+                    .PageLayout.PageSettings.TopMargin = ((sngPageHeight - 10) / 2).ToString(CultureInfo.InvariantCulture) + "in"
+                    .PageLayout.PageSettings.BottomMargin = ((sngPageHeight - 10) / 2).ToString(CultureInfo.InvariantCulture) + "in"
 
-                    Dim sngFrameHeight As Single = .ConvertUnit(.PageLayout.PageSettings.Width, UnitTypeEnum.Inch)
-                    .PageLayout.PageSettings.LeftMargin = ((sngFrameHeight - 6.5) / 2).ToString(CultureInfo.InvariantCulture) + "in"
-                    .PageLayout.PageSettings.RightMargin = ((sngFrameHeight - 6.5) / 2).ToString(CultureInfo.InvariantCulture) + "in"
+                    Dim sngPageWidth As Single = .ConvertUnit(.PageLayout.PageSettings.Width, UnitTypeEnum.Inch)
+                    .PageLayout.PageSettings.LeftMargin = ((sngPageWidth - 6.5) / 2).ToString(CultureInfo.InvariantCulture) + "in"
+                    .PageLayout.PageSettings.RightMargin = ((sngPageWidth - 6.5) / 2).ToString(CultureInfo.InvariantCulture) + "in"
                     'Write the header
                     With tblHeader
                         ' The column widths add up to 100%.
@@ -558,7 +558,7 @@ Public Class frmRNSforRPreview
     Public Sub Reflow()
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim curLine As String = My.Computer.FileSystem.ReadAllText(strFileName)
+            Dim strFileText As String = My.Computer.FileSystem.ReadAllText(strFileName)
 
             Dim objPSSettings As C1PageSettings = Me.C1PrintDocument1.PageLayout.PageSettings
 
@@ -568,12 +568,12 @@ Public Class frmRNSforRPreview
             ' heading. The count covers both "#Title#" and "#Title/Inv#", since both start with
             ' "#Title". For example, 130 markers give Ceiling(132 / 65) = 3 pages. Every TOC page
             ' number below is shifted by this amount.
-            intPages = Math.Ceiling((CountWords("#Title", curLine) + 2) / 65)
+            intPages = Math.Ceiling((CountWords("#Title", strFileText) + 2) / 65)
 
             'Stacking rule only for GUI
             Me.C1PrintDocument1.Stacking = StackingRulesEnum.BlockTopToBottom
             ' Each form-feed-delimited chunk of the text becomes one page of the body.
-            Dim strPages() As String = curLine.Split(New Char() {ChrW(&HC)})
+            Dim strPages() As String = strFileText.Split(New Char() {ChrW(&HC)})
 
             Dim strLine As String
             strLine = String.Empty
@@ -628,8 +628,8 @@ Public Class frmRNSforRPreview
                                 rtGraph.Style.ImageAlign.StretchHorz = True
                                 rtGraph.Style.ImageAlign.StretchVert = True
 
-                                rtGraph.Width = sngWidth.ToString(CultureInfo.InvariantCulture) + "in".ToString(CultureInfo.InvariantCulture)
-                                rtGraph.Height = sngHeight.ToString(CultureInfo.InvariantCulture) + "in".ToString(CultureInfo.InvariantCulture)
+                                rtGraph.Width = sngWidth.ToString(CultureInfo.InvariantCulture) + "in"
+                                rtGraph.Height = sngHeight.ToString(CultureInfo.InvariantCulture) + "in"
 
                                 ' Wider-than-tall images are turned 90 degrees to fit the portrait
                                 ' frame.
@@ -656,7 +656,7 @@ Public Class frmRNSforRPreview
                             ' its marker.
                             strTitleSplit = strLine.Split(New String() {"#Title#"}, StringSplitOptions.None)
 
-                            Dim int As Integer
+                            Dim intSplit As Integer
                             Dim intCtr As Integer
 
                             Dim strTitles() As String
@@ -669,11 +669,11 @@ Public Class frmRNSforRPreview
                             ReDim strTitles(intCtr)
 
                             intCtr = 0
-                            For int = 1 To UBound(strTitleSplit)
+                            For intSplit = 1 To UBound(strTitleSplit)
                                 strTitle = String.Empty
 
-                                If strTitleSplit(int).Trim.Length > 0 Then
-                                    strTitle = (strTitleSplit(int).Trim.Split(vbCrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries))(0)
+                                If strTitleSplit(intSplit).Trim.Length > 0 Then
+                                    strTitle = (strTitleSplit(intSplit).Trim.Split(vbCrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries))(0)
                                 End If
 
 
@@ -708,7 +708,7 @@ Public Class frmRNSforRPreview
                             Dim strTitleSplit() As String
                             strTitleSplit = strLine.Split(New String() {"#Title/Inv#"}, StringSplitOptions.None)
 
-                            Dim int As Integer
+                            Dim intSplit As Integer
                             Dim intCtr As Integer
 
                             Dim strTitles() As String
@@ -718,11 +718,11 @@ Public Class frmRNSforRPreview
                             ReDim strTitles(intCtr)
 
                             intCtr = 0
-                            For int = 1 To UBound(strTitleSplit)
+                            For intSplit = 1 To UBound(strTitleSplit)
                                 strTitle = String.Empty
 
-                                If strTitleSplit(int).Trim.Length > 0 Then
-                                    strTitle = (strTitleSplit(int).Trim.Split(vbCrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries))(0)
+                                If strTitleSplit(intSplit).Trim.Length > 0 Then
+                                    strTitle = (strTitleSplit(intSplit).Trim.Split(vbCrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries))(0)
                                 End If
 
 

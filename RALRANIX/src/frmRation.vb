@@ -103,9 +103,9 @@ Public Class frmRation
     ''' grid becomes about 103 pixels.
     ''' </summary>
     Private Sub SetLocation(Optional ByRef DPIxF As Single = 1, Optional ByRef DPIyF As Single = 1)
-        Dim DPIF As Graphics = Me.CreateGraphics
-        DPIxF = DPIF.DpiX / 144
-        DPIyF = DPIF.DpiY / 144
+        Dim g As Graphics = Me.CreateGraphics
+        DPIxF = g.DpiX / 144
+        DPIyF = g.DpiY / 144
 
         ' The lower panel's 155 and the summary row's 30 are taken off, so the ration grid gets
         ' the remaining height.
@@ -615,7 +615,7 @@ Public Class frmRation
                 TotalPercent = DataGridView2.Rows(0).Cells("TotalPercentage").Value
                 ' This scales the old total to its weight at 100%: amount 20 at 80% gives 25. If
                 ' the total percent is 0 this stays 0, and the edited row's amount becomes 0.
-                If TotalPercent > 0 Then NewAmount = CType(100 / TotalPercent * TotalAmount, Decimal)
+                If TotalPercent > 0 Then NewAmount = 100 / TotalPercent * TotalAmount
 
                 TotalPercent = 0
 
@@ -629,7 +629,7 @@ Public Class frmRation
                 NewAmount_Current = CType(DataGridView1.Rows(e.RowIndex).Cells("Percentage").Value, Decimal) * NewAmount / 100
                 OldAmount_Current = DataGridView1.Rows(e.RowIndex).Cells("Amount").Value
 
-                DataGridView1.Rows(e.RowIndex).Cells("Amount").Value = CType(Decimal.Round(NewAmount_Current, CommonHelper.Precision), Decimal)
+                DataGridView1.Rows(e.RowIndex).Cells("Amount").Value = Decimal.Round(NewAmount_Current, CommonHelper.Precision)
 
                 ' The summary amount swaps only the edited row's old amount for its new one. The
                 ' other rows keep their amounts until SetPercentageTo100 runs.

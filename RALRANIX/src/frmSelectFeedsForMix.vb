@@ -35,8 +35,7 @@ Public Class frmSelectFeedsForMix
 
             ' The cast relies on every item's Value being the FeedBank added in loadFeedList; the
             ' ingredient is built from its FeedLibItem, not from FeedID or FeedName.
-            Dim tempFeedItem As FeedIngredient = New FeedIngredient((CType(C1CheckList1.SelectedItems(i).Value, RALRANIX.ClassDefinitions.FeedBank)).FeedLibItem)
-            RALRANIX.ClassDefinitions.CommonHelper.lstFeedIngredients.Add(tempFeedItem)
+            RALRANIX.ClassDefinitions.CommonHelper.lstFeedIngredients.Add(New FeedIngredient((CType(C1CheckList1.SelectedItems(i).Value, RALRANIX.ClassDefinitions.FeedBank)).FeedLibItem))
         Next
         Me.Close()
     End Sub

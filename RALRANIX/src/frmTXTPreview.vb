@@ -17,7 +17,7 @@ Public Class frmTXTPreview
     End Property
 
 
-    Private Sub Form3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTXTPreview_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' txtFile must be set before the form loads, or the preview opens empty.
         ProcessDocPages()
     End Sub
