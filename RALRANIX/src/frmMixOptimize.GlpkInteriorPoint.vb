@@ -16,7 +16,7 @@ Partial Public Class frmMixOptimize
     ''' The row layout, with n feeds and p nutrients, is: 1..n upper share, n+1..2n lower share,
     ''' 2n+1 total dry matter = 1, 2n+2..2n+1+p nutrient maximum, 2n+2+p..2n+1+2p nutrient minimum.
     ''' With n=5 and p=3 that gives rows 1-5, 6-10, 11, 12-14 and 15-17. The four reports are built
-    ''' only when the solver status is 151.
+    ''' only when the solver status is GLPK_T_OPT.
     ''' </summary>
     Private Sub GLPKCall_Intpt()
         Dim FdCount As Integer
@@ -79,7 +79,7 @@ Partial Public Class frmMixOptimize
         clsGLPK.glpk_set_prob_name(lp, "Test")
 
         'Method glpk_set_obj_dir(integer,integer)
-        clsGLPK.glpk_set_obj_dir(lp, 120)
+        clsGLPK.glpk_set_obj_dir(lp, clsGLPK.GLPK_MIN)
 
 
         'Constraints or NUmber of rows
@@ -100,17 +100,17 @@ Partial Public Class frmMixOptimize
             FeedRow = MainFeedCheck(i)
 
             'Method glpk_set_row_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_row_bnds(lp, i + 1, 112, 0, dgvOptimizeMixIngredients.Rows(FeedRow).Cells("AsOptMax").Value / 100)
+            clsGLPK.glpk_set_row_bnds(lp, i + 1, clsGLPK.GLPK_UP, 0, dgvOptimizeMixIngredients.Rows(FeedRow).Cells("AsOptMax").Value / 100)
             'RowBounds(LP,i,<=,double)
 
             'Method glpk_set_row_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_row_bnds(lp, i + NewMachine + 1, 111, dgvOptimizeMixIngredients.Rows(FeedRow).Cells("AsOptMin").Value / 100, 0)
+            clsGLPK.glpk_set_row_bnds(lp, i + NewMachine + 1, clsGLPK.GLPK_LO, dgvOptimizeMixIngredients.Rows(FeedRow).Cells("AsOptMin").Value / 100, 0)
             'NewMachine is the number of Feed ingredients, if there are 5 ingredients, then NewMachine=5. So, in our case (i + NewMachine +1)=(i + 6). 
             'Look at the VBA code from where this code is adapted as next highlighted line: objRatio.RowBounds(i + NewMachine + 1, ">=", dgvOptMaterial.Rows(FeedRow).Cells("AsOptMin").Value / 100, 0)
 
             'RowBounds(LP,i,>=,double,double) chane low as 0 for real velue or Int value
             'Method glpk_set_col_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_col_bnds(lp, i + 1, 111, 0, 0)
+            clsGLPK.glpk_set_col_bnds(lp, i + 1, clsGLPK.GLPK_LO, 0, 0)
             'ColBounds(LP,i,<=,double,double)
 
             'Method glpk_set_obj_coef(integer,integer,float)
@@ -121,22 +121,22 @@ Partial Public Class frmMixOptimize
             PropRow = PropCheck(i)
 
             'Method glpk_set_row_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + i + 2, 112, 0, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMaxValue").Value)
+            clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + i + 2, clsGLPK.GLPK_UP, 0, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMaxValue").Value)
             'NewMachine=5 is the number of Feed ingredients.
 
             'Method glpk_set_row_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + NewPropertyCount + i + 2, 111, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMinValue").Value, 0)
+            clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + NewPropertyCount + i + 2, clsGLPK.GLPK_LO, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMinValue").Value, 0)
             'NewMachine=5 is the number of Feed ingredients. 
 
             'Method glpk_set_col_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_col_bnds(lp, i + 1, 111, 0, 0)
+            clsGLPK.glpk_set_col_bnds(lp, i + 1, clsGLPK.GLPK_LO, 0, 0)
             'NewMachine=5 is the number of Feed ingredients.
 
             'Above 2 statement for lower and upper boundary of Non-ingredient constraints (having no columns)
         Next
 
         'Now Dry Matter Nutrient portion is the last part of Constraints. So, here the lowerBound is 1 and upperBound is also 1 and type is EQUAL '= 
-        clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + 1, 114, 1, 1)
+        clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + 1, clsGLPK.GLPK_FX, 1, 1)
 
 
         'Constraint Matrix from LHS
@@ -221,8 +221,8 @@ Partial Public Class frmMixOptimize
 
         '--------------------------------------------------------------------------------------------------
 
-        If txtOptMaxIter.Text < clsGLPK.glpk_get_int_parm(lp, 312) Then
-            ' Reached when the iteration count read through parameter 312 is above the number
+        If txtOptMaxIter.Text < clsGLPK.glpk_get_int_parm(lp, clsGLPK.GLPK_K_ITCNT) Then
+            ' Reached when the iteration count read through parameter GLPK_K_ITCNT is above the number
             ' typed in txtOptMaxIter. That text is compared as a number, so it must parse as one.
             ' All four reports are emptied so none from an earlier run stays on screen, and the
             ' method returns before the status is read.
@@ -234,9 +234,9 @@ Partial Public Class frmMixOptimize
             Exit Sub
         End If
 
-        ' Any status other than 151 falls through to the infeasible message, and no report is
+        ' Any status other than GLPK_T_OPT falls through to the infeasible message, and no report is
         ' touched in that case.
-        If clsGLPK.glpk_ipt_status(lp) = 151 Then
+        If clsGLPK.glpk_ipt_status(lp) = clsGLPK.GLPK_T_OPT Then
             ' DryMatterPercent is captured here, before NewloadOptimizeMixProperty runs. The
             ' solution report prints these values as Given DM % and reads the same cells again
             ' afterwards as Optimal DM%.
@@ -265,7 +265,7 @@ Partial Public Class frmMixOptimize
             ' The total cost is rounded to Precision digits for display only; the report headers
             ' print the unrounded objective value.
             txtOptCost.Text = Math.Round(TotalCost, Precision)
-            txtOptIteration.Text = clsGLPK.glpk_get_int_parm(lp, 312)
+            txtOptIteration.Text = clsGLPK.glpk_get_int_parm(lp, clsGLPK.GLPK_K_ITCNT)
 
             ' When chkBxClear is off, the new report is appended to the previous ones. BreakBefore
             ' = Page on the header table makes each run start on a fresh page.
@@ -299,7 +299,7 @@ Partial Public Class frmMixOptimize
                 .Cells(0, 0).Text = "Report: Constraints and Objective Matrix"
                 .Cells(0, 0).SpanCols = 2
                 .Cells(0, 2).Text = "Engine: GLPK"
-                .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, 312)
+                .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, clsGLPK.GLPK_K_ITCNT)
                 .Cells(1, 0).Text = "Date/Time:" & Space(1) & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                 .Cells(1, 0).SpanCols = 2
                 .Cells(1, 2).Text = "Method: Simplex"
@@ -368,14 +368,14 @@ Partial Public Class frmMixOptimize
             Dim rowsNumber2 As Integer = clsGLPK.glpk_get_num_rows(lp)
             For index = 1 To rowsNumber2  'or we can put as well 2 * NewMachine + 1 + 2 * NewPropertyCount
                 ' The relation sign is read back from the solver's row type rather than from the
-                ' grids. 112 prints as <=, 111 as >=, and 114, the dry-matter equality, as =.
-                If clsGLPK.glpk_get_row_type(lp, index) = 112 Then
+                ' grids. GLPK_UP prints as <=, GLPK_LO as >=, and GLPK_FX, the dry-matter equality, as =.
+                If clsGLPK.glpk_get_row_type(lp, index) = clsGLPK.GLPK_UP Then
                     dtxRatio.Cells(index, NewMachine + 1).Text = "<=" 'for <=
                 End If
-                If clsGLPK.glpk_get_row_type(lp, index) = 111 Then
+                If clsGLPK.glpk_get_row_type(lp, index) = clsGLPK.GLPK_LO Then
                     dtxRatio.Cells(index, NewMachine + 1).Text = ">=" 'for >=
                 End If
-                If clsGLPK.glpk_get_row_type(lp, index) = 114 Then
+                If clsGLPK.glpk_get_row_type(lp, index) = clsGLPK.GLPK_FX Then
                     dtxRatio.Cells(index, NewMachine + 1).Text = "=" 'for =
                     dtxRatio.Rows(index).Style.BackColor = Color.WhiteSmoke
                 End If
@@ -431,7 +431,7 @@ Partial Public Class frmMixOptimize
                 .BreakBefore = BreakEnum.Page
                 .Cells(0, 0).Text = "Report: Solution"
                 .Cells(0, 2).Text = "Engine: GLPK"
-                .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, 312)
+                .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, clsGLPK.GLPK_K_ITCNT)
 
                 .Cells(1, 2).Text = "Method: Simplex"
 
@@ -569,7 +569,7 @@ Partial Public Class frmMixOptimize
                 .Cells(0, 0).SpanCols = 3
                 .Cells(0, 3).Text = "Engine: GLPK"
                 .Cells(0, 3).SpanCols = 2
-                .Cells(0, 5).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, 312)
+                .Cells(0, 5).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, clsGLPK.GLPK_K_ITCNT)
                 .Cells(1, 0).Text = "Date/Time:" & Space(1) & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                 .Cells(1, 0).SpanCols = 3
 
@@ -727,7 +727,7 @@ Partial Public Class frmMixOptimize
                 .BreakBefore = BreakEnum.Page
                 .Cells(0, 0).Text = "Report: Limits"
                 .Cells(0, 2).Text = "Engine: GLPK"
-                .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, 312)
+                .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(lp, clsGLPK.GLPK_K_ITCNT)
                 .Cells(1, 0).Text = "Date/Time:" & Space(1) & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                 .Cells(1, 0).SpanCols = 2
                 .Cells(1, 2).Text = "Method: Simplex"

@@ -96,7 +96,7 @@ Partial Public Class frmMixOptimize
         clsGLPK.glpk_set_prob_name(glp_prob, "Test")
 
         'Objective function type Maximize or minimize
-        objdir = 120  'Clearly MIN
+        objdir = clsGLPK.GLPK_MIN  'Clearly MIN
         clsGLPK.glpk_set_obj_dir(glp_prob, objdir)
 
         'Define constraints
@@ -108,12 +108,12 @@ Partial Public Class frmMixOptimize
         For i = 0 To nrows - 1
             feedposition = RowsAssigned(i)
             ' Grid percents are divided by 100 so the variables are fractions that sum to 1. For
-            ' example, AsOptMax 40 becomes an upper bound of 0.4. The report maps type 112 to "<="
-            ' and 111 to ">=".
-            clsGLPK.glpk_set_row_bnds(glp_prob, i + 1, 112, 0, dgvOptimizeMixIngredients.Rows(feedposition).Cells("AsOptMax").Value / 100)                                 'As Opt max percent input by user
-            clsGLPK.glpk_set_row_bnds(glp_prob, i + nrows + 1, 111, dgvOptimizeMixIngredients.Rows(feedposition).Cells("AsOptMin").Value / 100, 0)   'As Opt min percent input by user
+            ' example, AsOptMax 40 becomes an upper bound of 0.4. The report maps GLPK_UP to "<="
+            ' and GLPK_LO to ">=".
+            clsGLPK.glpk_set_row_bnds(glp_prob, i + 1, clsGLPK.GLPK_UP, 0, dgvOptimizeMixIngredients.Rows(feedposition).Cells("AsOptMax").Value / 100)                                 'As Opt max percent input by user
+            clsGLPK.glpk_set_row_bnds(glp_prob, i + nrows + 1, clsGLPK.GLPK_LO, dgvOptimizeMixIngredients.Rows(feedposition).Cells("AsOptMin").Value / 100, 0)   'As Opt min percent input by user
             ' A lower bound of 0 keeps every ingredient share non-negative.
-            clsGLPK.glpk_set_col_bnds(glp_prob, i + 1, 111, 0, 0)
+            clsGLPK.glpk_set_col_bnds(glp_prob, i + 1, clsGLPK.GLPK_LO, 0, 0)
             ' Price is the objective coefficient, so minimising gives the cheapest mix that meets
             ' all the bounds.
             clsGLPK.glpk_set_obj_coef(glp_prob, i + 1, dgvOptimizeMixIngredients.Rows(feedposition).Cells("FeedPrice").Value)
@@ -125,13 +125,13 @@ Partial Public Class frmMixOptimize
             ' Property bounds are not divided by 100, so they stay in the property's own units,
             ' weighted by the fractional shares. For example, with nrows=3 and ncols=2, the max
             ' rows are 8 and 9 and the min rows are 10 and 11.
-            clsGLPK.glpk_set_row_bnds(glp_prob, 2 * nrows + i + 2, 112, 0, dgvOptimizeMixProperty.Rows(pp).Cells("AsMaxValue").Value)
-            clsGLPK.glpk_set_row_bnds(glp_prob, 2 * nrows + ncols + i + 2, 111, dgvOptimizeMixProperty.Rows(pp).Cells("AsMinValue").Value, 0)
-            clsGLPK.glpk_set_col_bnds(glp_prob, i + 1, 111, 0, 0)
+            clsGLPK.glpk_set_row_bnds(glp_prob, 2 * nrows + i + 2, clsGLPK.GLPK_UP, 0, dgvOptimizeMixProperty.Rows(pp).Cells("AsMaxValue").Value)
+            clsGLPK.glpk_set_row_bnds(glp_prob, 2 * nrows + ncols + i + 2, clsGLPK.GLPK_LO, dgvOptimizeMixProperty.Rows(pp).Cells("AsMinValue").Value, 0)
+            clsGLPK.glpk_set_col_bnds(glp_prob, i + 1, clsGLPK.GLPK_LO, 0, 0)
         Next
 
         'Constraint - Sum of dry matters(column) must always be equal to one
-        clsGLPK.glpk_set_row_bnds(glp_prob, 2 * nrows + 1, 114, 1, 1)
+        clsGLPK.glpk_set_row_bnds(glp_prob, 2 * nrows + 1, clsGLPK.GLPK_FX, 1, 1)
 
         'Assign proper values to all constraint matrics
         Dim v As Integer = 1
@@ -204,7 +204,7 @@ Partial Public Class frmMixOptimize
         clsGLPK.glpk_simplex(glp_prob)  'Solving
 
         'Calling for maximum iterations
-        If txtOptMaxIter.Text < clsGLPK.glpk_get_int_parm(glp_prob, 312) Then
+        If txtOptMaxIter.Text < clsGLPK.glpk_get_int_parm(glp_prob, clsGLPK.GLPK_K_ITCNT) Then
             ' The iteration check runs after simplex has finished. The text box converts
             ' implicitly, so non-numeric text throws here. All four reports are cleared so that no
             ' output from an earlier run remains on screen.
@@ -216,9 +216,9 @@ Partial Public Class frmMixOptimize
             Exit Sub
         End If
 
-        ' Only status 180 is handled as a solution, as the message shows. Every other status falls
+        ' Only status GLPK_OPT is handled as a solution, as the message shows. Every other status falls
         ' to the infeasible message.
-        If clsGLPK.glpk_get_status(glp_prob) = 180 Then
+        If clsGLPK.glpk_get_status(glp_prob) = clsGLPK.GLPK_OPT Then
 
             ' The given DM% values must be copied into s before the loop overwrites the cells,
             ' because the Solution report prints them as "Given DM %".
@@ -251,7 +251,7 @@ Partial Public Class frmMixOptimize
             NewloadOptimizeMixProperty()
 
             txtOptCost.Text = clsGLPK.glpk_get_obj_val(glp_prob)
-            txtOptIteration.Text = clsGLPK.glpk_get_int_parm(glp_prob, 312)
+            txtOptIteration.Text = clsGLPK.glpk_get_int_parm(glp_prob, clsGLPK.GLPK_K_ITCNT)
 
             'Creating report for constraints and objective matrix
             If chkBxClear.Checked = True Then
@@ -285,7 +285,7 @@ Partial Public Class frmMixOptimize
                     .Cells(0, 0).Text = "Report: Constraints and Objective Matrix"
                     .Cells(0, 0).SpanCols = 2
                     .Cells(0, 2).Text = "Engine: GLPK"
-                    .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, 312)
+                    .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, clsGLPK.GLPK_K_ITCNT)
                     .Cells(1, 0).Text = "Date/Time:" & Space(1) & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                     .Cells(1, 0).SpanCols = 2
                     .Cells(1, 2).Text = "Method: Simplex"
@@ -360,15 +360,15 @@ Partial Public Class frmMixOptimize
                 For rowcell = 1 To clsGLPK.glpk_get_num_rows(glp_prob)
                     ' The relation signs are read back from the row types set above, so they
                     ' always match the loaded bounds. The equality row is shaded to set it apart.
-                    If clsGLPK.glpk_get_row_type(glp_prob, rowcell) = 112 Then
+                    If clsGLPK.glpk_get_row_type(glp_prob, rowcell) = clsGLPK.GLPK_UP Then
                         tbl.Cells(rowcell, nrows + 1).Text = "<="
                     End If
 
-                    If clsGLPK.glpk_get_row_type(glp_prob, rowcell) = 111 Then
+                    If clsGLPK.glpk_get_row_type(glp_prob, rowcell) = clsGLPK.GLPK_LO Then
                         tbl.Cells(rowcell, nrows + 1).Text = ">="
                     End If
 
-                    If clsGLPK.glpk_get_row_type(glp_prob, rowcell) = 114 Then
+                    If clsGLPK.glpk_get_row_type(glp_prob, rowcell) = clsGLPK.GLPK_FX Then
                         tbl.Cells(rowcell, nrows + 1).Text = "="
                         tbl.Rows(rowcell).Style.BackColor = Color.WhiteSmoke
                     End If
@@ -433,7 +433,7 @@ Partial Public Class frmMixOptimize
                 With tb0
                     .Cells(0, 0).Text = "Report: Solution"
                     .Cells(0, 2).Text = "Engine: GLPK"
-                    .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, 312)
+                    .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, clsGLPK.GLPK_K_ITCNT)
                     .Cells(1, 2).Text = "Method: Simplex"
                     .Cells(1, 0).Text = "Date/Time:" & Space(1) & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                     .Cells(1, 0).SpanCols = 2
@@ -563,7 +563,7 @@ Partial Public Class frmMixOptimize
                     .Cells(0, 0).SpanCols = 3
                     .Cells(0, 3).Text = "Engine: GLPK"
                     .Cells(0, 3).SpanCols = 2
-                    .Cells(0, 5).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, 312)
+                    .Cells(0, 5).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, clsGLPK.GLPK_K_ITCNT)
                     .Cells(1, 0).Text = "Date/Time:" & Space(1) & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                     .Cells(1, 0).SpanCols = 3
                     .Cells(1, 3).Text = "Method: Simplex"
@@ -708,7 +708,7 @@ Partial Public Class frmMixOptimize
                 With tb0
                     .Cells(0, 0).Text = "Report: Limits"
                     .Cells(0, 2).Text = "Engine: GLPK"
-                    .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, 312)
+                    .Cells(0, 3).Text = "Iterations:" & Space(1) & clsGLPK.glpk_get_int_parm(glp_prob, clsGLPK.GLPK_K_ITCNT)
                     .Cells(1, 0).Text = "Date/Time:" & Space(1) & Format(Now, "MMM dd, yyyy - hh:mm:ss")
                     .Cells(1, 0).SpanCols = 2
                     .Cells(1, 2).Text = "Method: Simplex"
