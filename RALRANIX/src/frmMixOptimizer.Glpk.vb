@@ -72,14 +72,14 @@ Partial Public Class frmMixOptimizer
 
 
         Dim lp As IntPtr
-        lp = clsGLPK4_65.glp_create_prob()
-        clsGLPK4_65.glp_set_prob_name(lp, "Test")
+        lp = GlpkInterop.glp_create_prob()
+        GlpkInterop.glp_set_prob_name(lp, "Test")
 
 
         '#  Create problem object
-        clsGLPK4_65.glp_set_obj_dir(lp, clsGLPK4_65.GLP_MIN) '# minimize objection function      
-        clsGLPK4_65.glp_add_rows(lp, 2 * n_feed + 1 + 2 * n_prop) '#  the number of matrix rows Rows
-        clsGLPK4_65.glp_add_cols(lp, n_feed) '#. Columns
+        GlpkInterop.glp_set_obj_dir(lp, GlpkInterop.GLP_MIN) '# minimize objection function      
+        GlpkInterop.glp_add_rows(lp, 2 * n_feed + 1 + 2 * n_prop) '#  the number of matrix rows Rows
+        GlpkInterop.glp_add_cols(lp, n_feed) '#. Columns
 
         '# define columns (feed names) of Mix - Set column bounds and objective coefficients
         '# Load column information (Name), (get properties from table)
@@ -87,22 +87,22 @@ Partial Public Class frmMixOptimizer
             g = MixFeedSelected(h)
             ' Grid limits are percentages and columns are fractions, hence the division by 100.
             ' Example: Max 25 becomes 0.25. The solution is multiplied by 100 on the way back.
-            clsGLPK4_65.glp_set_row_bnds(lp, h + 1, clsGLPK4_65.GLP_UP, 0, (C1TrueDBGrid2(g, MixFeed_Max) / 100))
-            clsGLPK4_65.glp_set_row_bnds(lp, h + n_feed + 1, clsGLPK4_65.GLP_LO, (C1TrueDBGrid2(g, MixFeed_Min) / 100), 0)
-            clsGLPK4_65.glp_set_col_bnds(lp, h + 1, clsGLPK4_65.GLP_LO, 0, 0)
-            clsGLPK4_65.glp_set_obj_coef(lp, h + 1, C1TrueDBGrid2(g, MixFeed_Price))
+            GlpkInterop.glp_set_row_bnds(lp, h + 1, GlpkInterop.GLP_UP, 0, (C1TrueDBGrid2(g, MixFeed_Max) / 100))
+            GlpkInterop.glp_set_row_bnds(lp, h + n_feed + 1, GlpkInterop.GLP_LO, (C1TrueDBGrid2(g, MixFeed_Min) / 100), 0)
+            GlpkInterop.glp_set_col_bnds(lp, h + 1, GlpkInterop.GLP_LO, 0, 0)
+            GlpkInterop.glp_set_obj_coef(lp, h + 1, C1TrueDBGrid2(g, MixFeed_Price))
         Next
         For i = 0 To n_prop - 1
             f = MixPropSelected(i)
             ' Property limits go in unscaled, so nutrient values must be on the same basis as the
             ' property limits. Row 2*n_feed+2+i is the maximum and row 2*n_feed+n_prop+2+i is the
             ' minimum, which the reports read back by these same offsets.
-            clsGLPK4_65.glp_set_row_bnds(lp, 2 * n_feed + i + 2, clsGLPK4_65.GLP_UP, 0, C1TrueDBGrid1(f, MixProperty_MaxValue))
-            clsGLPK4_65.glp_set_row_bnds(lp, 2 * n_feed + n_prop + i + 2, clsGLPK4_65.GLP_LO, C1TrueDBGrid1(f, MixProperty_MinValue), 0)
+            GlpkInterop.glp_set_row_bnds(lp, 2 * n_feed + i + 2, GlpkInterop.GLP_UP, 0, C1TrueDBGrid1(f, MixProperty_MaxValue))
+            GlpkInterop.glp_set_row_bnds(lp, 2 * n_feed + n_prop + i + 2, GlpkInterop.GLP_LO, C1TrueDBGrid1(f, MixProperty_MinValue), 0)
         Next
         ' Fixing this row at exactly 1 makes the fractions sum to 1. The objective is then the
         ' cost of one unit of mix. Example: prices 200 and 300 at 0.4 and 0.6 give 80 + 180 = 260.
-        clsGLPK4_65.glp_set_row_bnds(lp, 2 * n_feed + 1, clsGLPK4_65.GLP_FX, 1, 1)
+        GlpkInterop.glp_set_row_bnds(lp, 2 * n_feed + 1, GlpkInterop.GLP_FX, 1, 1)
 
         Dim K1 As Integer = 1
         ' K1 fills the upper-bound identity block in slots 1..n_feed². K2 fills the lower-bound
@@ -159,29 +159,29 @@ Partial Public Class frmMixOptimizer
         Next
         ' The arrays go over whole, element 0 unused. The count must equal the number of slots
         ' filled above, or the solver reads unset entries.
-        clsGLPK4_65.glp_load_matrix(lp, (2 * n_feed + 1 + 2 * n_prop) * n_feed, ia, ja, ar)
+        GlpkInterop.glp_load_matrix(lp, (2 * n_feed + 1 + 2 * n_prop) * n_feed, ia, ja, ar)
 
         ' The limits are parsed with the invariant culture, so the text boxes need a decimal point
         ' whatever the machine's locale. Empty text throws a FormatException. CLng rounds half to
         ' even, so 2.5 becomes 2 and 3.5 becomes 4.
-        Dim parm As clsGLPK4_65.SimplexControl
-        clsGLPK4_65.glp_init_smcp(parm)
+        Dim parm As GlpkInterop.SimplexControl
+        GlpkInterop.glp_init_smcp(parm)
 
         '# Set solver parameters
         parm.it_lim = CLng(Convert.ToDouble(Me.TextBox1.Text, System.Globalization.CultureInfo.InvariantCulture))
         parm.tm_lim = CLng(Convert.ToDouble(Me.TextBox2.Text, System.Globalization.CultureInfo.InvariantCulture))
         parm.tol_bnd = Convert.ToDouble(Me.TextBox3.Text, System.Globalization.CultureInfo.InvariantCulture)
         Dim mipper As Long
-        mipper = clsGLPK4_65.glp_simplex(lp, parm)
+        mipper = GlpkInterop.glp_simplex(lp, parm)
 
         ' Zero only means the simplex ran. Whether the result is usable is decided by the status
         ' check below, and any non-zero code skips the grids and reports entirely.
         If mipper = 0 Then
             Dim status As Integer
-            status = clsGLPK4_65.glp_get_status(lp)
+            status = GlpkInterop.glp_get_status(lp)
             ' The grid and all three reports change only on an optimal status. The other statuses
             ' just show a message and clear the result boxes.
-            If status = clsGLPK4_65.GLP_OPT Then '# solver found optimun solution
+            If status = GlpkInterop.GLP_OPT Then '# solver found optimun solution
                 ' Saves each feed's DM before it is overwritten, so the solution report can show
                 ' the given value beside the optimal one.
                 Dim dmfeed(n_feed) As Decimal
@@ -189,7 +189,7 @@ Partial Public Class frmMixOptimizer
                 For h = 0 To n_feed - 1
                     g = MixFeedSelected(h)
                     ' Converts the fraction back to a percentage. Example: 0.125 becomes 12.5.
-                    tempval = CDec(clsGLPK4_65.glp_get_col_prim(lp, h + 1) * 100)
+                    tempval = CDec(GlpkInterop.glp_get_col_prim(lp, h + 1) * 100)
                     dmfeed(h) = C1TrueDBGrid2(g, MixFeed_DM)
                     C1TrueDBGrid2(g, MixFeed_DM) = tempval
                 Next
@@ -206,8 +206,8 @@ Partial Public Class frmMixOptimizer
                 Next
 
                 '##feed prop calculations
-                Dim solution As Single = clsGLPK4_65.glp_get_obj_val(lp)
-                Dim iterations As Single = clsGLPK4_65.glp_get_it_cnt(lp)
+                Dim solution As Single = GlpkInterop.glp_get_obj_val(lp)
+                Dim iterations As Single = GlpkInterop.glp_get_it_cnt(lp)
 
                 MessageBox.Show("Optimal solution was found." & Environment.NewLine & Environment.NewLine & "Solution  : " & Format(solution, FeedNavFields_FormatString) & Environment.NewLine & "Iterations: " & iterations.ToString, "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -255,8 +255,8 @@ Partial Public Class frmMixOptimizer
                     .Cells(0, 2).Text = "Engine: GLPK 4.65"
 
                     .Cells(1, 2).Text = "Method: Simplex"
-                    .Cells(0, 3).Text = "Iterations: " & clsGLPK4_65.glp_get_it_cnt(lp)
-                    .Cells(1, 3).Text = "Solution  : " & clsGLPK4_65.glp_get_obj_val(lp)
+                    .Cells(0, 3).Text = "Iterations: " & GlpkInterop.glp_get_it_cnt(lp)
+                    .Cells(1, 3).Text = "Solution  : " & GlpkInterop.glp_get_obj_val(lp)
 
                     .Cells(2, 0).Text = Environment.NewLine & Environment.NewLine & Environment.NewLine
 
@@ -322,8 +322,8 @@ Partial Public Class frmMixOptimizer
                 k_row = 1
                 ' Reads ar in the order it was filled, n_feed entries per row, so cell (i, j)
                 ' shows slot (i − 1) · n_feed + j.
-                For i = 1 To clsGLPK4_65.glp_get_num_rows(lp)
-                    For j = 1 To clsGLPK4_65.glp_get_num_cols(lp)
+                For i = 1 To GlpkInterop.glp_get_num_rows(lp)
+                    For j = 1 To GlpkInterop.glp_get_num_cols(lp)
                         With objetiveTable.Cols(j).Style
                             .FontName = "Consolas" : .FontSize = 8
                             .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right
@@ -345,15 +345,15 @@ Partial Public Class frmMixOptimizer
                     .FontBold = False
                 End With
                 ' Maps the solver's row type codes to the relation shown beside each row.
-                For i = 1 To clsGLPK4_65.glp_get_num_rows(lp)
-                    If clsGLPK4_65.glp_get_row_type(lp, i) = clsGLPK4_65.GLP_UP Then objetiveTable.Cells(i, n_feed + 1).Text = "<="
-                    If clsGLPK4_65.glp_get_row_type(lp, i) = clsGLPK4_65.GLP_LO Then objetiveTable.Cells(i, n_feed + 1).Text = ">="
-                    If clsGLPK4_65.glp_get_row_type(lp, i) = clsGLPK4_65.GLP_FX Then objetiveTable.Cells(i, n_feed + 1).Text = "="
+                For i = 1 To GlpkInterop.glp_get_num_rows(lp)
+                    If GlpkInterop.glp_get_row_type(lp, i) = GlpkInterop.GLP_UP Then objetiveTable.Cells(i, n_feed + 1).Text = "<="
+                    If GlpkInterop.glp_get_row_type(lp, i) = GlpkInterop.GLP_LO Then objetiveTable.Cells(i, n_feed + 1).Text = ">="
+                    If GlpkInterop.glp_get_row_type(lp, i) = GlpkInterop.GLP_FX Then objetiveTable.Cells(i, n_feed + 1).Text = "="
                 Next
                 p = 0
                 For i = 1 To n_feed
-                    objetiveTable.Cells(i, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_ub(lp, i), FeedNavFields_FormatString)
-                    objetiveTable.Cells(i + n_feed, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_lb(lp, i + n_feed), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i, n_feed + 2).Text = Format(GlpkInterop.glp_get_row_ub(lp, i), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i + n_feed, n_feed + 2).Text = Format(GlpkInterop.glp_get_row_lb(lp, i + n_feed), FeedNavFields_FormatString)
                 Next
 
                 ' Matches the fixed bound of 1 set on the sum-of-fractions row.
@@ -365,8 +365,8 @@ Partial Public Class frmMixOptimizer
                 For i = 1 To n_prop
                     ' Uses the same offsets as the bound setup: 2*n_feed+1+i for the property
                     ' maximum and that plus n_prop for its minimum.
-                    objetiveTable.Cells(i + k_row, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_ub(lp, i + k_row), FeedNavFields_FormatString)
-                    objetiveTable.Cells(i + k_row + n_prop, n_feed + 2).Text = Format(clsGLPK4_65.glp_get_row_lb(lp, i + k_row + n_prop), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i + k_row, n_feed + 2).Text = Format(GlpkInterop.glp_get_row_ub(lp, i + k_row), FeedNavFields_FormatString)
+                    objetiveTable.Cells(i + k_row + n_prop, n_feed + 2).Text = Format(GlpkInterop.glp_get_row_lb(lp, i + k_row + n_prop), FeedNavFields_FormatString)
 
                 Next
 
@@ -424,8 +424,8 @@ Partial Public Class frmMixOptimizer
                     .Cells(1, 0).SpanCols = 2
                     .Cells(0, 2).Text = "Engine: GLPK 4.65"
                     .Cells(1, 2).Text = "Method: Simplex"
-                    .Cells(0, 3).Text = "Iterations: " & clsGLPK4_65.glp_get_it_cnt(lp)
-                    .Cells(1, 3).Text = "Solution  : " & clsGLPK4_65.glp_get_obj_val(lp)
+                    .Cells(0, 3).Text = "Iterations: " & GlpkInterop.glp_get_it_cnt(lp)
+                    .Cells(1, 3).Text = "Solution  : " & GlpkInterop.glp_get_obj_val(lp)
 
                     '#table of production cells
                     With .Cells(5, 0)
@@ -548,12 +548,12 @@ Partial Public Class frmMixOptimizer
 
                         ' The activity comes from solver row 2*n_feed+2+k_col, the property's
                         ' maximum row. The slack to the maximum goes one row below the acronym.
-                        .Cells(p + k_col + k_row + t_cons + 3, 3).Text = Format(C1TrueDBGrid1(q, MixProperty_MaxValue) - clsGLPK4_65.glp_get_row_prim(lp, p + 1 + k_row), FeedNavFields_FormatString)
+                        .Cells(p + k_col + k_row + t_cons + 3, 3).Text = Format(C1TrueDBGrid1(q, MixProperty_MaxValue) - GlpkInterop.glp_get_row_prim(lp, p + 1 + k_row), FeedNavFields_FormatString)
                         With .Cells(p + k_col + k_row + t_cons + 3, 3).Style : .FontBold = False : .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right : End With
 
 
                         ' The slack above the minimum shares the acronym's row.
-                        .Cells(p + k_col + k_row + t_cons + 2, 3).Text = Format(clsGLPK4_65.glp_get_row_prim(lp, p + 1 + k_row) - C1TrueDBGrid1(q, MixProperty_MinValue), FeedNavFields_FormatString)
+                        .Cells(p + k_col + k_row + t_cons + 2, 3).Text = Format(GlpkInterop.glp_get_row_prim(lp, p + 1 + k_row) - C1TrueDBGrid1(q, MixProperty_MinValue), FeedNavFields_FormatString)
                         With .Cells(p + k_col + k_row + t_cons + 2, 3).Style : .FontBold = False : .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right : End With
 
                         k_col += 1
@@ -563,11 +563,11 @@ Partial Public Class frmMixOptimizer
 
                     '#table results solution(n)#############################################################################
                     p = 0
-                    Do While (p < clsGLPK4_65.glp_get_num_rows(lp))
+                    Do While (p < GlpkInterop.glp_get_num_rows(lp))
                         ' Report rows pair each feed's and property's maximum and minimum, while the
                         ' solver rows group them, so the report row p shows solver row
                         ' p \ 2 + 1 for a feed, 2*n_feed+1 for the sum and 2*n_feed+2+k for property k.
-                        .Cells(p + t_cons + 2, 2).Text = Format(clsGLPK4_65.glp_get_row_prim(lp, If(p < 2 * n_feed, p \ 2 + 1, n_feed + 1 + (p + 1) \ 2)), FeedNavFields_FormatString)
+                        .Cells(p + t_cons + 2, 2).Text = Format(GlpkInterop.glp_get_row_prim(lp, If(p < 2 * n_feed, p \ 2 + 1, n_feed + 1 + (p + 1) \ 2)), FeedNavFields_FormatString)
                         With .Cells(p + t_cons + 2, 2).Style : .FontBold = False : .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right : End With
                         p += 1
                     Loop
@@ -629,8 +629,8 @@ Partial Public Class frmMixOptimizer
                     .Cells(0, 3).Text = "Engine: GLPK 4.65"
                     .Cells(0, 3).SpanCols = 2
                     .Cells(1, 3).Text = "Method: Simplex"
-                    .Cells(0, 5).Text = "Iterations: " & clsGLPK4_65.glp_get_it_cnt(lp)
-                    .Cells(1, 5).Text = "Solution  : " & clsGLPK4_65.glp_get_obj_val(lp)
+                    .Cells(0, 5).Text = "Iterations: " & GlpkInterop.glp_get_it_cnt(lp)
+                    .Cells(1, 5).Text = "Solution  : " & GlpkInterop.glp_get_obj_val(lp)
                 End With
                 C1PrintDocument3.RenderBlock(objTable3)
 
@@ -810,7 +810,7 @@ Partial Public Class frmMixOptimizer
                     'pintar columnas
                     p = 0
                     t_cons = 8 + n_feed
-                    Do While (p < clsGLPK4_65.glp_get_num_rows(lp))
+                    Do While (p < GlpkInterop.glp_get_num_rows(lp))
                         With .Rows(p + t_cons).Style
                             .FontBold = False
                             .TextAlignHorz = C1.C1Preview.AlignHorzEnum.Right
@@ -843,31 +843,31 @@ Partial Public Class frmMixOptimizer
 
                 ' These files are written only on an optimal solve. On any other outcome they are
                 ' not written, and the previews opened below stay empty.
-                clsGLPK4_65.glp_write_mps(lp, clsGLPK4_65.GLP_MPS_FILE, IntPtr.Zero, tempmps)
-                clsGLPK4_65.glp_print_sol(lp, tempbase)
-                clsGLPK4_65.glp_write_lp(lp, IntPtr.Zero, tempxlp)
+                GlpkInterop.glp_write_mps(lp, GlpkInterop.GLP_MPS_FILE, IntPtr.Zero, tempmps)
+                GlpkInterop.glp_print_sol(lp, tempbase)
+                GlpkInterop.glp_write_lp(lp, IntPtr.Zero, tempxlp)
 
                 '#Clear memory
-                clsGLPK4_65.glp_delete_prob(lp)
+                GlpkInterop.glp_delete_prob(lp)
 
             Else
-                If status = clsGLPK4_65.GLP_UNDEF Then
+                If status = GlpkInterop.GLP_UNDEF Then
                     MessageBox.Show("Solution is undefined", "Mix Optimizer - GPLK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextBox4.Text = ""
                     TextBox5.Text = ""
-                ElseIf status = clsGLPK4_65.GLP_FEAS Then
+                ElseIf status = GlpkInterop.GLP_FEAS Then
                     MessageBox.Show("Solution is feasible, but not optimal", "Mix Optimizer - GPLK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextBox4.Text = ""
                     TextBox5.Text = ""
-                ElseIf status = clsGLPK4_65.GLP_INFEAS Then
+                ElseIf status = GlpkInterop.GLP_INFEAS Then
                     MessageBox.Show("Solution is infeasible", "Mix Optimizer - GPLK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextBox4.Text = ""
                     TextBox5.Text = ""
-                ElseIf status = clsGLPK4_65.GLP_NOFEAS Then
+                ElseIf status = GlpkInterop.GLP_NOFEAS Then
                     MessageBox.Show("No feasible solution exists", "Mix Optimizer - GPLK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextBox4.Text = ""
                     TextBox5.Text = ""
-                ElseIf status = clsGLPK4_65.GLP_UNBND Then
+                ElseIf status = GlpkInterop.GLP_UNBND Then
                     MessageBox.Show("Solution is unbounded", "Mix Optimizer - GPLK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     TextBox4.Text = ""
                     TextBox5.Text = ""
@@ -878,28 +878,28 @@ Partial Public Class frmMixOptimizer
 
         Else
 
-            If mipper = clsGLPK4_65.GLP_EBADB Then
+            If mipper = GlpkInterop.GLP_EBADB Then
                 MessageBox.Show("Unable to start the search, because the initial basis speci" & vbFormFeed & "ed in the problem object is invalid" & _
                                 "|" & "the number of basic (auxiliary and structural) " & "variables is not the same as the number of rows in" & " the problem object", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_ESING Then
+            ElseIf mipper = GlpkInterop.GLP_ESING Then
                 MessageBox.Show("Unable to start the search, because the basis " & "matrix corresponding to the initial basis is singu" & "lar within the working precision.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_ECOND Then
+            ElseIf mipper = GlpkInterop.GLP_ECOND Then
                 MessageBox.Show("Unable to start the search, because the basis " & "matrix corresponding to the initial basis is ill-c" & "onditioned, i.e. its condition number is too large.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_EBOUND Then
+            ElseIf mipper = GlpkInterop.GLP_EBOUND Then
                 MessageBox.Show("Unable to start the search, because some double-" & "bounded (auxiliary or structural) variables have inco" & "rrect bounds.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_EFAIL Then
+            ElseIf mipper = GlpkInterop.GLP_EFAIL Then
                 MessageBox.Show("The search was prematurely terminated due to the sol" & "ver failure.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_EOBJLL Then
+            ElseIf mipper = GlpkInterop.GLP_EOBJLL Then
                 MessageBox.Show("The search was prematurely terminated, because the o" & "bjective function being maximized has reached its lower" & " limit and continues decreasing (the dual simplex only).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_EOBJUL Then
+            ElseIf mipper = GlpkInterop.GLP_EOBJUL Then
                 MessageBox.Show("The search was prematurely terminated, because the o" & "bjective function being minimized has reached its uppe" & "r limit and continues increasing (the dual simplex only).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_EITLIM Then
+            ElseIf mipper = GlpkInterop.GLP_EITLIM Then
                 MessageBox.Show("The search was prematurely terminated, because the s" & "implex iteration limit has been exceeded.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_ETMLIM Then
+            ElseIf mipper = GlpkInterop.GLP_ETMLIM Then
                 MessageBox.Show("The search was prematurely terminated, because the t" & "ime limit has been exceeded.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_ENOPFS Then
+            ElseIf mipper = GlpkInterop.GLP_ENOPFS Then
                 MessageBox.Show("The LP problem instance has no primal feasible solut" & "ion (only if the LP presolver is used).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = clsGLPK4_65.GLP_ENODFS Then
+            ElseIf mipper = GlpkInterop.GLP_ENODFS Then
                 MessageBox.Show("The LP problem instance has no dual feasible solutio" & "n (only if the LP presolver is used).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
