@@ -999,8 +999,7 @@ Public Class FeedsCollection
                     Case "FeedBank"
                         Dim fd As FeedBank
                         fd = currentNode.Tag
-                        Dim objfd As FeedLibItemCal = fd.FeedLibItem
-                        s.AddRation(objfd.FeedID)
+                        s.AddRation(fd.FeedLibItem.FeedID)
                     Case "FeedMix"
                         Dim fm As FeedMix
                         fm = currentNode.Tag
@@ -1008,9 +1007,8 @@ Public Class FeedsCollection
                 End Select
 
                 'we refresh rations with updated information
-                Dim r As List(Of RationInfo) = s.RationItems
                 ' The stage's updated list is passed so the ration view shows the added item.
-                frmRation.LoadRation(r, 0)
+                frmRation.LoadRation(s.RationItems, 0)
             Else
                 Dim msg = languageResourceManager.GetString("ERR_ADD_FEED_TO_STAGE")
                 If msg Is Nothing Then : msg = "You can only add a feed to an animal's stage of development." : End If

@@ -252,10 +252,8 @@ Partial Public Class frmFeeds
                         Dim feedbankItem As FeedBank
 
                         feedbankItem = CType(node.Tag, FeedBank)
-                        Dim LibItem As FeedLibItemCal
-                        LibItem = feedbankItem.FeedLibItem
                         ' Feeds are added to the stage by ID, while mixes below are added by name.
-                        objStage.AddRation(LibItem.FeedID)
+                        objStage.AddRation(feedbankItem.FeedLibItem.FeedID)
                     ElseIf typeName = "FeedMix" Then
 
                         Dim FeedMix As FeedMix
@@ -264,10 +262,8 @@ Partial Public Class frmFeeds
                         objStage.AddRation(FeedMix.MixName)
 
                     End If
-                    Dim rationL As List(Of RationInfo)
-                    rationL = objStage.RationItems
                     ' The ration grid is refreshed from the stage's updated item list.
-                    frmRation.LoadRation(rationL, 0)
+                    frmRation.LoadRation(objStage.RationItems, 0)
                 Else
                     Dim msg As String
                     msg = languageResourceManager.GetString("ERR_ADD_FEED_TO_STAGE")

@@ -152,8 +152,7 @@ Partial Public Class frmFeeds
                 dragging = False
                 Exit Sub
             End If
-            Dim objFeedLibraryItem As FeedLibItemCal = DirectCast(draggedItem, FeedLibItemCal)
-            Dim newRow As New FeedIngredient(objFeedLibraryItem)
+            Dim newRow As New FeedIngredient(DirectCast(draggedItem, FeedLibItemCal))
             Dim MixLib As FeedMix = DirectCast(Me.ListBox1.SelectedItem, FeedMix)
 
             MixLib.AddFeedIngredient(newRow)

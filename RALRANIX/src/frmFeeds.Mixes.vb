@@ -113,17 +113,17 @@ Partial Public Class frmFeeds
                 ' The value in the first row, second column of DataGridView2 is the base the
                 ' entered percent is taken of. An entry of 25 against a base of 20 gives a dry
                 ' matter amount of 5.
-                Dim TotalPercent As Object = DataGridView2.Rows(0).Cells(1).Value
+                Dim TotalAmount As Object = DataGridView2.Rows(0).Cells(1).Value
                 ' A base of 0 falls back to 1, so an entry of 25 then gives a dry matter amount of
                 ' 0.25.
-                If TotalPercent = 0 Then TotalPercent = 1
+                If TotalAmount = 0 Then TotalAmount = 1
 
                 TotalDM = 0
                 TotalAsFed = 0
 
                 For rowIndex = 0 To DataGridView1.Rows.Count - 1
                     If rowIndex = e.RowIndex Then
-                        DMAmount = DataGridView1.Rows(rowIndex).Cells("DryMatterPercent").Value * TotalPercent / 100
+                        DMAmount = DataGridView1.Rows(rowIndex).Cells("DryMatterPercent").Value * TotalAmount / 100
                         DataGridView1.Rows(rowIndex).Cells("DryMatterAmount").Value = DMAmount
 
                         DM = DataGridView1.Rows(rowIndex).Cells("DM").Value / 100
@@ -158,15 +158,15 @@ Partial Public Class frmFeeds
 
                 ' This works like the dry matter percent branch, but the base comes from the
                 ' fourth column of the same summary row.
-                Dim TotalPercent As Object = DataGridView2.Rows(0).Cells(3).Value
-                If TotalPercent = 0 Then TotalPercent = 1
+                Dim TotalAmount As Object = DataGridView2.Rows(0).Cells(3).Value
+                If TotalAmount = 0 Then TotalAmount = 1
 
                 TotalDM = 0
                 TotalAsFed = 0
 
                 For rowIndex = 0 To DataGridView1.Rows.Count - 1
                     If rowIndex = e.RowIndex Then
-                        AsFedAmount = DataGridView1.Rows(rowIndex).Cells("AsFedPercent").Value * TotalPercent / 100
+                        AsFedAmount = DataGridView1.Rows(rowIndex).Cells("AsFedPercent").Value * TotalAmount / 100
                         DataGridView1.Rows(rowIndex).Cells("AsFedAmount").Value = AsFedAmount
 
                         DM = DataGridView1.Rows(rowIndex).Cells("DM").Value / 100

@@ -255,8 +255,7 @@ Partial Public Class frmFeeds
                     If children IsNot Nothing AndAlso children.Length > 0 Then
                         Dim tsp As StatusStrip = CType(children(0), StatusStrip)
 
-                        Dim sMsg As String = "Net energy (NE) values For maintenance, growth, And lactation Is computed at the Stage level only"
-                        tsp.Items(0).Text = sMsg
+                        tsp.Items(0).Text = "Net energy (NE) values For maintenance, growth, And lactation Is computed at the Stage level only"
                     End If
                     With txtNemBeef_soln_1
                         .Text = Format(0, FeedNavFields_FormatString)

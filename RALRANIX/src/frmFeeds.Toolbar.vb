@@ -510,13 +510,11 @@ Partial Public Class frmFeeds
             draggedItem = New Object
 
             If currentNode.Tag.GetType().Name = "FeedMix" Then
-                Dim frmix As FeedMix = CType(currentNode.Tag, FeedMix)
-                draggedItem = frmix
+                draggedItem = CType(currentNode.Tag, FeedMix)
             End If
             If currentNode.Tag.GetType().Name = "FeedBank" Then
-                Dim frbank As FeedBank = CType(currentNode.Tag, FeedBank)
                 ' For a feed bank, the payload is the library item itself, not the bank wrapper.
-                draggedItem = frbank.FeedLibItem
+                draggedItem = CType(currentNode.Tag, FeedBank).FeedLibItem
             End If
 
             ' Selecting the dragged node raises AfterSelect, which saves the previous feed's input
@@ -603,16 +601,16 @@ Partial Public Class frmFeeds
                         ListBox1.SelectedItem = currentNode.Tag
 
                     Case "FeedIngredient"
-                        Dim fbank As FeedIngredient = CType(currentNode.Tag, FeedIngredient)
+                        Dim ingredient As FeedIngredient = CType(currentNode.Tag, FeedIngredient)
 
                         ' DoEvents lets the wait cursor paint before the slower fill and
                         ' calculation steps.
                         Cursor = Cursors.WaitCursor : Application.DoEvents()
 
-                        FillFeedProperties(fbank)
+                        FillFeedProperties(ingredient)
                         ' The ingredient object itself is used as the current FeedLibItemCal, so
                         ' edits go to the mix's ingredient rather than to a library feed.
-                        Dim [lib] As FeedLibItemCal = fbank
+                        Dim [lib] As FeedLibItemCal = ingredient
                         objCurrentFeed = [lib]
                         ' Calculated before SetDataBindings, so the bound fields show the
                         ' fractions computed from the current inputs.

@@ -10,7 +10,7 @@ Partial Public Class frmFeeds
 
             ' A precision outside the control's Minimum to Maximum range makes this setter throw,
             ' so the field formatting and checkbox reset below are skipped.
-            NumericUpDown1.Value = CInt(tmpSet.UserSettings.DecimalPrecision)
+            NumericUpDown1.Value = tmpSet.UserSettings.DecimalPrecision
 
             'Format the Calculated value fields
             SetFeedNavFieldsFormatString()

@@ -52,18 +52,18 @@ Partial Public Class frmMixOptimize
         Next
 
         'Below 3 variables are used for Loadmatrix Parameter.
-        Dim NewMachine As Integer
-        NewMachine = FdCount
+        Dim NewFeedCount As Integer
+        NewFeedCount = FdCount
         Dim NewPropertyCount As Integer
         NewPropertyCount = PrpCount
         ' These are 1-based triplet arrays (row index, column index, value); slot 0 is never
         ' filled. They are sized for a dense matrix of all rows times all columns. With 5 feeds
         ' and 3 nutrients there are 2*5+1+2*3 = 17 rows and 17*5 = 85 entries, so each array runs
         ' 0..85.
-        Dim ia((2 * NewMachine + 1 + 2 * NewPropertyCount) * NewMachine) As Integer
-        Dim ja((2 * NewMachine + 1 + 2 * NewPropertyCount) * NewMachine) As Integer
-        Dim ar((2 * NewMachine + 1 + 2 * NewPropertyCount) * NewMachine) As Double
-        Dim AA(NewMachine - 1, NewMachine - 1) As Double ' there will be a array[][] equivalent that i will use like AA[][], this is only Double variable with size like double [][] AA
+        Dim ia((2 * NewFeedCount + 1 + 2 * NewPropertyCount) * NewFeedCount) As Integer
+        Dim ja((2 * NewFeedCount + 1 + 2 * NewPropertyCount) * NewFeedCount) As Integer
+        Dim ar((2 * NewFeedCount + 1 + 2 * NewPropertyCount) * NewFeedCount) As Double
+        Dim AA(NewFeedCount - 1, NewFeedCount - 1) As Double ' there will be a array[][] equivalent that i will use like AA[][], this is only Double variable with size like double [][] AA
 
         'Build Constraint LHS matrix
         Dim BValue(200, 200) As Double
@@ -84,17 +84,17 @@ Partial Public Class frmMixOptimize
 
         'Constraints or NUmber of rows
         'Method glpk_add_rows(integer,integer)
-        clsGLPK.glpk_add_rows(lp, 2 * NewMachine + 1 + 2 * NewPropertyCount)
+        clsGLPK.glpk_add_rows(lp, 2 * NewFeedCount + 1 + 2 * NewPropertyCount)
 
         'Variables or Number of Columns
         'Method glpk_add_cols(integer,integer)
-        clsGLPK.glpk_add_cols(lp, NewMachine)
+        clsGLPK.glpk_add_cols(lp, NewFeedCount)
 
         'For Each Constraints and Variables as they are in rows and Cols for matrix LHS 	or row wise Variables and colm wise constraints
         'here filling of rows are not wise so we fill colm wise making the constraint into dual value columns (vertical)
 
         'Set Constraint RHS values and type whether equal, less or greater
-        For i = 0 To NewMachine - 1
+        For i = 0 To NewFeedCount - 1
             ' The AsOptMax and AsOptMin cells hold percentages. Dividing by 100 turns them into
             ' fractions on the same scale as the dry-matter total of 1, so 40 becomes 0.4.
             FeedRow = MainFeedCheck(i)
@@ -104,8 +104,8 @@ Partial Public Class frmMixOptimize
             'RowBounds(LP,i,<=,double)
 
             'Method glpk_set_row_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_row_bnds(lp, i + NewMachine + 1, clsGLPK.GLPK_LO, dgvOptimizeMixIngredients.Rows(FeedRow).Cells("AsOptMin").Value / 100, 0)
-            'NewMachine is the number of Feed ingredients, if there are 5 ingredients, then NewMachine=5. So, in our case (i + NewMachine +1)=(i + 6). 
+            clsGLPK.glpk_set_row_bnds(lp, i + NewFeedCount + 1, clsGLPK.GLPK_LO, dgvOptimizeMixIngredients.Rows(FeedRow).Cells("AsOptMin").Value / 100, 0)
+            'NewFeedCount is the number of Feed ingredients, if there are 5 ingredients, then NewFeedCount=5. So, in our case (i + NewFeedCount +1)=(i + 6). 
             'Look at the VBA code from where this code is adapted as next highlighted line: objRatio.RowBounds(i + NewMachine + 1, ">=", dgvOptMaterial.Rows(FeedRow).Cells("AsOptMin").Value / 100, 0)
 
             'RowBounds(LP,i,>=,double,double) chane low as 0 for real velue or Int value
@@ -121,35 +121,35 @@ Partial Public Class frmMixOptimize
             PropRow = PropCheck(i)
 
             'Method glpk_set_row_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + i + 2, clsGLPK.GLPK_UP, 0, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMaxValue").Value)
-            'NewMachine=5 is the number of Feed ingredients.
+            clsGLPK.glpk_set_row_bnds(lp, 2 * NewFeedCount + i + 2, clsGLPK.GLPK_UP, 0, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMaxValue").Value)
+            'NewFeedCount=5 is the number of Feed ingredients.
 
             'Method glpk_set_row_bnds(integer,integer,integer,double,double)
-            clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + NewPropertyCount + i + 2, clsGLPK.GLPK_LO, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMinValue").Value, 0)
-            'NewMachine=5 is the number of Feed ingredients. 
+            clsGLPK.glpk_set_row_bnds(lp, 2 * NewFeedCount + NewPropertyCount + i + 2, clsGLPK.GLPK_LO, dgvOptimizeMixProperty.Rows(PropRow).Cells("AsMinValue").Value, 0)
+            'NewFeedCount=5 is the number of Feed ingredients. 
 
             'Method glpk_set_col_bnds(integer,integer,integer,double,double)
             clsGLPK.glpk_set_col_bnds(lp, i + 1, clsGLPK.GLPK_LO, 0, 0)
-            'NewMachine=5 is the number of Feed ingredients.
+            'NewFeedCount=5 is the number of Feed ingredients.
 
             'Above 2 statement for lower and upper boundary of Non-ingredient constraints (having no columns)
         Next
 
         'Now Dry Matter Nutrient portion is the last part of Constraints. So, here the lowerBound is 1 and upperBound is also 1 and type is EQUAL '= 
-        clsGLPK.glpk_set_row_bnds(lp, 2 * NewMachine + 1, clsGLPK.GLPK_FX, 1, 1)
+        clsGLPK.glpk_set_row_bnds(lp, 2 * NewFeedCount + 1, clsGLPK.GLPK_FX, 1, 1)
 
 
         'Constraint Matrix from LHS
         Dim count As Integer
         Dim tnz As Integer
         Dim row As Integer
-        ' Two n×n blocks are filled in one pass, with n = NewMachine. Entries 1..n² go to rows
+        ' Two n×n blocks are filled in one pass, with n = NewFeedCount. Entries 1..n² go to rows
         ' 1..n (the upper share limits) and entries n²+1..2n² go to rows n+1..2n (the lower share
         ' limits). With 5 feeds, count covers entries 1..25 and tnz covers entries 26..50.
-        tnz = NewMachine * NewMachine + 1
+        tnz = NewFeedCount * NewFeedCount + 1
         count = 1
-        For i = 0 To NewMachine - 1
-            For j = 0 To NewMachine - 1
+        For i = 0 To NewFeedCount - 1
+            For j = 0 To NewFeedCount - 1
                 ' AA(i, i) is set before row i is read, and nothing else in AA is written. Each
                 ' share row therefore gets 1 under its own feed's column and 0 under every other
                 ' column, so it limits only that feed.
@@ -157,7 +157,7 @@ Partial Public Class frmMixOptimize
                 ja(count) = j + 1
                 ja(tnz) = j + 1
                 ia(count) = i + 1
-                ia(tnz) = NewMachine + i + 1
+                ia(tnz) = NewFeedCount + i + 1
                 ar(tnz) = AA(i, j)
                 ar(count) = AA(i, j)
                 count = count + 1
@@ -168,7 +168,7 @@ Partial Public Class frmMixOptimize
         ' After the double loop, tnz equals 2n²+1. These n entries form the single dry-matter row.
         ' Its row number is the last lower-limit row plus one (2n+1), and every column has
         ' coefficient 1. With the equality bounds of 1 and 1, the shares must add up to exactly 1.
-        For row = 0 To NewMachine - 1
+        For row = 0 To NewFeedCount - 1
             ja(tnz + row) = row + 1
             ia(tnz + row) = ia(tnz - 1) + 1
             ar(tnz + row) = 1 'create the upper and lowebound all 1 in diagonal elemnt
@@ -176,12 +176,12 @@ Partial Public Class frmMixOptimize
 
 
         'The constraint LHS part is done here as each Vars are like dual vars (2 in one column).
-        'So, we need to take 2 rows with the column for the (2 * k * NewMachine)
+        'So, we need to take 2 rows with the column for the (2 * k * NewFeedCount)
 
         'Set the constraint LHS for the Ingredients Diagonal part
-        ReDim BValue(0 To NewPropertyCount - 1, 0 To NewMachine) 'Like int [][]   BValue=int[NewPropertyCount][NewMachine+1]
+        ReDim BValue(0 To NewPropertyCount - 1, 0 To NewFeedCount) 'Like int [][]   BValue=int[NewPropertyCount][NewFeedCount+1]
         For i = 0 To NewPropertyCount - 1
-            For j = 1 To NewMachine
+            For j = 1 To NewFeedCount
                 Dim FI As FeedIngredient = CType(dgvOptimizeMixIngredients.Rows(j - 1).DataBoundItem, FeedIngredient)
                 PropRow = PropCheck(i)
                 AnotherString = dgvOptimizeMixProperty.Rows(PropRow).Cells("AnotherProperty").Value
@@ -191,24 +191,24 @@ Partial Public Class frmMixOptimize
                 BValue(i, j) = FI.GetType().GetProperty(AnotherString).GetValue(FI, Nothing)
 
                 'B = 2(count column) * 5(rowLoop)
-                ja(j + row - 1 + tnz + 2 * i * NewMachine) = j
-                ' The For loop over row above has ended, so row now holds NewMachine. That makes j
+                ja(j + row - 1 + tnz + 2 * i * NewFeedCount) = j
+                ' The For loop over row above has ended, so row now holds NewFeedCount. That makes j
                 ' + row - 1 + tnz start right after the dry-matter entries. ia(tnz + row - 1) is
                 ' the dry-matter row number, 2n+1.
-                ia(j + row - 1 + tnz + 2 * i * NewMachine) = ia(tnz + row - 1) + 1 + 2 * i 'tnz = 51(max) & row=10
+                ia(j + row - 1 + tnz + 2 * i * NewFeedCount) = ia(tnz + row - 1) + 1 + 2 * i 'tnz = 51(max) & row=10
 
                 'next column multiply by rowloop 
-                ar(j + row - 1 + tnz + i * NewMachine) = BValue(i, j)
-                ia(j + row + tnz + NewMachine - 1 + 2 * i * NewMachine) = ia(tnz + row - 1) + 2 + 2 * i
-                ja(j + row + tnz + NewMachine - 1 + 2 * i * NewMachine) = j
-                ar(j + row + tnz - 1 + i * NewMachine + PrpCount * NewMachine) = BValue(i, j)
+                ar(j + row - 1 + tnz + i * NewFeedCount) = BValue(i, j)
+                ia(j + row + tnz + NewFeedCount - 1 + 2 * i * NewFeedCount) = ia(tnz + row - 1) + 2 + 2 * i
+                ja(j + row + tnz + NewFeedCount - 1 + 2 * i * NewFeedCount) = j
+                ar(j + row + tnz - 1 + i * NewFeedCount + PrpCount * NewFeedCount) = BValue(i, j)
             Next
         Next
 
         'Sets the constraint LHS with the values from the matrix
         'How many rows and columns in the constraint matrix?
 
-        clsGLPK.glpk_load_matrix(lp, (2 * NewMachine + 1 + 2 * NewPropertyCount) * NewMachine, ia(0), ja(0), ar(0))
+        clsGLPK.glpk_load_matrix(lp, (2 * NewFeedCount + 1 + 2 * NewPropertyCount) * NewFeedCount, ia(0), ja(0), ar(0))
         'load all the constraint matrix from ia[], ja[], ar[]
 
 
@@ -240,11 +240,11 @@ Partial Public Class frmMixOptimize
             ' DryMatterPercent is captured here, before NewloadOptimizeMixProperty runs. The
             ' solution report prints these values as Given DM % and reads the same cells again
             ' afterwards as Optimal DM%.
-            Dim lbFirst(NewMachine) As Decimal
+            Dim lbFirst(NewFeedCount) As Decimal
             'to store the DM value of the variable cells in the solution
             FeedRow = 0
 
-            For i = 0 To NewMachine - 1
+            For i = 0 To NewFeedCount - 1
                 FeedRow = MainFeedCheck(i)
                 lbFirst(i) = dgvOptimizeMixIngredients.Rows(FeedRow).Cells("DryMatterPercent").Value
             Next
@@ -323,19 +323,19 @@ Partial Public Class frmMixOptimize
             Dim index As Integer
             Dim FeedRow2 As Integer
 
-            For index = 0 To NewMachine - 1
+            For index = 0 To NewFeedCount - 1
                 FeedRow2 = MainFeedCheck(index)
                 dtxRatio.Cells(index + 1, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow2).Cells("FeedName").Value
                 ' Each feed is named twice: once on its upper-limit row i+1 and once on its
                 ' lower-limit row n+i+1.
-                dtxRatio.Cells(index + NewMachine + 1, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow2).Cells("FeedName").Value
+                dtxRatio.Cells(index + NewFeedCount + 1, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow2).Cells("FeedName").Value
                 dtxRatio.Rows(index + count1).Style.BackColor = Color.WhiteSmoke
                 count1 = count1 + 1
             Next
 
             ' The nutrient names start after the dry-matter row 2n+1. The maximum rows begin at
             ' 2n+2 and the minimum rows p rows further down, matching the bounds set earlier.
-            index = 2 * NewMachine + 1
+            index = 2 * NewFeedCount + 1
             count1 = 1
             FeedRow2 = 0
 
@@ -355,7 +355,7 @@ Partial Public Class frmMixOptimize
 
             ' ar is read in order from entry 1, n values per row, so table cell (r, c) receives
             ' entry (r-1)*n + c. This depends on the triplets having been written row by row.
-            For index = 1 To rowsNumber  'or we can put as well 2 * NewMachine + 1 + 2 * NewPropertyCount
+            For index = 1 To rowsNumber  'or we can put as well 2 * NewFeedCount + 1 + 2 * NewPropertyCount
                 col1 = 1
                 Do Until col1 > clsGLPK.glpk_get_num_cols(lp)
                     dtxRatio.Cells(index, col1).Text = ar(count1)
@@ -366,38 +366,38 @@ Partial Public Class frmMixOptimize
 
             index = 0
             Dim rowsNumber2 As Integer = clsGLPK.glpk_get_num_rows(lp)
-            For index = 1 To rowsNumber2  'or we can put as well 2 * NewMachine + 1 + 2 * NewPropertyCount
+            For index = 1 To rowsNumber2  'or we can put as well 2 * NewFeedCount + 1 + 2 * NewPropertyCount
                 ' The relation sign is read back from the solver's row type rather than from the
                 ' grids. GLPK_UP prints as <=, GLPK_LO as >=, and GLPK_FX, the dry-matter equality, as =.
                 If clsGLPK.glpk_get_row_type(lp, index) = clsGLPK.GLPK_UP Then
-                    dtxRatio.Cells(index, NewMachine + 1).Text = "<=" 'for <=
+                    dtxRatio.Cells(index, NewFeedCount + 1).Text = "<=" 'for <=
                 End If
                 If clsGLPK.glpk_get_row_type(lp, index) = clsGLPK.GLPK_LO Then
-                    dtxRatio.Cells(index, NewMachine + 1).Text = ">=" 'for >=
+                    dtxRatio.Cells(index, NewFeedCount + 1).Text = ">=" 'for >=
                 End If
                 If clsGLPK.glpk_get_row_type(lp, index) = clsGLPK.GLPK_FX Then
-                    dtxRatio.Cells(index, NewMachine + 1).Text = "=" 'for =
+                    dtxRatio.Cells(index, NewFeedCount + 1).Text = "=" 'for =
                     dtxRatio.Rows(index).Style.BackColor = Color.WhiteSmoke
                 End If
             Next
 
             index = 0
-            Dim numVar As Integer = NewMachine
+            Dim numVar As Integer = NewFeedCount
             For index = 1 To numVar
-                dtxRatio.Cells(index, NewMachine + 2).Text = clsGLPK.glpk_get_row_ub(lp, index)
-                dtxRatio.Cells(index + NewMachine, NewMachine + 2).Text = clsGLPK.glpk_get_row_lb(lp, index)
+                dtxRatio.Cells(index, NewFeedCount + 2).Text = clsGLPK.glpk_get_row_ub(lp, index)
+                dtxRatio.Cells(index + NewFeedCount, NewFeedCount + 2).Text = clsGLPK.glpk_get_row_lb(lp, index)
             Next
             ' The dry-matter row is fixed at 1 in both bounds, so one value stands for both.
-            dtxRatio.Cells(2 * NewMachine + 1, NewMachine + 2).Text = 1 'for the upper and lowebound (=1) in Dry Matter
+            dtxRatio.Cells(2 * NewFeedCount + 1, NewFeedCount + 2).Text = 1 'for the upper and lowebound (=1) in Dry Matter
 
             index = 0
-            index1 = 2 * NewMachine + 1
+            index1 = 2 * NewFeedCount + 1
             Dim endIndex = NewPropertyCount
             ' index + index1 is 2n+1+index. This reads the nutrient upper bounds from rows 2n+2
             ' onward and the lower bounds p rows further down.
             For index = 1 To endIndex
-                dtxRatio.Cells(index + index1, NewMachine + 2).Text = clsGLPK.glpk_get_row_ub(lp, index + index1)
-                dtxRatio.Cells(index + index1 + NewPropertyCount, NewMachine + 2).Text = clsGLPK.glpk_get_row_lb(lp, index + index1 + NewPropertyCount)
+                dtxRatio.Cells(index + index1, NewFeedCount + 2).Text = clsGLPK.glpk_get_row_ub(lp, index + index1)
+                dtxRatio.Cells(index + index1 + NewPropertyCount, NewFeedCount + 2).Text = clsGLPK.glpk_get_row_lb(lp, index + index1 + NewPropertyCount)
             Next
             C1PrintDocument1.EndDoc() 'This is saving the report to Temp Solution
             C1PrintDocument1.Generate() 'This is saving the first instance of the report template by generating it
@@ -458,7 +458,7 @@ Partial Public Class frmMixOptimize
             Dim FeedRow3 As Integer = 0
             Dim index4 As Integer = 1
 
-            Do While i <= NewMachine - 1
+            Do While i <= NewFeedCount - 1
                 FeedRow3 = MainFeedCheck(i)
                 tblReport.Cells(i + 7, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow3).Cells("FeedName").Value
                 tblReport.Cells(i + 7, 1).Text = lbFirst(i)
@@ -470,46 +470,46 @@ Partial Public Class frmMixOptimize
             Loop
 
             'Solution Report Constraint Cells
-            tblReport.Cells(7 + NewMachine, 0).Text = System.Environment.NewLine & "Constraint Cells" & System.Environment.NewLine & System.Environment.NewLine
-            tblReport.Cells(7 + NewMachine, 0).Style.FontSize = 14
-            tblReport.Rows(7 + NewMachine).Style.BackColor = Color.White
-            tblReport.Cells(7 + NewMachine + 1, 0).Text = "Constraint Name"
-            tblReport.Cells(7 + NewMachine + 1, 1).Text = "Cell Value"
-            tblReport.Cells(7 + NewMachine + 1, 2).Text = "Slack"
-            tblReport.Rows(7 + NewMachine + 1).Style.BackColor = Color.WhiteSmoke
+            tblReport.Cells(7 + NewFeedCount, 0).Text = System.Environment.NewLine & "Constraint Cells" & System.Environment.NewLine & System.Environment.NewLine
+            tblReport.Cells(7 + NewFeedCount, 0).Style.FontSize = 14
+            tblReport.Rows(7 + NewFeedCount).Style.BackColor = Color.White
+            tblReport.Cells(7 + NewFeedCount + 1, 0).Text = "Constraint Name"
+            tblReport.Cells(7 + NewFeedCount + 1, 1).Text = "Cell Value"
+            tblReport.Cells(7 + NewFeedCount + 1, 2).Text = "Slack"
+            tblReport.Rows(7 + NewFeedCount + 1).Style.BackColor = Color.WhiteSmoke
 
             i = 0
             index4 = 1
             Dim FeedRow4 As Integer = 0
 
-            Do While i <= NewMachine - 1
+            Do While i <= NewFeedCount - 1
                 FeedRow4 = MainFeedCheck(i)
-                tblReport.Cells(2 * i + 7 + NewMachine + 2, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("FeedName").Value
+                tblReport.Cells(2 * i + 7 + NewFeedCount + 2, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("FeedName").Value
                 ' Each feed takes two consecutive table rows: the upper-limit slack (AsOptMax
                 ' minus the share) and then the lower-limit slack (the share minus AsOptMin). Both
                 ' are divided by 100 to match the fractional scale. With 5 feeds, feed 0 uses rows
                 ' 14 and 15.
-                tblReport.Cells(2 * i + 7 + NewMachine + 2, 2).Text = (dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("AsOptMax").Value - dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("DryMatterPercent").Value) / 100 'It will multiply as 1 is for DM
+                tblReport.Cells(2 * i + 7 + NewFeedCount + 2, 2).Text = (dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("AsOptMax").Value - dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("DryMatterPercent").Value) / 100 'It will multiply as 1 is for DM
                 ' index4 is i + 1 at this point, so this row is always the one right below the
                 ' upper-slack row written above.
-                tblReport.Cells(7 + NewMachine + 2 + i + index4, 2).Text = (dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("DryMatterPercent").Value - dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("AsOptMin").Value) / 100
-                tblReport.Rows(2 * i + 7 + NewMachine + 2).Style.FontBold = False 'interior headers
-                tblReport.Rows(2 * i + 7 + NewMachine + 2).Style.BackColor = Color.White
-                tblReport.Rows(7 + NewMachine + 2 + i + index4).Style.BackColor = Color.WhiteSmoke
-                tblReport.Cells(7 + NewMachine + 2 + i + index4, 2).Style.FontBold = False
+                tblReport.Cells(7 + NewFeedCount + 2 + i + index4, 2).Text = (dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("DryMatterPercent").Value - dgvOptimizeMixIngredients.Rows(FeedRow4).Cells("AsOptMin").Value) / 100
+                tblReport.Rows(2 * i + 7 + NewFeedCount + 2).Style.FontBold = False 'interior headers
+                tblReport.Rows(2 * i + 7 + NewFeedCount + 2).Style.BackColor = Color.White
+                tblReport.Rows(7 + NewFeedCount + 2 + i + index4).Style.BackColor = Color.WhiteSmoke
+                tblReport.Cells(7 + NewFeedCount + 2 + i + index4, 2).Style.FontBold = False
                 i = i + 1
                 index4 = index4 + 1
             Loop
 
-            i = 2 * NewMachine
+            i = 2 * NewFeedCount
             index4 = 1
             Dim index6 As Integer = 0
             Dim PropRow2 As Integer = 0
 
             While index6 <= NewPropertyCount - 1
                 PropRow2 = PropCheck(index6)
-                tblReport.Cells(i + index4 + 7 + NewMachine + 2, 0).Text = dgvOptimizeMixProperty.Rows(PropRow2).Cells("PropertyName").Value
-                tblReport.Cells(i + NewPropertyCount + index4 + 7 + NewMachine + 2, 0).Text = dgvOptimizeMixProperty.Rows(PropRow2).Cells("PropertyName").Value
+                tblReport.Cells(i + index4 + 7 + NewFeedCount + 2, 0).Text = dgvOptimizeMixProperty.Rows(PropRow2).Cells("PropertyName").Value
+                tblReport.Cells(i + NewPropertyCount + index4 + 7 + NewFeedCount + 2, 0).Text = dgvOptimizeMixProperty.Rows(PropRow2).Cells("PropertyName").Value
                 tblReport.Cols(2).Style.FontBold = False
                 tblReport.Cols(0).Style.FontBold = False
                 index6 = index6 + 1
@@ -520,8 +520,8 @@ Partial Public Class frmMixOptimize
             While i < clsGLPK.glpk_get_num_rows(lp)
                 ' The cell values are taken from the coefficient array ar and not from the solver,
                 ' so they are not recomputed per solution.
-                tblReport.Cells(i + 7 + NewMachine + 2, 1).Text = ar(2 * i + i + 1) 'It will multiply as 1 is for DM
-                tblReport.Cells(i + 7 + NewMachine + 2, 1).Style.FontBold = False
+                tblReport.Cells(i + 7 + NewFeedCount + 2, 1).Text = ar(2 * i + i + 1) 'It will multiply as 1 is for DM
+                tblReport.Cells(i + 7 + NewFeedCount + 2, 1).Style.FontBold = False
                 i = i + 1
             End While
 
@@ -611,7 +611,7 @@ Partial Public Class frmMixOptimize
             Dim FeedRow6 As Integer = 0
             Dim index8 As Integer = 1
 
-            While i <= NewMachine - 1
+            While i <= NewFeedCount - 1
                 FeedRow6 = MainFeedCheck(i)
                 tblVariable.Cells(i + 5, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow6).Cells("FeedName").Value
                 tblVariable.Cells(i + 5, 1).Text = dgvOptimizeMixIngredients.Rows(FeedRow6).Cells("DryMatterPercent").Value
@@ -628,35 +628,35 @@ Partial Public Class frmMixOptimize
             'Second Sensitivity Report Cells
             '--------------------------------------------------------------------------------------------------
             'constraint cells sub-header
-            tblVariable.Cells(5 + NewMachine, 0).Text = System.Environment.NewLine & "Constraints" & System.Environment.NewLine & System.Environment.NewLine
-            tblVariable.Cells(5 + NewMachine, 0).Style.FontSize = 14
-            tblVariable.Cells(5 + NewMachine, 0).SpanCols = 2
-            tblVariable.Rows(5 + NewMachine).Style.BackColor = Color.White
-            tblVariable.Cells(5 + NewMachine + 1, 0).Text = "Constraint"
-            tblVariable.Cells(5 + NewMachine + 2, 0).Text = "Name"
-            tblVariable.Cells(5 + NewMachine + 1, 1).Text = "Final"
-            tblVariable.Cells(5 + NewMachine + 2, 1).Text = "Value"
-            tblVariable.Cells(5 + NewMachine + 1, 2).Text = "Shadow"
-            tblVariable.Cells(5 + NewMachine + 2, 2).Text = "Price"
-            tblVariable.Cells(5 + NewMachine + 1, 3).Text = "Constraint"
-            tblVariable.Cells(5 + NewMachine + 2, 3).Text = "RHS"
-            tblVariable.Cells(5 + NewMachine + 1, 4).Text = "Allowable"
-            tblVariable.Cells(5 + NewMachine + 2, 4).Text = "Increase"
-            tblVariable.Cells(5 + NewMachine + 1, 5).Text = "Allowable"
-            tblVariable.Cells(5 + NewMachine + 2, 5).Text = "Decrease"
-            tblVariable.Rows(5 + NewMachine + 1).Style.BackColor = Color.WhiteSmoke
-            tblVariable.Rows(5 + NewMachine + 2).Style.BackColor = Color.WhiteSmoke
+            tblVariable.Cells(5 + NewFeedCount, 0).Text = System.Environment.NewLine & "Constraints" & System.Environment.NewLine & System.Environment.NewLine
+            tblVariable.Cells(5 + NewFeedCount, 0).Style.FontSize = 14
+            tblVariable.Cells(5 + NewFeedCount, 0).SpanCols = 2
+            tblVariable.Rows(5 + NewFeedCount).Style.BackColor = Color.White
+            tblVariable.Cells(5 + NewFeedCount + 1, 0).Text = "Constraint"
+            tblVariable.Cells(5 + NewFeedCount + 2, 0).Text = "Name"
+            tblVariable.Cells(5 + NewFeedCount + 1, 1).Text = "Final"
+            tblVariable.Cells(5 + NewFeedCount + 2, 1).Text = "Value"
+            tblVariable.Cells(5 + NewFeedCount + 1, 2).Text = "Shadow"
+            tblVariable.Cells(5 + NewFeedCount + 2, 2).Text = "Price"
+            tblVariable.Cells(5 + NewFeedCount + 1, 3).Text = "Constraint"
+            tblVariable.Cells(5 + NewFeedCount + 2, 3).Text = "RHS"
+            tblVariable.Cells(5 + NewFeedCount + 1, 4).Text = "Allowable"
+            tblVariable.Cells(5 + NewFeedCount + 2, 4).Text = "Increase"
+            tblVariable.Cells(5 + NewFeedCount + 1, 5).Text = "Allowable"
+            tblVariable.Cells(5 + NewFeedCount + 2, 5).Text = "Decrease"
+            tblVariable.Rows(5 + NewFeedCount + 1).Style.BackColor = Color.WhiteSmoke
+            tblVariable.Rows(5 + NewFeedCount + 2).Style.BackColor = Color.WhiteSmoke
 
             ' The constraint list starts at row 8 + n, right after the two sub-header rows. Each
             ' feed takes two rows: its name goes on the first row and the second row is shaded.
-            i = 8 + NewMachine
+            i = 8 + NewFeedCount
             '------------------------------
             index6 = 0
             index8 = 1
             Dim FeedRow7 As Integer = 0
 
 
-            Do While index6 <= NewMachine - 1
+            Do While index6 <= NewFeedCount - 1
                 FeedRow7 = MainFeedCheck(index6)
                 tblVariable.Cells(2 * index6 + i, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow7).Cells("FeedName").Value
                 tblVariable.Cells(2 * index6 + i, 0).Style.FontBold = False 'interior headers
@@ -665,8 +665,8 @@ Partial Public Class frmMixOptimize
                 index6 = index6 + 1
             Loop
 
-            i = 9 + NewMachine
-            index6 = 2 * NewMachine
+            i = 9 + NewFeedCount
+            index6 = 2 * NewFeedCount
             index8 = 1
             '------------------------------------
             Dim index9 As Integer = 0
@@ -682,7 +682,7 @@ Partial Public Class frmMixOptimize
             '------------------------------------
 
             i = 0
-            index6 = 8 + NewMachine
+            index6 = 8 + NewFeedCount
             ' One row is unbolded for each GLPK row, starting at the first constraint row. This
             ' keeps the body rows plain while the headers stay bold.
             Do While i < clsGLPK.glpk_get_num_rows(lp)
@@ -765,7 +765,7 @@ Partial Public Class frmMixOptimize
             Dim FeedRow9 As Integer = 0
             ' Only the name and the solved share are filled in. The limit and objective columns
             ' from the heading block stay empty.
-            While i <= NewMachine - 1
+            While i <= NewFeedCount - 1
                 FeedRow9 = MainFeedCheck(i)
                 tblReport4.Cells(i, 0).Text = dgvOptimizeMixIngredients.Rows(FeedRow9).Cells("FeedName").Value
                 tblReport4.Cells(i, 1).Text = dgvOptimizeMixIngredients.Rows(FeedRow9).Cells("DryMatterPercent").Value

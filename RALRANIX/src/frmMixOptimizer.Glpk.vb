@@ -171,12 +171,12 @@ Partial Public Class frmMixOptimizer
         parm.it_lim = CLng(Convert.ToDouble(Me.TextBox1.Text, System.Globalization.CultureInfo.InvariantCulture))
         parm.tm_lim = CLng(Convert.ToDouble(Me.TextBox2.Text, System.Globalization.CultureInfo.InvariantCulture))
         parm.tol_bnd = Convert.ToDouble(Me.TextBox3.Text, System.Globalization.CultureInfo.InvariantCulture)
-        Dim mipper As Long
-        mipper = GlpkInterop.glp_simplex(lp, parm)
+        Dim simplexResult As Long
+        simplexResult = GlpkInterop.glp_simplex(lp, parm)
 
         ' Zero only means the simplex ran. Whether the result is usable is decided by the status
         ' check below, and any non-zero code skips the grids and reports entirely.
-        If mipper = 0 Then
+        If simplexResult = 0 Then
             Dim status As Integer
             status = GlpkInterop.glp_get_status(lp)
             ' The grid and all three reports change only on an optimal status. The other statuses
@@ -195,11 +195,9 @@ Partial Public Class frmMixOptimizer
                 Next
 
                 '##Alter the DM of not selected feeds
-                Dim FeedCount As Integer = C1TrueDBGrid2.RowCount - 1
-
                 ' Unchecked feeds get 0, so the DM column of the whole grid describes only the
                 ' optimized mix.
-                For j = 0 To FeedCount
+                For j = 0 To C1TrueDBGrid2.RowCount - 1
                     If C1TrueDBGrid2(j, MixFeed_Checked) = False Then
                         C1TrueDBGrid2(j, MixFeed_DM) = 0
                     End If
@@ -878,28 +876,28 @@ Partial Public Class frmMixOptimizer
 
         Else
 
-            If mipper = GlpkInterop.GLP_EBADB Then
+            If simplexResult = GlpkInterop.GLP_EBADB Then
                 MessageBox.Show("Unable to start the search, because the initial basis speci" & vbFormFeed & "ed in the problem object is invalid" & _
                                 "|" & "the number of basic (auxiliary and structural) " & "variables is not the same as the number of rows in" & " the problem object", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_ESING Then
+            ElseIf simplexResult = GlpkInterop.GLP_ESING Then
                 MessageBox.Show("Unable to start the search, because the basis " & "matrix corresponding to the initial basis is singu" & "lar within the working precision.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_ECOND Then
+            ElseIf simplexResult = GlpkInterop.GLP_ECOND Then
                 MessageBox.Show("Unable to start the search, because the basis " & "matrix corresponding to the initial basis is ill-c" & "onditioned, i.e. its condition number is too large.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_EBOUND Then
+            ElseIf simplexResult = GlpkInterop.GLP_EBOUND Then
                 MessageBox.Show("Unable to start the search, because some double-" & "bounded (auxiliary or structural) variables have inco" & "rrect bounds.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_EFAIL Then
+            ElseIf simplexResult = GlpkInterop.GLP_EFAIL Then
                 MessageBox.Show("The search was prematurely terminated due to the sol" & "ver failure.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_EOBJLL Then
+            ElseIf simplexResult = GlpkInterop.GLP_EOBJLL Then
                 MessageBox.Show("The search was prematurely terminated, because the o" & "bjective function being maximized has reached its lower" & " limit and continues decreasing (the dual simplex only).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_EOBJUL Then
+            ElseIf simplexResult = GlpkInterop.GLP_EOBJUL Then
                 MessageBox.Show("The search was prematurely terminated, because the o" & "bjective function being minimized has reached its uppe" & "r limit and continues increasing (the dual simplex only).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_EITLIM Then
+            ElseIf simplexResult = GlpkInterop.GLP_EITLIM Then
                 MessageBox.Show("The search was prematurely terminated, because the s" & "implex iteration limit has been exceeded.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_ETMLIM Then
+            ElseIf simplexResult = GlpkInterop.GLP_ETMLIM Then
                 MessageBox.Show("The search was prematurely terminated, because the t" & "ime limit has been exceeded.", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_ENOPFS Then
+            ElseIf simplexResult = GlpkInterop.GLP_ENOPFS Then
                 MessageBox.Show("The LP problem instance has no primal feasible solut" & "ion (only if the LP presolver is used).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf mipper = GlpkInterop.GLP_ENODFS Then
+            ElseIf simplexResult = GlpkInterop.GLP_ENODFS Then
                 MessageBox.Show("The LP problem instance has no dual feasible solutio" & "n (only if the LP presolver is used).", "Mix Optimizer - GLPK 4.65", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 

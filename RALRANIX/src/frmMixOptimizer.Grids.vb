@@ -234,7 +234,7 @@ Partial Public Class frmMixOptimizer
             End With
 
             With C1TrueDBGrid2
-                Dim CommaString As String
+                Dim caption As String
                 'Hide all column fields
                 For i As Integer = 0 To C1TrueDBGrid2.Columns.Count - 1
                     With .Splits(0).DisplayColumns(i)
@@ -247,89 +247,89 @@ Partial Public Class frmMixOptimizer
                     .Visible = True
                     .AllowSizing = False
                 End With
-                CommaString = CommonHelper.languageResourceManager.GetString("STR_FEED_NAME")
-                If CommaString Is Nothing Then
-                    CommaString = "Feeds"
+                caption = CommonHelper.languageResourceManager.GetString("STR_FEED_NAME")
+                If caption Is Nothing Then
+                    caption = "Feeds"
                 End If
 
-                .Columns("FeedName").Caption = CommaString
+                .Columns("FeedName").Caption = caption
                 ' Display columns are looked up by the caption just assigned, so the caption and
                 ' the lookup must use the same string.
-                With .Splits(0).DisplayColumns(CommaString)
+                With .Splits(0).DisplayColumns(caption)
                     .Visible = True
                     .AllowSizing = True
                     .Locked = True
                     .Style.BackColor = Color.LightSteelBlue
                 End With
 
-                CommaString = CommonHelper.languageResourceManager.GetString("STR_FEED_PRICE")
+                caption = CommonHelper.languageResourceManager.GetString("STR_FEED_PRICE")
                 If IsMetric Then
-                    If CommaString Is Nothing Then
-                        CommaString = "$/kg"
+                    If caption Is Nothing Then
+                        caption = "$/kg"
                     End If
                 Else
-                    If CommaString Is Nothing Then
-                        CommaString = "$/lb"
+                    If caption Is Nothing Then
+                        caption = "$/lb"
                     End If
                 End If
                 With .Columns("FeedPrice")
-                    .Caption = CommaString
+                    .Caption = caption
                     .NumberFormat = CommonHelper.FeedNavFields_FormatString
                 End With
-                With .Splits(0).DisplayColumns(CommaString)
+                With .Splits(0).DisplayColumns(caption)
                     .Visible = True
                     .Locked = False
                     .AllowSizing = True
                 End With
 
-                CommaString = CommonHelper.languageResourceManager.GetString("STR_DRY_PERCENT")
-                If CommaString Is Nothing Then
-                    CommaString = "Soln %"
+                caption = CommonHelper.languageResourceManager.GetString("STR_DRY_PERCENT")
+                If caption Is Nothing Then
+                    caption = "Soln %"
                 End If
                 With .Columns("DryMatterPercent")
-                    .Caption = CommaString
+                    .Caption = caption
                     .NumberFormat = CommonHelper.FeedNavFields_FormatString
                 End With
-                With .Splits(0).DisplayColumns(CommaString)
+                With .Splits(0).DisplayColumns(caption)
                     .Visible = True
                     .Locked = False
                     .AllowSizing = True
                 End With
 
-                CommaString = CommonHelper.languageResourceManager.GetString("STR_OPT_MIN")
-                If CommaString Is Nothing Then
-                    CommaString = "Min"
+                caption = CommonHelper.languageResourceManager.GetString("STR_OPT_MIN")
+                If caption Is Nothing Then
+                    caption = "Min"
                 End If
                 With .Columns("OptMin")
-                    .Caption = CommaString
+                    .Caption = caption
                     .NumberFormat = CommonHelper.FeedNavFields_FormatString
                 End With
-                With .Splits(0).DisplayColumns(CommaString)
+                With .Splits(0).DisplayColumns(caption)
                     .Visible = True
                     .Locked = False
                     .AllowSizing = True
                 End With
 
-                CommaString = CommonHelper.languageResourceManager.GetString("STR_OPT_MAX")
-                If CommaString Is Nothing Then
-                    CommaString = "Max"
+                caption = CommonHelper.languageResourceManager.GetString("STR_OPT_MAX")
+                If caption Is Nothing Then
+                    caption = "Max"
                 End If
                 With .Columns("OptMax")
-                    .Caption = CommaString
+                    .Caption = caption
                     .NumberFormat = CommonHelper.FeedNavFields_FormatString
                 End With
-                With .Splits(0).DisplayColumns(CommaString)
+                With .Splits(0).DisplayColumns(caption)
                     .Visible = True
                     .Locked = False
                     .AllowSizing = True
                 End With
 
-                CommaString = CommonHelper.languageResourceManager.GetString("STR_FEED_ID")
-                If CommaString Is Nothing Then
-                    CommaString = "Feed ID"
+                caption = CommonHelper.languageResourceManager.GetString("STR_FEED_ID")
+                If caption Is Nothing Then
+                    caption = "Feed ID"
                 End If
-                .Columns("FeedID").Caption = CommaString
-                With .Splits(0).DisplayColumns(CommaString)
+                .Columns("FeedID").Caption = caption
+                With .Splits(0).DisplayColumns(caption)
                     .Visible = False
                     .Locked = True
                     .AllowSizing = False
@@ -449,13 +449,13 @@ Partial Public Class frmMixOptimizer
                 Dim keys() As String = {"STR_PROPERTY", "STR_VALUE", "STR_MIN", "STR_MAX"}
                 Dim captions() As String = {"Property", "Value", "Min", "Max"}
                 For i As Integer = 0 To fields.Length - 1
-                    Dim CommaString As String = CommonHelper.languageResourceManager.GetString(keys(i))
-                    If CommaString Is Nothing Then
-                        CommaString = captions(i)
+                    Dim caption As String = CommonHelper.languageResourceManager.GetString(keys(i))
+                    If caption Is Nothing Then
+                        caption = captions(i)
                     End If
-                    .Columns(fields(i)).Caption = CommaString
+                    .Columns(fields(i)).Caption = caption
                     If i > 0 Then .Columns(fields(i)).NumberFormat = CommonHelper.FeedNavFields_FormatString
-                    With .Splits(0).DisplayColumns(CommaString)
+                    With .Splits(0).DisplayColumns(caption)
                         .Visible = True
                         .Locked = (i < 2)
                         .AllowSizing = True

@@ -41,7 +41,7 @@ Partial Public Class frmMixOptimizer
         Dim DbgFileMatrixMPS As String
         Dim VariableIndex As Integer = 0
         Dim ResultValIndex As Integer = 0
-        Dim ResultPrice As Decimal = 0
+        Dim ResultPercent As Decimal = 0
         ' Each run names three new temporary .TXT files, which the preview form shows when
         ' CheckBox3 is checked.
         DbgFile = IO.Path.ChangeExtension(My.Computer.FileSystem.GetTempFileName, ".TXT")
@@ -281,7 +281,7 @@ Partial Public Class frmMixOptimizer
                     ' The copy gets the same name with a .TXT extension. File.Copy without
                     ' overwrite throws if that file already exists; the local handler reports it
                     ' and the run continues.
-                    Dim NewFile As String = (System.IO.Path.GetDirectoryName(tmpStr_dbg)) & CType(IO.Path.DirectorySeparatorChar, Char) & System.IO.Path.GetFileNameWithoutExtension(tmpStr_dbg) & ".TXT"
+                    Dim NewFile As String = (System.IO.Path.GetDirectoryName(tmpStr_dbg)) & IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(tmpStr_dbg) & ".TXT"
                     System.IO.File.Copy(tmpStr_dbg, NewFile)
                     Dim Preview As New frmPreview
                     Preview.strFileName = NewFile
@@ -353,8 +353,8 @@ Partial Public Class frmMixOptimizer
                         ' Each rate is a fraction of the mix and becomes a percentage, e.g. 0.275
                         ' becomes 27.5. It is stored in the MixFeed_DM column, which is why Tmp6
                         ' had to copy that column before solving.
-                        ResultPrice = Variables(i) * 100
-                        C1TrueDBGrid2(UsedRow, MixFeed_DM) = ResultPrice
+                        ResultPercent = Variables(i) * 100
+                        C1TrueDBGrid2(UsedRow, MixFeed_DM) = ResultPercent
                     Next
 
                     ' Unchecked ingredients take no part in the model, so their column is set to 0
