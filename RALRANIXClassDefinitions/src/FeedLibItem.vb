@@ -2042,7 +2042,7 @@ Public Class FeedLibItem
     Private _FCT As Decimal
     Private _Alkaloids As Decimal
     Private _Terpenoids As Decimal
-    Private _ODC As Decimal
+    Private _ODC As Decimal 'Other DM Content
 
     ''' <summary>
     ''' The display text is the feed name only. For an item built with the parameterless
