@@ -20,7 +20,7 @@ Public Class RetrieveFeedLibraryPresenter
         Dim dbFullPath As String = ""
         Dim flag = False
 
-        If Trim(connString) Is Nothing Then
+        If Trim(connString) = "" Then
             connString = CommonHelper.GetConnectionString(CommonHelper.Master_Database)
         End If
 
@@ -81,7 +81,9 @@ Public Class RetrieveFeedLibraryPresenter
                     Throw ex
                 End If
             Finally
-                conn.Close()
+                If conn IsNot Nothing Then
+                    conn.Close()
+                End If
             End Try
 
         End While
