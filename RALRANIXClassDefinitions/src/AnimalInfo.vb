@@ -278,16 +278,20 @@ Public Class AnimalInfo
 	End Sub
 
 	Public Function RemoveRation(ByVal FeedID As Long) As Boolean
+		Dim countBefore As Integer = RationItems(False).Count
 		For Each tmpStage As StageInfo In Stages
 			tmpStage.RemoveRation(FeedID)
 		Next
+		Return RationItems(False).Count < countBefore
 	End Function
 
 	''' <summary> Remove a Mix from Stages </summary>
 	Public Function RemoveRation(ByVal mixName As String) As Boolean
+		Dim countBefore As Integer = RationItems(False).Count
 		For Each tmpStage As StageInfo In Stages
 			tmpStage.RemoveRation(mixName)
 		Next
+		Return RationItems(False).Count < countBefore
 	End Function
 
 	''' <summary> Remove a Ration from Stages </summary>
