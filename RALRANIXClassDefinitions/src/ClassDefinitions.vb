@@ -575,17 +575,17 @@ Public Class GroupInfo
 
     Public Function RemoveRation(ByVal FeedID As Long) As Boolean
         For Each myAnimal As AnimalInfo In Animals
-            myAnimal.RemoveRation(FeedID)
+            If myAnimal.RemoveRation(FeedID) Then RemoveRation = True
         Next
     End Function
     Public Function RemoveRation(ByVal mixName As String) As Boolean
         For Each objAnimal As AnimalInfo In Animals
-            objAnimal.RemoveRation(mixName)
+            If objAnimal.RemoveRation(mixName) Then RemoveRation = True
         Next
     End Function
 
     Public Function RemoveRation(ByVal objRationInfo As ClassDefinitions.RationInfo) As Boolean
-        If Not objRationInfo.MixName Is String.Empty Then
+        If Not String.IsNullOrEmpty(objRationInfo.MixName) Then
             Return Me.RemoveRation(objRationInfo.MixName)
         Else
             Return Me.RemoveRation(objRationInfo.FeedID)

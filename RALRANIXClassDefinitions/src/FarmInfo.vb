@@ -319,12 +319,12 @@ NextPart:
     ''' </summary>
     Public Function RemoveRation(ByVal FeedID As Long) As Boolean
         For Each GroupObj As GroupInfo In Groups
-            GroupObj.RemoveRation(FeedID)
+            If GroupObj.RemoveRation(FeedID) Then RemoveRation = True
         Next
     End Function
     Public Function RemoveRation(ByVal mixName As String) As Boolean
         For Each GroupObj As GroupInfo In Groups
-            GroupObj.RemoveRation(mixName)
+            If GroupObj.RemoveRation(mixName) Then RemoveRation = True
         Next
     End Function
     ''' <summary>

@@ -730,7 +730,7 @@ Public Class StageInfo
         ' The item is removed inside the For Each but the function returns at once, so the loop
         ' never advances after the list has changed. Only the first matching item is removed.
         For Each ration In RationItems
-            If ration.MixName Is String.Empty And ration.FeedID = FeedID Then
+            If String.IsNullOrEmpty(ration.MixName) And ration.FeedID = FeedID Then
                 RationItems.Remove(ration)
                 Return True
             End If
@@ -763,7 +763,7 @@ Public Class StageInfo
         ' Removal goes by key, not by reference. Mix items are matched by name and plain feeds by
         ' feed id. The item removed is the first one with that key, which need not be
         ' objRationInfo itself. A Nothing argument throws here.
-        If objRationInfo.MixName IsNot String.Empty Then
+        If Not String.IsNullOrEmpty(objRationInfo.MixName) Then
             Return RemoveRation(objRationInfo.MixName)
         Else
             Return RemoveRation(objRationInfo.FeedID)
