@@ -248,13 +248,13 @@ Partial Public Class CommonHelper
             ' keyCode is a character code: 44 is comma, 45 minus, 46 dot, 48 to 57 the digits,
             ' 8 backspace. The minus is accepted only while textVal holds none, and the dot
             ' only while it holds no dot. textVal must not be Nothing.
-            If (((keyCode = 44) And (Not textVal.Contains(","))) Or ((keyCode = 45) And (Not textVal.Contains("-"))) Or ((keyCode = 46) And (Not textVal.Contains("."))) Or ((keyCode >= 48) And (keyCode <= 57)) Or (keyCode = 44) Or (keyCode = 8)) Then
+            If (((keyCode = 44) And (Not textVal.Contains(","))) Or ((keyCode = 45) And (Not textVal.Contains("-"))) Or ((keyCode = 46) And (Not textVal.Contains("."))) Or ((keyCode >= 48) And (keyCode <= 57)) Or (keyCode = 8)) Then
                 ' 8 is Keycode for back key; 46 is Keycode for dot; 48 to 57 is Keycode for numbers from 0 to 9
                 Return True
             End If
         Else 'Check for numeric values only
             ' Same rules as above without the minus, so 45 falls through to False.
-            If (((keyCode = 44) And (Not textVal.Contains(","))) Or ((keyCode = 46) And (Not textVal.Contains("."))) Or ((keyCode >= 48) And (keyCode <= 57)) Or (keyCode = 44) Or (keyCode = 8)) Then
+            If (((keyCode = 44) And (Not textVal.Contains(","))) Or ((keyCode = 46) And (Not textVal.Contains("."))) Or ((keyCode >= 48) And (keyCode <= 57)) Or (keyCode = 8)) Then
                 ' 8 is Keycode for back key; 46 is Keycode for dot; 48 to 57 is Keycode for numbers from 0 to 9
                 Return True
             End If
@@ -681,14 +681,14 @@ Partial Public Class CommonHelper
             ' FileMode.Open throws if the file was removed after the existence check.
             Dim inStream As New FileStream(file1, FileMode.Open)
             Dim inStreamR As New StreamReader(inStream)
-            fileBytes = asciiEncoder.GetBytes(inStreamR.ReadToEnd)
-            Dim fileHash1 As String = asciiEncoder.GetString(md5Hash.ComputeHash(fileBytes))
+            fileBytes = md5Hash.ComputeHash(inStream)
+            Dim fileHash1 As String = Convert.ToBase64String(fileBytes)
             inStreamR.Close()
             inStream.Close()
             inStream = New FileStream(file2, FileMode.Open)
             inStreamR = New StreamReader(inStream)
-            fileBytes = asciiEncoder.GetBytes(inStreamR.ReadToEnd)
-            Dim fileHash2 As String = asciiEncoder.GetString(md5Hash.ComputeHash(fileBytes))
+            fileBytes = md5Hash.ComputeHash(inStream)
+            Dim fileHash2 As String = Convert.ToBase64String(fileBytes)
             inStreamR.Close()
             inStream.Close()
             fileBytes = Nothing
