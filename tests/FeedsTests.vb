@@ -120,6 +120,9 @@ Public Class FeedsTests
         meal.TCT = 5
         meal.SCT = 40
         meal.Calculate_RALRANIX_Fractions()
+        ' The first calculation takes the tannins off NFC, and pool B3 against the C pool it finds.
+        Assert.Equal(CDbl(meal.CHO_DM - meal.NDF + meal.CP * meal.NDIP / 100 - meal.TCT), CDbl(meal.NFC), 6)
+        Assert.Equal(CDbl(meal.CHO_B3_DM * 100 / meal.CHO_DM), CDbl(meal.CHO_B3_CHO), 6)
         ShowMixesTab()
         form.C1Button1.PerformClick()
         Dim mix As FeedMix = sim.FeedMixes.Last()

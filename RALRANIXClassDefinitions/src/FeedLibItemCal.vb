@@ -1143,8 +1143,8 @@ Public Class FeedLibItemCal
         Me.CHO_B1_DM = 0
         Me.CHO_B2_DM = 0
         Me.CHO_B3_DM = 0
-        ' Pool C must start at 0 here, because the first calc_CHO_B3_DM pass in
-        ' Calculate_RALRANIX_Fractions reads it before calc_CHO_C_DM sets it.
+        ' Pool C starts at 0 here. Calculate_RALRANIX_Fractions sets it with calc_CHO_C_DM before
+        ' calc_CHO_B3_DM reads it.
         Me.CHO_C_DM = 0
         Me.CHO_A1_CHO = 0
         Me.CHO_A2_CHO = 0
@@ -1232,8 +1232,8 @@ Public Class FeedLibItemCal
         Me.SCT_DM = 0
         Me.PCT_DM = 0
         Me.FCT_DM = 0
-        ' calc_NFCDM subtracts TDC_DM before calc_TDC_DM refreshes it. The first run after this
-        ' constructor therefore makes no tannin deduction from NFC.
+        ' The first calculation run refreshes TDC_DM from the copied inputs before calc_NFCDM
+        ' subtracts it.
         Me._TDC_DM = 0
         Me.Notes = ""
         Me.isCalcDone = False
@@ -2884,8 +2884,8 @@ Public Class FeedLibItemCal
     End Property
 
     ''' <summary>
-    ''' Written by calc_TDC_DM at the end of a calculation run. It is read earlier in the same run
-    ''' by calc_NFCDM, so a run always deducts the total from the previous run.
+    ''' Written by calc_TDC_DM during a calculation run, before calc_NFCDM reads it, so a run
+    ''' deducts the total from the current inputs.
     ''' </summary>
     <XmlAttribute> Public Property TDC_DM() As Decimal
         Get
@@ -3806,8 +3806,8 @@ Public Class FeedLibItemCal
     End Sub 'calc_SFDM
 
     ''' <summary>
-    ''' Share of NFC from the DM amount. Zero NFC gives 0. The main sequence calls these before
-    ''' calc_NFCDM, so NFC here is the stored value.
+    ''' Share of NFC from the DM amount. Zero NFC gives 0. The main sequence calls these after
+    ''' calc_NFCDM, so NFC here is the value just computed.
     ''' </summary>
     Public Sub calc_AcNFC()
         If Not (NFC = 0) Then
@@ -4325,10 +4325,15 @@ Public Class FeedLibItemCal
             ' property.
             calc_CHODM(Me.AdjCHOforNPN)
 
-            ' These NFC shares divide the stored DM amounts by the NFC value held before
-            ' calc_NFCDM replaces it two steps later. calc_SFNFC runs after the replacement and
-            ' divides by the new NFC. So when NFC changes in this run, the eight shares are taken
-            ' against two different totals.
+            calc_NDFCHO()
+            calc_LigninDM()
+            calc_peNDFDM()
+            ' calc_NFCDM reads TDC_DM, so calc_TDC_DM refreshes it first from the current tannin,
+            ' alkaloid, terpenoid and ODC inputs.
+            calc_TDC_DM()
+            calc_NFCDM(Me.SodiumSulfite, AdjustNFCforTDC)
+            ' These NFC shares divide the stored DM amounts by the NFC just computed, the same
+            ' total calc_SFNFC uses below.
             calc_AcNFC()
             calc_PropNFC()
             calc_ButNFC()
@@ -4336,14 +4341,6 @@ Public Class FeedLibItemCal
             calc_OANFC()
             calc_SugarsNFC()
             calc_StarchNFC()
-            calc_NDFCHO()
-            calc_LigninDM()
-            calc_peNDFDM()
-            ' calc_NFCDM reads TDC_DM, but calc_TDC_DM only refreshes it at the end of this
-            ' method. The deduction therefore uses the tannin total from the previous run or from
-            ' the constructor. Moving calc_TDC_DM earlier would change NFC and every value derived
-            ' from it.
-            calc_NFCDM(Me.SodiumSulfite, AdjustNFCforTDC)
             ' calc_AdjNDFDM clamps AdjNDF_DM to CHO_DM, so it has to follow calc_CHODM. The
             ' AdjNFCforTDC argument it receives has no effect on the result.
             calc_AdjNDFDM(Me.SodiumSulfite, AdjustNFCforTDC)
@@ -4364,12 +4361,10 @@ Public Class FeedLibItemCal
             calc_CHO_A4_DM()
             calc_CHO_B1_DM()
             calc_CHO_B2_DM()
-            ' This first pass of calc_CHO_B3_DM runs before calc_CHO_C_DM. It therefore reads the
-            ' CHO_C_DM left from the previous run, or 0 after the FeedLibItem constructor.
-            ' CHO_B3_CHO below is computed from this value. Moving this line after calc_CHO_C_DM
-            ' changes CHO_B3_CHO for any feed whose C pool changed.
-            calc_CHO_B3_DM()
+            ' calc_CHO_C_DM runs first, so this pass of calc_CHO_B3_DM reads the pool C of this
+            ' run. CHO_B3_CHO below is computed from this value.
             calc_CHO_C_DM()
+            calc_CHO_B3_DM()
 
             calc_CHO_A1_CHO()
             calc_CHO_A2_CHO()
@@ -4663,8 +4658,8 @@ Public Class FeedLibItemCal
         Me.ODC = objFeedLibItem.ODC
 
         ' Clearing the flag is what lets the next Calculate_RALRANIX_Fractions call rederive values
-        ' from the new inputs. TDC_DM is not reset, so that run still deducts the tannin total
-        ' derived from the previous inputs.
+        ' from the new inputs. TDC_DM is not reset here, and that run refreshes it from the new
+        ' inputs before deducting it.
         Me.isCalcDone = False
 
     End Sub
