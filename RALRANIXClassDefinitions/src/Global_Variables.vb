@@ -309,7 +309,7 @@ Public Class RALRANIXGlobal
                 ' what prevents the enumerator from throwing, so it must stay directly after
                 ' the Add.
                 _lstFeedLibItem.Add(newFeed)
-                Return False
+                Return True
             End If
         Next
         Return False
