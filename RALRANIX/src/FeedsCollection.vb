@@ -567,11 +567,12 @@ Public Class FeedsCollection
                     Exit Sub
                 End If
 
-                If currentNode.Tag.GetType.Name = "FeedMix" Then : Exit Sub : End If
-                If currentNode.Level <> 0 Then : Exit Sub : End If
+                If currentNode.Tag.GetType.Name = "FeedMix" Then : ContextMenuStrip = Nothing : Exit Sub : End If
+                If currentNode.Level <> 0 Then : ContextMenuStrip = Nothing : Exit Sub : End If
 
                 ' The menu is attached only after a right-click on a feed node, so its items act
                 ' on a FeedBank selection.
+                tvFeedsCollection.SelectedNode = currentNode
                 ContextMenuStrip = cmsFeedsCollection
             End If
 

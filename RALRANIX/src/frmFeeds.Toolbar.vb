@@ -547,12 +547,16 @@ Partial Public Class frmFeeds
                 If tvn Is Nothing Or tvn.Bounds.Contains(e.Location) = False Then Exit Sub
 
                 If tvn.Tag.GetType().Name = "FeedMix" Then
+                    Me.ContextMenuStrip = Nothing
                     Exit Sub
                 ElseIf tvn.Level <> 0 Then
+                    Me.ContextMenuStrip = Nothing
                     Exit Sub
                 Else
                     ' The menu is assigned to the form, not to the tree, and only for top-level
-                    ' feed nodes.
+                    ' feed nodes. Its items act on the selected node, so the clicked one is
+                    ' selected first.
+                    TreeView1.SelectedNode = tvn
                     Me.ContextMenuStrip = cmsFeedsCollection
                 End If
             End If
