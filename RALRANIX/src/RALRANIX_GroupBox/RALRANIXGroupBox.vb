@@ -36,19 +36,23 @@ Public Class RALRANIXGroupBox
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim tSize As Size = TextRenderer.MeasureText(Me.Text, Me.Font)
-        Dim borderRect As Rectangle = e.ClipRectangle
+        Dim borderRect As Rectangle = Me.ClientRectangle
         ' Moves the top edge down half the caption height, through the text's middle; a 15 px
         ' caption gives 7.5, rounded to 8.
         borderRect.Y = borderRect.Y + (tSize.Height / 2)
         borderRect.Height = borderRect.Height - (tSize.Height / 2)
         ControlPaint.DrawBorder(e.Graphics, borderRect, Me.m_borderColor, m_borderStyle)
-        Dim textRect As Rectangle = e.ClipRectangle
+        Dim textRect As Rectangle = Me.ClientRectangle
         textRect.X = textRect.X + 6
         textRect.Width = tSize.Width
         textRect.Height = tSize.Height
         ' Blanks the border behind the caption, so it must follow DrawBorder.
-        e.Graphics.FillRectangle(New SolidBrush(Me.BackColor), textRect)
-        e.Graphics.DrawString(Me.Text, Me.Font, New SolidBrush(Me.ForeColor), textRect)
+        Using backBrush As New SolidBrush(Me.BackColor)
+            e.Graphics.FillRectangle(backBrush, textRect)
+        End Using
+        Using foreBrush As New SolidBrush(Me.ForeColor)
+            e.Graphics.DrawString(Me.Text, Me.Font, foreBrush, textRect)
+        End Using
 
     End Sub
 
