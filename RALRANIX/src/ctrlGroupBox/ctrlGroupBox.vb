@@ -6,9 +6,10 @@ Namespace ctrlGroupBox
 
         Public Sub New()
             MyBase.New()
+            InitializeComponent()
         End Sub
 
-        Private Sub ctrlGroupBox_Load(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ctrlGroupBox_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
             Dim _ctrlGroupBox As New ctrlGroupBox
 
@@ -64,7 +65,7 @@ Namespace ctrlGroupBox
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim textSize As Size = TextRenderer.MeasureText(Me.Text, Me.Font)
 
-            Dim groupRectangle As Rectangle = e.ClipRectangle
+            Dim groupRectangle As Rectangle = Me.ClientRectangle
             ' The border top drops by half the caption height so the line runs through the text. A
             ' height of 16 moves it down 8 and shortens it by 8.
             groupRectangle.Y += textSize.Height / 2
@@ -74,13 +75,15 @@ Namespace ctrlGroupBox
 
             ' The caption sits 6 px in and is filled with BackColor first, hiding the border under
             ' the text.
-            Dim labelRectangle As Rectangle = e.ClipRectangle
+            Dim labelRectangle As Rectangle = Me.ClientRectangle
             labelRectangle.X += 6
             labelRectangle.Width = textSize.Width
             labelRectangle.Height = textSize.Height
 
-            e.Graphics.FillRectangle(New SolidBrush(BackColor), labelRectangle)
-            e.Graphics.DrawString(Me.Text, Me.Font, New SolidBrush(Me.ForeColor), labelRectangle)
+            Using backBrush As New SolidBrush(BackColor), foreBrush As New SolidBrush(Me.ForeColor)
+                e.Graphics.FillRectangle(backBrush, labelRectangle)
+                e.Graphics.DrawString(Me.Text, Me.Font, foreBrush, labelRectangle)
+            End Using
 
         End Sub
 
