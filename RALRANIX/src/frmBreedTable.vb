@@ -130,6 +130,7 @@ Public Class frmBreedTable
 
         DPIxF = canvas.DpiX / 144
         DPIyF = canvas.DpiY / 144
+        canvas.Dispose()
 
         Me.C1SplitterPanel1.Height = Me.C1SplitContainer1.Height - (60 * DPIxF)
     End Sub
