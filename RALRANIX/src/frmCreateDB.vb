@@ -92,6 +92,9 @@ Public Class frmCreateDB
             CreateAccessDatabase = False
             MessageBox.Show(ex.Message, "Database creation Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If objCA IsNot Nothing AndAlso objCA.ActiveConnection IsNot Nothing Then
+                CallByName(objCA.ActiveConnection, "Close", CallType.Method)
+            End If
             objCA = Nothing
             If objConn IsNot Nothing Then
                 ' Covers a failure after Open; closing an already closed connection is harmless.

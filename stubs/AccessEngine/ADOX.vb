@@ -14,6 +14,8 @@ Namespace ADOX
     Public Class Catalog
         Friend ConnectionString As String
         Public ReadOnly Property Tables As Tables
+        ''' <summary>Each call opens and closes its own connection, so none stays open here.</summary>
+        Public ReadOnly Property ActiveConnection As Object
 
         Public Sub New()
             Tables = New Tables(Me)
