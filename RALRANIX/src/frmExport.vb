@@ -120,6 +120,7 @@ Public Class frmExport
         ' placed at 494 lands at x = 329.
         DPIxF = _gr.DpiX / 144
         DPIyF = _gr.DpiY / 144
+        _gr.Dispose()
 
         ' The bottom 60 scaled pixels are left for the button strip.
         Me.C1SplitterPanel1.Height = Me.C1SplitContainer1.Height - (60 * DPIxF)
