@@ -17,7 +17,8 @@ Partial Public Class frmFarm
             InitializeComponent()
             Constructing = False
         Catch ee As Exception
-            MessageBox.Show(ee.InnerException.Message, CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Constructing = False
+            MessageBox.Show(If(ee.InnerException IsNot Nothing, ee.InnerException.Message, ee.Message), CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -90,8 +91,9 @@ Partial Public Class frmFarm
         ' becomes 1360x1133.
         DPIxF = g.DpiX / 144
         DPIyF = g.DpiY / 144
+        g.Dispose()
 
-        Me.Size = New Size(1020 * DPIyF, 850 * DPIxF)
+        Me.Size = New Size(1020 * DPIxF, 850 * DPIyF)
         ' The form cannot be shrunk below its scaled starting size.
         Me.MinimumSize = Me.Size
     End Sub

@@ -108,7 +108,7 @@ Partial Public Class frmFeeds
         DPIxF = metrics.DpiX / 144 'Graphics.DrawImage sets 72 DPI for default, which is better for printing, but screen resolution we use more often 96 DPI. Therefore image is bigger. Fix it with scale factor. All this done to get more portable application.
         DPIyF = metrics.DpiY / 144
 
-        Size = New Size(1350.0F * DPIyF, 930.0F * DPIxF) '930 being the height of the screen and 1350 being width of the screen.  This will allow for development in a higher-resolution monitor and then displayed in lower resolutions.
+        Size = New Size(1350.0F * DPIxF, 930.0F * DPIyF) '930 being the height of the screen and 1350 being width of the screen.  This will allow for development in a higher-resolution monitor and then displayed in lower resolutions.
         ' The scaled design size is also the smallest size the user can drag the form to.
         MinimumSize = Size
 
