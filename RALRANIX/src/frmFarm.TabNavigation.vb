@@ -31,6 +31,7 @@ Partial Public Class frmFarm
         ' Must be set before any SelectedNode assignment below, because each assignment may cause
         ' a nested call into this handler.
         blnSaving = True
+        Try
         ' With no current node or an untagged node there is no record to save. The first node of
         ' the new tab's level is selected if one exists; otherwise the tree selection is left as
         ' it is.
@@ -352,10 +353,12 @@ Partial Public Class frmFarm
         _currentPage = C1DockingTab1.SelectedTab()
 
 
+        Finally
         ' Both flags are cleared before returning. blnJustSaved is True only while the reselection
         ' above runs.
         blnSaving = False
         blnJustSaved = False
+        End Try
     End Sub
 
 
@@ -427,7 +430,7 @@ Partial Public Class frmFarm
             ' catch then ends the whole pass, so the remaining fields keep their text.
             Me.ManualTextChangeFlag = True
         Catch ex As Exception
-
+            Me.ManualTextChangeFlag = True
         End Try
     End Sub
     ''' <summary>
