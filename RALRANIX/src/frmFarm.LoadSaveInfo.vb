@@ -529,12 +529,15 @@ Partial Public Class frmFarm
             Case RALRANIXData1.DisplayData.StraightBred
                 Me.C1ComboBox11.DataBindings.Clear()
                 Me.C1ComboBox11.DataBindings.Add("Text", loadSource, "Breed")
+                Me.C1ComboBox12.DataBindings.Clear()
+                Me.C1ComboBox13.DataBindings.Clear()
 
             Case RALRANIXData1.DisplayData.TwoWay
                 Me.C1ComboBox11.DataBindings.Clear()
                 Me.C1ComboBox11.DataBindings.Add("Text", loadSource, "DamBreed")
                 Me.C1ComboBox12.DataBindings.Clear()
                 Me.C1ComboBox12.DataBindings.Add("Text", loadSource, "SireBreed")
+                Me.C1ComboBox13.DataBindings.Clear()
 
             Case Else
                 Me.C1ComboBox11.DataBindings.Clear()
