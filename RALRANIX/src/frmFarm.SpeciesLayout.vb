@@ -539,7 +539,7 @@ Partial Public Class frmFarm
 
             ' The button sits 38 units below the last visible breed label, so it moves with the
             ' number of breeds.
-            C1Button2.Location = New System.Drawing.Point(235 * inputScalarH, lbBreed1.Top + (38 * inputScalarW))
+            C1Button2.Location = New System.Drawing.Point(235 * inputScalarW, lbBreed1.Top + (38 * inputScalarH))
             ' A selector only gets its first item when it is empty, so a breed the user already
             ' chose survives a change of breeding system.
             If C1ComboBox11.Text = Nothing Then
