@@ -2244,7 +2244,7 @@ Partial Class frmFarm
         Me.C1DockingTab1.HotTrack = True
         Me.C1DockingTab1.Name = "C1DockingTab1"
         Me.C1DockingTab1.Padding = New System.Drawing.Point(10, 3)
-        Me.C1DockingTab1.SelectedIndex = 4
+        Me.C1DockingTab1.SelectedIndex = 0
         Me.C1DockingTab1.SelectedTabBold = True
         Me.C1DockingTab1.VisualStyle = C1.Win.C1Command.VisualStyle.Custom
         Me.C1DockingTab1.VisualStyleBase = C1.Win.C1Command.VisualStyle.Office2007Blue
