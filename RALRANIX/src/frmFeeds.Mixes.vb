@@ -127,6 +127,7 @@ Partial Public Class frmFeeds
                         DataGridView1.Rows(rowIndex).Cells("DryMatterAmount").Value = DMAmount
 
                         DM = DataGridView1.Rows(rowIndex).Cells("DM").Value / 100
+                        AsFedAmount = 0
                         If DM > 0 Then
                             AsFedAmount = Math.Round(DMAmount / DM, Accuracy, MidpointRounding.AwayFromZero)
                         End If
@@ -381,8 +382,11 @@ Partial Public Class frmFeeds
             Exit Sub
         End If
 
+        Dim newKp As Decimal
+        If Not Decimal.TryParse(txtAssumeKp.Text, newKp) Then Exit Sub
+
         strKp = txtAssumeKp.Text
-        SelectedMix.Kp = CDec(strKp)
+        SelectedMix.Kp = newKp
         Call loadMixComposition()
     End Sub
 
@@ -686,11 +690,17 @@ Partial Public Class frmFeeds
             ' combination of state flags gets just the focus rectangle.
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 Dim cMixSelectedBack = System.Drawing.Color.FromArgb(255, 216, 108)
-                e.Graphics.FillRectangle(New System.Drawing.SolidBrush(cMixSelectedBack), e.Bounds)
-                TextRenderer.DrawText(e.Graphics, CType(ListBox1.Items(e.Index), FeedMix).MixName, New Font(ListBox1.Font, FontStyle.Bold), e.Bounds, System.Drawing.Color.FromArgb(30, 57, 91), Color.Empty, TextFormatFlags.VerticalCenter)
+                Using selectedBrush As New System.Drawing.SolidBrush(cMixSelectedBack)
+                    e.Graphics.FillRectangle(selectedBrush, e.Bounds)
+                End Using
+                Using boldFont As New Font(ListBox1.Font, FontStyle.Bold)
+                    TextRenderer.DrawText(e.Graphics, CType(ListBox1.Items(e.Index), FeedMix).MixName, boldFont, e.Bounds, System.Drawing.Color.FromArgb(30, 57, 91), Color.Empty, TextFormatFlags.VerticalCenter)
+                End Using
             ElseIf e.State = 0 Then
                 e.DrawBackground()
-                TextRenderer.DrawText(e.Graphics, CType(ListBox1.Items(e.Index), FeedMix).MixName, New Font(ListBox1.Font, FontStyle.Regular), e.Bounds, System.Drawing.Color.FromArgb(30, 57, 91), Color.Empty, TextFormatFlags.VerticalCenter)
+                Using regularFont As New Font(ListBox1.Font, FontStyle.Regular)
+                    TextRenderer.DrawText(e.Graphics, CType(ListBox1.Items(e.Index), FeedMix).MixName, regularFont, e.Bounds, System.Drawing.Color.FromArgb(30, 57, 91), Color.Empty, TextFormatFlags.VerticalCenter)
+                End Using
 
             End If
             e.DrawFocusRectangle()
