@@ -384,6 +384,7 @@ Partial Public Class frmFeeds
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             isMoving = False
         End Try
