@@ -107,6 +107,7 @@ Partial Public Class frmFeeds
         Dim metrics As System.Drawing.Graphics = Me.CreateGraphics
         DPIxF = metrics.DpiX / 144 'Graphics.DrawImage sets 72 DPI for default, which is better for printing, but screen resolution we use more often 96 DPI. Therefore image is bigger. Fix it with scale factor. All this done to get more portable application.
         DPIyF = metrics.DpiY / 144
+        metrics.Dispose()
 
         Size = New Size(1350.0F * DPIxF, 930.0F * DPIyF) '930 being the height of the screen and 1350 being width of the screen.  This will allow for development in a higher-resolution monitor and then displayed in lower resolutions.
         ' The scaled design size is also the smallest size the user can drag the form to.
@@ -279,7 +280,8 @@ Partial Public Class frmFeeds
 
     Private Sub txtCost_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCost.LostFocus
         ' Cost has no upper limit; only negative values are rejected.
-        If Not IsNumeric(Convert.ToDouble(ToPoint(txtCost.Text), CultureInfo.InvariantCulture)) OrElse Convert.ToDouble(ToPoint(txtCost.Text), CultureInfo.InvariantCulture) < 0 Then
+        Dim dblCost As Double
+        If Not Double.TryParse(ToPoint(txtCost.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblCost) OrElse dblCost < 0 Then
             Beep()
             txtCost.Text = strCost
             txtCost.Focus()
