@@ -22,59 +22,59 @@ Partial Public Class frmFeeds
             ' other containers keep their format.
             For Each c As Control In C1SplitterPanel4.Controls
                 If TypeOf c Is TextBox Then
-                    ' Prefixing "0" lets an entry such as ".5" parse as "0.5". The parse uses the
+                    ' Prefixing "0" to an unsigned entry lets an entry such as ".5" parse as "0.5". The parse uses the
                     ' invariant culture, so only a point is read as the decimal separator. The
                     ' text is then rewritten with Format under the current culture. Empty text
                     ' fails IsNumeric and stays blank.
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage1.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage8.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage9.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage10.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage11.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage3.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage4.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
             For Each c As Control In C1DockingTabPage6.Controls
                 If TypeOf c Is TextBox Then
-                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint("0" + c.Text), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
+                    If IsNumeric(c.Text) Then c.Text = Format(Convert.ToDouble(ToPoint(LeadZero(c.Text)), CultureInfo.InvariantCulture), RALRANIX.ClassDefinitions.CommonHelper.FeedNavFields_FormatString)
                 End If
             Next
 
@@ -134,6 +134,12 @@ Partial Public Class frmFeeds
             Exit Sub
         End Try
     End Sub
+
+    Private Function LeadZero(ByVal s As String) As String
+        Dim t As String = s.TrimStart()
+        If t.StartsWith("-") OrElse t.StartsWith("+") Then Return s
+        Return "0" + s
+    End Function
 #End Region
 
 #Region "QC Calculation"
@@ -387,11 +393,11 @@ Partial Public Class frmFeeds
         calc_NPNSP()
         calc_Prot_A_CP()
         calc_Prot_B1_CP()
+        calc_Prot_B3_CP()
+        calc_Prot_C_CP()
         ' B2 comes after the other CP-basis fractions here as well, matching the full run.
         calc_Prot_B2_DM()
         calc_Prot_B2_CP()
-        calc_Prot_B3_CP()
-        calc_Prot_C_CP()
 
         calc_CHODM()
 
@@ -602,8 +608,18 @@ Partial Public Class frmFeeds
     ''' </summary>
     Private Sub txtTDN_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTDN.LostFocus
         If strTDN = txtTDN.Text Then Exit Sub
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).TDN_1x = Convert.ToDouble(ToPoint(txtTDN.Text), CultureInfo.InvariantCulture)
+        Dim dTDN As Double
+        If Not TryReadNumber(txtTDN.Text, dTDN) Then
+            Beep()
+            txtTDN.Text = strTDN
+            Exit Sub
+        End If
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).TDN_1x = dTDN
     End Sub
+
+    Private Function TryReadNumber(ByVal s As String, ByRef value As Double) As Boolean
+        Return Double.TryParse(ToPoint(s), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, value)
+    End Function
 
 #End Region
 
@@ -615,22 +631,46 @@ Partial Public Class frmFeeds
     ''' </summary>
     Private Sub txtNemBeef_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNemBeef_soln_0.LostFocus
         If strNemBeef = txtNemBeef_soln_0.Text Then Exit Sub
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Beef = Convert.ToDouble(ToPoint(txtNemBeef_soln_0.Text), CultureInfo.InvariantCulture)
+        Dim d As Double
+        If Not TryReadNumber(txtNemBeef_soln_0.Text, d) Then
+            Beep()
+            txtNemBeef_soln_0.Text = strNemBeef
+            Exit Sub
+        End If
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Beef = d
     End Sub
 
     Private Sub txtNegBeef_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNegBeef_soln_0.LostFocus
         If strNegBeef = txtNegBeef_soln_0.Text Then Exit Sub
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEg_Beef = Convert.ToDouble(ToPoint(txtNegBeef_soln_0.Text), CultureInfo.InvariantCulture)
+        Dim d As Double
+        If Not TryReadNumber(txtNegBeef_soln_0.Text, d) Then
+            Beep()
+            txtNegBeef_soln_0.Text = strNegBeef
+            Exit Sub
+        End If
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEg_Beef = d
     End Sub
 
     Private Sub txtNelBeef_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNelBeef_soln_0.LostFocus
         If strNelBeef = txtNelBeef_soln_0.Text Then Exit Sub
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEl_Beef = Convert.ToDouble(ToPoint(txtNelBeef_soln_0.Text), CultureInfo.InvariantCulture)
+        Dim d As Double
+        If Not TryReadNumber(txtNelBeef_soln_0.Text, d) Then
+            Beep()
+            txtNelBeef_soln_0.Text = strNelBeef
+            Exit Sub
+        End If
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEl_Beef = d
     End Sub
 
     Private Sub txtNemDairy_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNemDairy_soln_0.LostFocus
         If strNemDairy = txtNemDairy_soln_0.Text Then Exit Sub
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Dairy = Convert.ToDouble(ToPoint(txtNemDairy_soln_0.Text), CultureInfo.InvariantCulture)
+        Dim d As Double
+        If Not TryReadNumber(txtNemDairy_soln_0.Text, d) Then
+            Beep()
+            txtNemDairy_soln_0.Text = strNemDairy
+            Exit Sub
+        End If
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Dairy = d
     End Sub
 
 #End Region
