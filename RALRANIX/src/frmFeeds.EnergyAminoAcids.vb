@@ -9,13 +9,25 @@ Partial Public Class frmFeeds
         ' The test compares text, not numbers. Changing "1.6" to "1.60" counts as a change and is
         ' written back, while a value retyped identically leaves the record untouched.
         If Not strNegDairy = txtNegDairy_soln_0.Text Then
-            objCurrentFeed.NEg_Dairy = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNegDairy_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNegDairy_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEg_Dairy = CDec(dblValue)
+            Else
+                Beep()
+                txtNegDairy_soln_0.Text = strNegDairy
+            End If
         End If
     End Sub
     Private Sub txtNelDairy_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNelDairy_soln_0.LostFocus
         ' Same rule as NEg: write only when the text differs from what it was on entry.
         If Not strNelDairy = txtNelDairy_soln_0.Text Then
-            objCurrentFeed.NEl_Dairy = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNelDairy_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNelDairy_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEl_Dairy = CDec(dblValue)
+            Else
+                Beep()
+                txtNelDairy_soln_0.Text = strNelDairy
+            End If
         End If
     End Sub
 #End Region 'NE Dairy
@@ -26,37 +38,73 @@ Partial Public Class frmFeeds
         ' Sheep and goat handlers follow the dairy pattern: snapshot on GotFocus, compare on
         ' LostFocus, parse invariantly, store as Decimal.
         If Not strNemSheep = txtNemSheep_soln_0.Text Then
-            objCurrentFeed.NEm_Sheep = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNemSheep_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNemSheep_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEm_Sheep = CDec(dblValue)
+            Else
+                Beep()
+                txtNemSheep_soln_0.Text = strNemSheep
+            End If
         End If
     End Sub
 
     Private Sub txtNegSheep_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNegSheep_soln_0.LostFocus
         If Not strNegSheep = txtNegSheep_soln_0.Text Then
-            objCurrentFeed.NEg_Sheep = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNegSheep_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNegSheep_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEg_Sheep = CDec(dblValue)
+            Else
+                Beep()
+                txtNegSheep_soln_0.Text = strNegSheep
+            End If
         End If
     End Sub
 
     Private Sub txtNelSheep_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNelSheep_soln_0.LostFocus
         If Not strNelSheep = txtNelSheep_soln_0.Text Then
-            objCurrentFeed.NEl_Sheep = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNelSheep_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNelSheep_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEl_Sheep = CDec(dblValue)
+            Else
+                Beep()
+                txtNelSheep_soln_0.Text = strNelSheep
+            End If
         End If
     End Sub
 
     Private Sub txtNemGoat_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNemGoats_soln_0.LostFocus
         If Not strNemGoats = txtNemGoats_soln_0.Text Then
-            objCurrentFeed.NEm_Goats = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNemGoats_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNemGoats_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEm_Goats = CDec(dblValue)
+            Else
+                Beep()
+                txtNemGoats_soln_0.Text = strNemGoats
+            End If
         End If
     End Sub
 
     Private Sub txtNegGoat_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNegGoats_soln_0.LostFocus
         If Not strNegGoats = txtNegGoats_soln_0.Text Then
-            objCurrentFeed.NEg_Goats = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNegGoats_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNegGoats_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEg_Goats = CDec(dblValue)
+            Else
+                Beep()
+                txtNegGoats_soln_0.Text = strNegGoats
+            End If
         End If
     End Sub
 
     Private Sub txtNelGoat_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNelGoats_soln_0.LostFocus
         If Not strNelGoats = txtNelGoats_soln_0.Text Then
-            objCurrentFeed.NEl_Goats = CDec(Convert.ToDouble(CommonHelper.ToPoint(txtNelGoats_soln_0.Text), CultureInfo.InvariantCulture))
+            Dim dblValue As Double
+            If Double.TryParse(CommonHelper.ToPoint(txtNelGoats_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+                objCurrentFeed.NEl_Goats = CDec(dblValue)
+            Else
+                Beep()
+                txtNelGoats_soln_0.Text = strNelGoats
+            End If
         End If
     End Sub
 
