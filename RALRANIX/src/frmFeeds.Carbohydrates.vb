@@ -321,22 +321,37 @@ Partial Public Class frmFeeds
 
     Private Sub txtGnG1Lambda_R_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGnG1Lambda_R.LostFocus
         ' This field, Kd, N, NDFD, Kp, CHOC_L and CHOC_S are not passed through ValidPercentage.
-        ' Their values are not limited to a percentage and go straight to the parse.
-        If Not txtGnG1Lambda_R.Text = strGnG1Lambda_R Then
+        ' Their values are not limited to a percentage; they are only checked to be numbers.
+        If Not ValidFeedNumber(txtGnG1Lambda_R.Text) Then
+            Beep()
+            txtGnG1Lambda_R.Text = strGnG1Lambda_R
+            txtGnG1Lambda_R.Focus()
+            txtGnG1Lambda_R.SelectAll()
+        ElseIf Not txtGnG1Lambda_R.Text = strGnG1Lambda_R Then
             objCurrentFeed.GnG1Lambda_R = CDec(Convert.ToDouble(ToPoint(txtGnG1Lambda_R.Text), CultureInfo.InvariantCulture))
             calc_GnG1Kp()
         End If
     End Sub
 
     Private Sub txtGnG1Kd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGnG1Kd.LostFocus
-        If Not txtGnG1Kd.Text = strGnG1kd Then
+        If Not ValidFeedNumber(txtGnG1Kd.Text) Then
+            Beep()
+            txtGnG1Kd.Text = strGnG1kd
+            txtGnG1Kd.Focus()
+            txtGnG1Kd.SelectAll()
+        ElseIf Not txtGnG1Kd.Text = strGnG1kd Then
             objCurrentFeed.GnG1Kd = CDec(Convert.ToDouble(ToPoint(txtGnG1Kd.Text), CultureInfo.InvariantCulture))
             calc_GnG1Kp()
         End If
     End Sub
 
     Private Sub txtGnG1N_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGnG1N.LostFocus
-        If Not txtGnG1N.Text = strGnG1N Then
+        If Not ValidFeedNumber(txtGnG1N.Text) Then
+            Beep()
+            txtGnG1N.Text = strGnG1N
+            txtGnG1N.Focus()
+            txtGnG1N.SelectAll()
+        ElseIf Not txtGnG1N.Text = strGnG1N Then
             objCurrentFeed.GnG1N = CDec(Convert.ToDouble(ToPoint(txtGnG1N.Text), CultureInfo.InvariantCulture))
             calc_GnG1Kp()
         End If
@@ -358,7 +373,12 @@ Partial Public Class frmFeeds
     End Sub
 
     Private Sub txtGnG1NDFD_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGnG1NDFD.LostFocus
-        If Not txtGnG1NDFD.Text = strGnG1NDFD Then
+        If Not ValidFeedNumber(txtGnG1NDFD.Text) Then
+            Beep()
+            txtGnG1NDFD.Text = strGnG1NDFD
+            txtGnG1NDFD.Focus()
+            txtGnG1NDFD.SelectAll()
+        ElseIf Not txtGnG1NDFD.Text = strGnG1NDFD Then
             objCurrentFeed.GnG1NDFD = CDec(Convert.ToDouble(ToPoint(txtGnG1NDFD.Text), CultureInfo.InvariantCulture))
             calc_GnG1Kp()
         End If
@@ -367,7 +387,12 @@ Partial Public Class frmFeeds
     Private Sub txtGnG1Kp_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGnG1Kp.LostFocus
         ' A typed Kp is stored, then calc_GnG1Kp runs and rewrites this box from
         ' objCurrentFeed.GnG1Kp. What stays on screen is whatever that call leaves.
-        If Not txtGnG1Kp.Text = strGnG1Kp Then
+        If Not ValidFeedNumber(txtGnG1Kp.Text) Then
+            Beep()
+            txtGnG1Kp.Text = strGnG1Kp
+            txtGnG1Kp.Focus()
+            txtGnG1Kp.SelectAll()
+        ElseIf Not txtGnG1Kp.Text = strGnG1Kp Then
             objCurrentFeed.GnG1Kp = CDec(Convert.ToDouble(ToPoint(txtGnG1Kp.Text), CultureInfo.InvariantCulture))
             calc_GnG1Kp()
         End If
@@ -377,18 +402,33 @@ Partial Public Class frmFeeds
     ''' Both C inputs rerun only the C fraction.
     ''' </summary>
     Private Sub txtCHOC_L_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCHOC_L.LostFocus
-        If Not txtCHOC_L.Text = strCHOC_L Then
+        If Not ValidFeedNumber(txtCHOC_L.Text) Then
+            Beep()
+            txtCHOC_L.Text = strCHOC_L
+            txtCHOC_L.Focus()
+            txtCHOC_L.SelectAll()
+        ElseIf Not txtCHOC_L.Text = strCHOC_L Then
             objCurrentFeed.CHOC_L = CDec(Convert.ToDouble(ToPoint(txtCHOC_L.Text), CultureInfo.InvariantCulture))
             calc_CHO_C_DM()
         End If
     End Sub
 
     Private Sub txtCHOC_S_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCHOC_S.LostFocus
-        If Not txtCHOC_S.Text = strCHOC_S Then
+        If Not ValidFeedNumber(txtCHOC_S.Text) Then
+            Beep()
+            txtCHOC_S.Text = strCHOC_S
+            txtCHOC_S.Focus()
+            txtCHOC_S.SelectAll()
+        ElseIf Not txtCHOC_S.Text = strCHOC_S Then
             objCurrentFeed.CHOC_S = CDec(Convert.ToDouble(ToPoint(txtCHOC_S.Text), CultureInfo.InvariantCulture))
             calc_CHO_C_DM()
         End If
     End Sub
+
+    Private Function ValidFeedNumber(ByVal strText As String) As Boolean
+        Dim decValue As Decimal
+        Return Decimal.TryParse(ToPoint(strText), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, decValue)
+    End Function
 
 #End Region
 
