@@ -771,7 +771,7 @@ Public Class frmImport
         Dim importFeeds As New ArrayList
 
         ' OpenText throws if CurrentImportFile does not name an existing file.
-        Dim sr As System.IO.StreamReader = System.IO.File.OpenText(path)
+        Using sr As System.IO.StreamReader = System.IO.File.OpenText(path)
         Dim lineIn As String = sr.ReadLine
         Dim countName As Integer
 
@@ -948,6 +948,7 @@ Public Class frmImport
             lineIn = sr.ReadLine
 
         Loop
+        End Using
 
         ' Clearing and nulling the data source before assigning the new list makes the box rebind
         ' to it.
