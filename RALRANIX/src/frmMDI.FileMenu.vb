@@ -70,6 +70,7 @@ Partial Public Class frmMDI
             MessageBox.Show(If(CommonHelper.languageResourceManager.GetString("ERR_DATABASE_LOCATOR_CREATION"), "The RALRANIX database template is not available or is corrupted. Please re-install the application"), CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             CommonHelper.ForceExit = True
             Application.Exit()
+            Exit Sub
         End If
 
         Try
@@ -220,8 +221,12 @@ Partial Public Class frmMDI
             frmMdi_Height = Me.Height
         Else
             Me.WindowState = System.Windows.Forms.FormWindowState.Normal
-            UserSettings.UserSettings.FormMdi_Width = 1550 * DPIyF
-            UserSettings.UserSettings.FormMdi_Height = 1080 * DPIxF
+            UserSettings.UserSettings.FormMdi_Width = 1550 * DPIxF
+            UserSettings.UserSettings.FormMdi_Height = 1080 * DPIyF
+            Me.Width = UserSettings.UserSettings.FormMdi_Width
+            Me.Height = UserSettings.UserSettings.FormMdi_Height
+            frmMdi_Width = Me.Width
+            frmMdi_Height = Me.Height
         End If
 
 
