@@ -214,7 +214,7 @@ Partial Public Class frmMDI
                         bRepairDatabase = True
 
                     Catch ex2 As Exception
-                        If ex.Message = "Not a valid password." Then
+                        If ex2.Message = "Not a valid password." Then
                             ' The first pass tries an empty password. After that the user is
                             ' prompted each time, and the loop runs until a compaction succeeds,
                             ' the user cancels or the error branch exits.
@@ -231,7 +231,7 @@ Partial Public Class frmMDI
                                     Exit Do
 
                                 Catch exLoop As Exception
-                                    If ex2.Message = "Not a valid password." Then
+                                    If exLoop.Message = "Not a valid password." Then
                                         Dim frm As frmPromptPassword
 
                                         ' An empty PWD means no password has been entered yet, so
