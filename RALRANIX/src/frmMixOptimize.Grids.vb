@@ -211,9 +211,8 @@ Partial Public Class frmMixOptimize
         For j = 0 To dgvOptimizeMixProperty.Rows.Count - 1
             asminvalue(j) = dgvOptimizeMixProperty.Rows(j).Cells("AsMinValue").Value
             asmaxvalue(j) = dgvOptimizeMixProperty.Rows(j).Cells("AsMaxValue").Value
-            ' The Checked column of the property grid gets no DataPropertyName in
-            ' setupOptimizeMixPropertyGrid, so its ticks exist only in the cells and would be lost
-            ' on rebind. They are saved here and written back afterwards.
+            ' The ticks in the Checked column of the property grid are saved here and written
+            ' back afterwards, so they are kept across the rebind.
             If dgvOptimizeMixProperty.Rows(j).Cells("Checked").Value = True Then
                 chkvalue(j) = 1
             Else
@@ -318,7 +317,7 @@ Partial Public Class frmMixOptimize
             dgvOptimizeMixProperty.Columns.Add("PropRank", txtCol)
 
             'Bind the columns to the data
-            Me.dgvOptimizeMixIngredients.Columns("Checked").DataPropertyName = "Checked"
+            dgvOptimizeMixProperty.Columns("Checked").DataPropertyName = "Checked"
             ' The grid column names differ from the data properties: "Property" shows DisplayText,
             ' "PropertyName" holds Acronym, and "AnotherProperty" holds PropertyName. Code that
             ' reads cells by column name gets these mapped values.
