@@ -94,7 +94,6 @@ Partial Public Class frmMixOptimize
 
     ' Create tableau with row coefficients, considering that constraint cells
     ' are the same number of rows
-    set_timeout(lp, 0)
 
     ' Each pass leaves objCols as a unit vector for column i+1. With three ingredients and i=1,
     ' objCols is {0,0,1,0}. The constraint then bounds that one ingredient's share alone.
@@ -201,6 +200,8 @@ Partial Public Class frmMixOptimize
       C1PrintDocument2.Clear()
       C1PrintDocument3.Clear()
       C1PrintDocument4.Clear()
+      set_outputfile(lp, Nothing)
+      delete_lp(lp)
       Exit Sub
     End If
 
@@ -433,8 +434,8 @@ Partial Public Class frmMixOptimize
           .Cells(fi + pi + j3 + 7 + numberToCompute + 2, 0).Style.FontBold = False
           ' A property's max row and min row share the same coefficients, so the one activity
           ' value serves for both slacks.
-          .Cells(fi + pi + j3 + 7 + numberToCompute + 3, 2).Text = CStr(dgvOptimizeMixProperty.Rows(propertyIndex).Cells("AsMaxValue").Value - constraints(fi + pi + j3))
-          .Cells(fi + pi + j3 + 7 + numberToCompute + 2, 2).Text = CStr(constraints(fi + pi + j3) - dgvOptimizeMixProperty.Rows(propertyIndex).Cells("AsMinValue").Value)
+          .Cells(fi + pi + j3 + 7 + numberToCompute + 2, 2).Text = CStr(dgvOptimizeMixProperty.Rows(propertyIndex).Cells("AsMaxValue").Value - constraints(fi + pi + j3))
+          .Cells(fi + pi + j3 + 7 + numberToCompute + 3, 2).Text = CStr(constraints(fi + pi + j3) - dgvOptimizeMixProperty.Rows(propertyIndex).Cells("AsMinValue").Value)
 
           .Cols(2).Style.FontBold = False
           pi += 1
@@ -575,8 +576,8 @@ Partial Public Class frmMixOptimize
           propertyIndex = prevProp(pi)
           ' fi + pi + j3 works out to 2n+1+2pi, the 0-based index of property pi's max row, and
           ' that is shifted by the same +8+n.
-          .Cells(fi + pi + j3 + 9 + numberToCompute, 0).Text = CStr(dgvOptimizeMixProperty.Rows(propertyIndex).Cells("PropertyName").Value)
-          .Cells(fi + pi + j3 + 9 + numberToCompute, 0).Style.FontBold = False
+          .Cells(fi + pi + j3 + 8 + numberToCompute, 0).Text = CStr(dgvOptimizeMixProperty.Rows(propertyIndex).Cells("PropertyName").Value)
+          .Cells(fi + pi + j3 + 8 + numberToCompute, 0).Style.FontBold = False
           pi += 1
           j3 += 1
         End While
@@ -665,8 +666,8 @@ Partial Public Class frmMixOptimize
         feedIndex = objFunc(i)
         report.Cells(i, 0).Text = CStr(dgvOptimizeMixIngredients.Rows(feedIndex).Cells("FeedName").Value)
             report.Cells(i, 1).Text = dgvOptimizeMixIngredients.Rows(feedIndex).Cells("DryMatterPercent").Value
-            report.Cells(i, 2).Text = get_lowbo(lp, i)
-            report.Cells(i, 3).Text = get_rh_range(lp, i)
+            report.Cells(i, 2).Text = get_lowbo(lp, i + 1)
+            report.Cells(i, 3).Text = get_upbo(lp, i + 1)
             report.Cells(i, 4).Text = get_objective(lp)
       Next
 

@@ -95,7 +95,6 @@ Partial Public Class frmMixOptimizer
             ' print_lp writes into this file, which is the first one opened in the preview when
             ' CheckBox3 is checked.
             clsLPSolve55.set_outputfile(lp, DbgFile)
-            clsLPSolve55.set_timeout(lp, 0)
             clsLPSolve55.set_lp_name(lp, strMixName)
 
             '====================================================================================

@@ -106,6 +106,7 @@ Public Class clsLPSolve55
     Declare Function get_rh Lib "lpsolve55.dll" (ByVal lp As IntPtr, ByVal rownr As Integer) As Double
     Declare Function get_rh_range Lib "lpsolve55.dll" (ByVal lp As IntPtr, ByVal rownr As Integer) As Double
     Declare Function get_lowbo Lib "lpsolve55.dll" (ByVal lp As IntPtr, ByVal colnr As Integer) As Double
+    Declare Function get_upbo Lib "lpsolve55.dll" (ByVal lp As IntPtr, ByVal colnr As Integer) As Double
     Declare Sub print_lp Lib "lpsolve55.dll" (ByVal lp As IntPtr)
     Declare Sub print_str Lib "lpsolve55.dll" (ByVal lp As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal str As String)
     Declare Sub print_objective Lib "lpsolve55.dll" (ByVal lp As IntPtr)
