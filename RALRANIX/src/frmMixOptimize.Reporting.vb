@@ -149,9 +149,12 @@ Partial Public Class frmMixOptimize
             ' tmpMainPic has been written.
             If File.Exists(myPath) Then
                 .Cells(0, 3).CellStyle.TextColor = Black
-                .Cells(0, 3).Image = System.Drawing.Image.FromFile(tmpMainPic)
+                Using tmpImg As System.Drawing.Image = System.Drawing.Image.FromFile(tmpMainPic)
+                    .Cells(0, 3).Image = New System.Drawing.Bitmap(tmpImg)
+                End Using
                 .Cells(0, 3).CellStyle.ImageAlign.AlignHorz = ImageAlignHorzEnum.Center
             End If
+            File.Delete(tmpMainPic)
 
             .Rows(0).Style.BackColor = WhiteSmoke
 
