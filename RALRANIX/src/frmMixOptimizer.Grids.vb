@@ -67,6 +67,7 @@ Partial Public Class frmMixOptimizer
         Dim dpiGraphics As Graphics = CreateGraphics()
         DPIxF = dpiGraphics.DpiX / 144
         DPIyF = dpiGraphics.DpiY / 144
+        dpiGraphics.Dispose()
 
         C1SplitterPanel2.Width = C1SplitContainer1.Width - (580 * DPIyF)
         C1SplitterPanel3.Height = C1SplitContainer2.Height - (475 * DPIxF)
@@ -160,6 +161,7 @@ Partial Public Class frmMixOptimizer
             ' 0.88, so 0.44 DM becomes 0.5 as fed.
             DMPercent = (frmFeeds.DataGridView1.Rows(Row).Cells("DM").Value / 100)
             ' This guards the division when a feed has no dry matter value above zero.
+            AsFedAmount = 0
             If DMPercent > 0 Then
                 AsFedAmount = DMAmount / DMPercent
             End If
@@ -190,6 +192,9 @@ Partial Public Class frmMixOptimizer
         Next
 
         ' OptimizerMixComposition items must line up one to one with C1TrueDBGrid1 rows.
+        If thisFeedMix.OptimizerMixComposition.Count = 0 Then
+            thisFeedMix.CreateOptimizerMixComposition()
+        End If
         For i As Int32 = 0 To C1TrueDBGrid1.RowCount - 1
             thisFeedMix.OptimizerMixComposition.Item(i).Checked = CType(C1TrueDBGrid1.Item(i, MixProperty_Checked), Boolean)
             thisFeedMix.OptimizerMixComposition.Item(i).Value = Convert.ToDouble(C1TrueDBGrid1.Item(i, MixProperty_Value), CultureInfo.InvariantCulture)
