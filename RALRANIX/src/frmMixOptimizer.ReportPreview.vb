@@ -21,7 +21,7 @@ Partial Public Class frmMixOptimizer
     ''' table needs at least five columns and two rows.
     ''' </summary>
     Public Sub MainPageHeader(tabHeader As RenderTable)
-        Dim strImagePath As String = My.Computer.FileSystem.GetTempFileName
+        Dim strImagePath As String = String.Empty
         Dim enc As New CryptoRegLib.clsCrypto
         Dim strCompanyName As String = String.Empty
         Dim strAddress1 As String = String.Empty
@@ -95,11 +95,12 @@ Partial Public Class frmMixOptimizer
 
             If File.Exists(strBrandImageFile) Then
                 ' The logo is stored encrypted, so it is decrypted into a temp file and loaded
-                ' from there. Image.FromFile keeps that file open while the image is alive.
+                ' from there. The image is read into memory so the temp file can be deleted.
+                strImagePath = My.Computer.FileSystem.GetTempFileName
                 enc.FileDecrypt(strBrandImageFile, strImagePath, CommonHelper.Keytext)
                 With .Cells(0, 3)
                     .CellStyle.TextColor = Color.Black
-                    .Image = Image.FromFile(strImagePath)
+                    .Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(strImagePath)))
                     With .Style.ImageAlign
                         .StretchHorz = True
                         .StretchVert = True
@@ -107,6 +108,7 @@ Partial Public Class frmMixOptimizer
                         .AlignVert = ImageAlignVertEnum.Center
                     End With
                 End With
+                File.Delete(strImagePath)
             End If
             .Rows(0).Style.BackColor = Color.WhiteSmoke
 
@@ -149,9 +151,11 @@ Partial Public Class frmMixOptimizer
     Private Sub Detach_Click(sender As Object, e As EventArgs) Handles Detach1.Click, Detach2.Click, Detach3.Click
         Try
             Dim strFileName As String = My.Computer.FileSystem.GetTempFileName
+            Dim strTempFile As String = strFileName
             ' Keeps the temp file's folder and base name but swaps the extension, e.g. tmp1A2B.tmp
             ' becomes tmp1A2B.C1dx.
             strFileName = System.IO.Path.GetDirectoryName(strFileName) & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".C1dx"
+            File.Delete(strTempFile)
 
             ' Each button is matched by its Name property, so the names must match Detach1 through
             ' Detach3.
@@ -165,6 +169,7 @@ Partial Public Class frmMixOptimizer
 
             Dim f As New frmPreview
             f.strFileName = strFileName
+            AddHandler f.FormClosed, Sub(s As Object, args As FormClosedEventArgs) File.Delete(strFileName)
             f.Show()
         Catch ex As Exception
             MessageBox.Show("The following error(s) occurred:" & Environment.NewLine & Environment.NewLine & ex.Message, "File Preview", MessageBoxButtons.OK, MessageBoxIcon.Error)
