@@ -16,7 +16,7 @@ Public Class frmPrev
     Private Sub frmPrev_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not File.Exists(_txtFile) Then
             MessageBox.Show("File '" & _txtFile & "' not found.", "RALRANIX for R", MessageBoxButtons.OK)
-            Me.Dispose()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Exit Sub
         End If
 
@@ -26,10 +26,12 @@ Public Class frmPrev
 
         contents = My.Computer.FileSystem.ReadAllText(_txtFile)
         ' The editor gets the text through the clipboard, so this replaces whatever the user had
-        ' copied. An empty file makes SetText throw.
-        Clipboard.SetText(contents)
+        ' copied. An empty file is not pasted, since SetText rejects empty text.
+        If contents.Length > 0 Then
+            Clipboard.SetText(contents)
 
-        C1Editor1.PasteAsText()
+            C1Editor1.PasteAsText()
+        End If
         C1Editor1.SelectAll()
         C1Editor1.Selection.ApplyStyle("font-family", "Lucida Console")
         C1Editor1.Selection.ApplyStyle("font-size", "10")
