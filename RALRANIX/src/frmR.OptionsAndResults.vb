@@ -19,8 +19,7 @@ Partial Public Class frmR
     ''' for a 32-bit process running on 64-bit Windows.
     ''' </summary>
     Private Function GetProgramFilesX64Directory() As String
-        If (IntPtr.Size = 8) And _
-           (Not String.IsNullOrEmpty(System.Environment.GetEnvironmentVariable("PROCESSOR_ARCHITEW6432"))) Then
+        If (IntPtr.Size = 8) Then
             ' A 64-bit process already gets the 64-bit folder from ProgramFiles.
             GetProgramFilesX64Directory = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ProgramFiles)
         ElseIf (IntPtr.Size = 4) And _
@@ -502,7 +501,8 @@ Partial Public Class frmR
         Dim g As Graphics = Me.CreateGraphics()
         DPIxF = g.DpiX / 144
         DPIyF = g.DpiY / 144
-        Me.Size = New Drawing.Size(CInt(1045 * DPIyF), CInt(900 * DPIxF))
+        g.Dispose()
+        Me.Size = New Drawing.Size(CInt(1045 * DPIxF), CInt(900 * DPIyF))
         ' The form can't be resized below this scaled size.
         Me.MinimumSize = Me.Size
 
