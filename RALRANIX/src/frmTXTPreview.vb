@@ -31,9 +31,8 @@ Public Class frmTXTPreview
             .Multiselect = False
 
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' This sets the field, not the property, so the window title still shows the
-                ' earlier file name.
-                _txtFile = .FileName
+                ' This sets the property, so the window title shows the new file name.
+                txtFile = .FileName
                 ProcessDocPages()
             End If
         End With
@@ -160,14 +159,13 @@ Public Class frmTXTPreview
                         ' settings after the loop reach all pages.
                         .PageLayout.PageHeader = rt_printedon
                         .PageLayout.PageFooter = rttbl
-                        .RenderBlockText(rtc.Text)
-                        pagecount = pagecount + 1
-                        ' pagecount counts only non-empty segments, but allpages.Count also counts
-                        ' the empty ones. NewPage is skipped only when every segment so far was
-                        ' non-empty, as for the last one of "a", FF, "b".
-                        If pagecount < allpages.Count Then
+                        ' pagecount counts only non-empty segments. A new page is started before
+                        ' each non-empty segment except the first, so none follows the last.
+                        If pagecount > 0 Then
                             .NewPage()
                         End If
+                        .RenderBlockText(rtc.Text)
+                        pagecount = pagecount + 1
                     End If
                 Next
 
