@@ -261,7 +261,7 @@ Public Class GlpkInterop
     ''' </summary>
     Declare Sub glp_set_col_kind Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long, ByVal kind As Long)
 
-    Declare Function glp_col_kind Lib "glpk4_65.dll" (ByVal lp As Long, ByVal j As Long) As Long
+    Declare Function glp_col_kind Lib "glpk4_65.dll" Alias "glp_get_col_kind" (ByVal lp As Long, ByVal j As Long) As Long
 
     Declare Function glp_num_int Lib "glpk4_65.dll" (ByVal lp As Long) As Long
     Declare Function glp_num_bin Lib "glpk4_65.dll" (ByVal lp As Long) As Long
@@ -322,9 +322,9 @@ Public Class GlpkInterop
     ''' <summary>
     ''' Returns 0 when no row has that name.
     ''' </summary>
-    Declare Function glp_find_row Lib "glpk4_65.dll" (ByVal lp As Long, ByVal row As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
+    Declare Function glp_find_row Lib "glpk4_65.dll" (ByVal lp As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
 
-    Declare Function glp_find_col Lib "glpk4_65.dll" (ByVal lp As Long, ByVal row As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
+    Declare Function glp_find_col Lib "glpk4_65.dll" (ByVal lp As Long, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef name As String) As Long
 
     Declare Sub glp_delete_index Lib "glpk4_65.dll" (ByVal lp As Long)
 
