@@ -631,46 +631,46 @@ Partial Public Class frmFeeds
     ''' </summary>
     Private Sub txtNemBeef_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNemBeef_soln_0.LostFocus
         If strNemBeef = txtNemBeef_soln_0.Text Then Exit Sub
-        Dim d As Double
-        If Not TryReadNumber(txtNemBeef_soln_0.Text, d) Then
+        Dim dblValue As Double
+        If Not TryReadNumber(txtNemBeef_soln_0.Text, dblValue) Then
             Beep()
             txtNemBeef_soln_0.Text = strNemBeef
             Exit Sub
         End If
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Beef = d
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Beef = dblValue
     End Sub
 
     Private Sub txtNegBeef_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNegBeef_soln_0.LostFocus
         If strNegBeef = txtNegBeef_soln_0.Text Then Exit Sub
-        Dim d As Double
-        If Not TryReadNumber(txtNegBeef_soln_0.Text, d) Then
+        Dim dblValue As Double
+        If Not TryReadNumber(txtNegBeef_soln_0.Text, dblValue) Then
             Beep()
             txtNegBeef_soln_0.Text = strNegBeef
             Exit Sub
         End If
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEg_Beef = d
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEg_Beef = dblValue
     End Sub
 
     Private Sub txtNelBeef_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNelBeef_soln_0.LostFocus
         If strNelBeef = txtNelBeef_soln_0.Text Then Exit Sub
-        Dim d As Double
-        If Not TryReadNumber(txtNelBeef_soln_0.Text, d) Then
+        Dim dblValue As Double
+        If Not TryReadNumber(txtNelBeef_soln_0.Text, dblValue) Then
             Beep()
             txtNelBeef_soln_0.Text = strNelBeef
             Exit Sub
         End If
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEl_Beef = d
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEl_Beef = dblValue
     End Sub
 
     Private Sub txtNemDairy_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNemDairy_soln_0.LostFocus
         If strNemDairy = txtNemDairy_soln_0.Text Then Exit Sub
-        Dim d As Double
-        If Not TryReadNumber(txtNemDairy_soln_0.Text, d) Then
+        Dim dblValue As Double
+        If Not TryReadNumber(txtNemDairy_soln_0.Text, dblValue) Then
             Beep()
             txtNemDairy_soln_0.Text = strNemDairy
             Exit Sub
         End If
-        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Dairy = d
+        CType(objCurrentFeed, RALRANIX.ClassDefinitions.FeedLibItem).NEm_Dairy = dblValue
     End Sub
 
 #End Region

@@ -10,7 +10,7 @@ Partial Public Class frmFeeds
         ' written back, while a value retyped identically leaves the record untouched.
         If Not strNegDairy = txtNegDairy_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNegDairy_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNegDairy_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEg_Dairy = CDec(dblValue)
             Else
                 Beep()
@@ -22,7 +22,7 @@ Partial Public Class frmFeeds
         ' Same rule as NEg: write only when the text differs from what it was on entry.
         If Not strNelDairy = txtNelDairy_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNelDairy_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNelDairy_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEl_Dairy = CDec(dblValue)
             Else
                 Beep()
@@ -39,7 +39,7 @@ Partial Public Class frmFeeds
         ' LostFocus, parse invariantly, store as Decimal.
         If Not strNemSheep = txtNemSheep_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNemSheep_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNemSheep_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEm_Sheep = CDec(dblValue)
             Else
                 Beep()
@@ -51,7 +51,7 @@ Partial Public Class frmFeeds
     Private Sub txtNegSheep_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNegSheep_soln_0.LostFocus
         If Not strNegSheep = txtNegSheep_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNegSheep_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNegSheep_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEg_Sheep = CDec(dblValue)
             Else
                 Beep()
@@ -63,7 +63,7 @@ Partial Public Class frmFeeds
     Private Sub txtNelSheep_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNelSheep_soln_0.LostFocus
         If Not strNelSheep = txtNelSheep_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNelSheep_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNelSheep_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEl_Sheep = CDec(dblValue)
             Else
                 Beep()
@@ -75,7 +75,7 @@ Partial Public Class frmFeeds
     Private Sub txtNemGoat_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNemGoats_soln_0.LostFocus
         If Not strNemGoats = txtNemGoats_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNemGoats_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNemGoats_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEm_Goats = CDec(dblValue)
             Else
                 Beep()
@@ -87,7 +87,7 @@ Partial Public Class frmFeeds
     Private Sub txtNegGoat_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNegGoats_soln_0.LostFocus
         If Not strNegGoats = txtNegGoats_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNegGoats_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNegGoats_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEg_Goats = CDec(dblValue)
             Else
                 Beep()
@@ -99,7 +99,7 @@ Partial Public Class frmFeeds
     Private Sub txtNelGoat_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNelGoats_soln_0.LostFocus
         If Not strNelGoats = txtNelGoats_soln_0.Text Then
             Dim dblValue As Double
-            If Double.TryParse(CommonHelper.ToPoint(txtNelGoats_soln_0.Text), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, dblValue) Then
+            If TryReadNumber(txtNelGoats_soln_0.Text, dblValue) Then
                 objCurrentFeed.NEl_Goats = CDec(dblValue)
             Else
                 Beep()
