@@ -668,7 +668,6 @@ Partial Public Class CommonHelper
     ''' <returns>Status wheter both the files are same or not</returns>
     Public Shared Function CompareFiles(ByVal file1 As String, ByVal file2 As String) As Boolean
         Dim md5Hash As New Security.Cryptography.MD5CryptoServiceProvider
-        Dim asciiEncoder As New System.Text.ASCIIEncoding
         Dim fileBytes As Byte()
         Try
             ' A missing file raises an exception rather than returning False.
@@ -680,16 +679,12 @@ Partial Public Class CommonHelper
             End If
             ' FileMode.Open throws if the file was removed after the existence check.
             Dim inStream As New FileStream(file1, FileMode.Open)
-            Dim inStreamR As New StreamReader(inStream)
             fileBytes = md5Hash.ComputeHash(inStream)
             Dim fileHash1 As String = Convert.ToBase64String(fileBytes)
-            inStreamR.Close()
             inStream.Close()
             inStream = New FileStream(file2, FileMode.Open)
-            inStreamR = New StreamReader(inStream)
             fileBytes = md5Hash.ComputeHash(inStream)
             Dim fileHash2 As String = Convert.ToBase64String(fileBytes)
-            inStreamR.Close()
             inStream.Close()
             fileBytes = Nothing
             If fileHash1 = fileHash2 Then
