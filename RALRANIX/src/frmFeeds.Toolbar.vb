@@ -359,8 +359,9 @@ Partial Public Class frmFeeds
             'do the GUI bit.
             Dim nodeindex As Integer = TreeView1.Nodes.IndexOf(currentNode)
             Dim ralranixData As New RALRANIXGlobal
-            ' The bound comes from Feeds.Count, not Nodes.Count. With 5 feeds, only nodes at
-            ' indices 0 to 3 can move down.
+            ' The bound comes from Feeds.Count, not Nodes.Count: the mixes follow the feeds in the
+            ' tree, so the last feed stays above them. With 5 feeds, only nodes at indices 0 to 3
+            ' can move down.
             If nodeindex >= 0 And nodeindex < ralranixData.Feeds.Count - 1 Then
                 Dim newNode As TreeNode = CType(currentNode.Clone, TreeNode)
                 TreeView1.Nodes.Remove(currentNode)

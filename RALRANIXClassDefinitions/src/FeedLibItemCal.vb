@@ -4375,9 +4375,9 @@ Public Class FeedLibItemCal
             calc_CHO_B3_CHO()
             calc_CHO_C_CHO()
 
-            ' Second pass of calc_CHO_B3_DM, now with the CHO_C_DM just computed. CHO_B3_DM keeps
-            ' this value, and calc_CHO_B3_NDF below reads it. Example: AdjNDF_DM 38 and a new
-            ' CHO_C_DM of 9.6 give 28.4 here, whatever the first pass produced.
+            ' Second pass of calc_CHO_B3_DM, with the same CHO_C_DM as the first. CHO_B3_DM keeps
+            ' this value, and calc_CHO_B3_NDF below reads it. Example: AdjNDF_DM 38 and CHO_C_DM
+            ' 9.6 give 28.4 here.
             calc_CHO_B3_DM()
             calc_CHO_A1_NFC()
             calc_CHO_A2_NFC()
