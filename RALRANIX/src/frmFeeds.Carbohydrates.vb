@@ -426,8 +426,8 @@ Partial Public Class frmFeeds
     End Sub
 
     Private Function ValidFeedNumber(ByVal strText As String) As Boolean
-        Dim decValue As Decimal
-        Return Decimal.TryParse(ToPoint(strText), NumberStyles.Float Or NumberStyles.AllowThousands, CultureInfo.InvariantCulture, decValue)
+        Dim dblValue As Double
+        Return TryReadNumber(strText, dblValue)
     End Function
 
 #End Region

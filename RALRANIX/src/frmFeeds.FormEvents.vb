@@ -280,8 +280,7 @@ Partial Public Class frmFeeds
 
     Private Sub txtCost_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCost.LostFocus
         ' Cost has no upper limit; only negative values are rejected.
-        Dim dblCost As Double
-        If Not TryReadNumber(txtCost.Text, dblCost) OrElse dblCost < 0 Then
+        If Not ValidPositive(txtCost.Text) Then
             Beep()
             txtCost.Text = strCost
             txtCost.Focus()

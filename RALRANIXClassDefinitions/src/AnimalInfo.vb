@@ -278,20 +278,16 @@ Public Class AnimalInfo
 	End Sub
 
 	Public Function RemoveRation(ByVal FeedID As Long) As Boolean
-		Dim countBefore As Integer = RationItems(False).Count
 		For Each tmpStage As StageInfo In Stages
-			tmpStage.RemoveRation(FeedID)
+			If tmpStage.RemoveRation(FeedID) Then RemoveRation = True
 		Next
-		Return RationItems(False).Count < countBefore
 	End Function
 
 	''' <summary> Remove a Mix from Stages </summary>
 	Public Function RemoveRation(ByVal mixName As String) As Boolean
-		Dim countBefore As Integer = RationItems(False).Count
 		For Each tmpStage As StageInfo In Stages
-			tmpStage.RemoveRation(mixName)
+			If tmpStage.RemoveRation(mixName) Then RemoveRation = True
 		Next
-		Return RationItems(False).Count < countBefore
 	End Function
 
 	''' <summary> Remove a Ration from Stages </summary>
