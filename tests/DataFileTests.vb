@@ -63,6 +63,15 @@ Public Class DataFileTests
         RALRANIXGlobal.ClearData()
         Assert.Equal(saved, ToXml(CommonHelper.DeSerializeUserData()))
         Assert.Equal(Path.Combine(home, "Untitled2.RALRANIX"), CommonHelper.GetDefaultSimFilePath())
+
+        ' A file whose parameters have no bacteria loads with the master data's parameters.
+        Dim xml As New Xml.XmlDocument()
+        xml.Load(CommonHelper.CurrentSimulationFile)
+        Dim bacteria As Xml.XmlNode = xml.SelectSingleNode("/RALRANIXGlobal/Parameters/Bacteria")
+        bacteria.ParentNode.RemoveChild(bacteria)
+        xml.Save(CommonHelper.CurrentSimulationFile)
+        RALRANIXGlobal.ClearData()
+        Assert.NotNull(CommonHelper.DeSerializeUserData().Parameters.Bacteria)
     End Sub
 
     <Fact>

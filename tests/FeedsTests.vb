@@ -167,6 +167,27 @@ Public Class FeedsTests
     End Sub
 
     <Fact>
+    Public Sub RenamingAFeedAsksAgainAfterABlankName()
+        Dim feed = AddFeed("Rename test feed", 88, 20, 30)
+        SelectFeed(feed)
+        Dim names As New Queue(Of String)({"", "Renamed test feed"})
+        Dim typist As New Timer With {.Interval = 100}
+        AddHandler typist.Tick, Sub()
+                                    Dim dialog = Application.OpenForms.OfType(Of RALRANIX.PopUpFeedName)().FirstOrDefault()
+                                    If dialog Is Nothing OrElse names.Count = 0 Then Exit Sub
+                                    typist.Stop()
+                                    dialog.TextBox1.Text = names.Dequeue()
+                                    dialog.C1Button1.PerformClick()
+                                    typist.Start()
+                                End Sub
+        typist.Start()
+        form.btnRename.PerformClick()
+        typist.Stop()
+        Assert.Contains(program.Messages, Function(m) m.Contains("cannot be blanks"))
+        Assert.Equal("Renamed test feed", feed.FeedName)
+    End Sub
+
+    <Fact>
     Public Sub RenameMixRefusesATakenName()
         ShowMixesTab()
         form.C1Button1.PerformClick()

@@ -95,6 +95,23 @@ Public Class MixOptimizerTests
         End Try
     End Sub
 
+    ' A DM maximum of 0 sets no upper limit, so lp_solve finds the same shares as without DM.
+    <Fact>
+    Public Sub LpSolveTakesADryMatterMaximumOfZeroAsNoLimit()
+        Dim mix As FeedMix = NewMix(16, ("Corn", 200, 9, 100), ("Soybean meal", 450, 48, 100))
+        With mix.OptimizerMixComposition.Find(Function(p) p.Name = "DM")
+            .Checked = True
+            .Max = 0
+        End With
+        Dim frm As RALRANIX.frmMixOptimizer = Open(glpk:=False)
+        Try
+            frm.C1Button1.PerformClick()
+            Assert.Equal({82.05, 17.95}, Shares(frm))
+        Finally
+            frm.C1Button3.PerformClick()
+        End Try
+    End Sub
+
     ' CP 50 is above every feed's CP: each engine says so in its own box, and the shares stay.
     <Fact>
     Public Sub AProteinLimitNoFeedReachesShowsEachEnginesMessage()

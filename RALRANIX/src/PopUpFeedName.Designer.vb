@@ -45,7 +45,6 @@ Partial Class PopUpFeedName
         '
         'C1Button1
         '
-        Me.C1Button1.DialogResult = System.Windows.Forms.DialogResult.OK
         resources.ApplyResources(Me.C1Button1, "C1Button1")
         Me.C1Button1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(30, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(91, Byte), Integer))
         Me.C1Button1.Image = My.Resources.Resources.ni0043_32

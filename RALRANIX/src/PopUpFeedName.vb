@@ -49,7 +49,7 @@ Public Class PopUpFeedName
                     Exit Sub
                 End If
             End If
-            Close()
+            DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
             Dim errMessage As String
             errMessage = ClassDefinitions.CommonHelper.languageResourceManager.GetString("ERR_VB_EXCEPTION")

@@ -557,7 +557,7 @@ Partial Public Class frmFeeds
 
 			' A FatType outside 1 to 3 matches no case, so whichever of RadioButton51 to 53 was
 			' checked before stays checked.
-			Select Case objCurrentFeed.FatType
+			Select Case objFeed.FatType
 
 				Case 1		'Whole Oil Seed
 					RadioButton51.Checked = True

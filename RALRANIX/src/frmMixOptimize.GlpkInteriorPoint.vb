@@ -182,7 +182,7 @@ Partial Public Class frmMixOptimize
         ReDim BValue(0 To NewPropertyCount - 1, 0 To NewFeedCount) 'Like int [][]   BValue=int[NewPropertyCount][NewFeedCount+1]
         For i = 0 To NewPropertyCount - 1
             For j = 1 To NewFeedCount
-                Dim FI As FeedIngredient = CType(dgvOptimizeMixIngredients.Rows(j - 1).DataBoundItem, FeedIngredient)
+                Dim FI As FeedIngredient = CType(dgvOptimizeMixIngredients.Rows(MainFeedCheck(j - 1)).DataBoundItem, FeedIngredient)
                 PropRow = PropCheck(i)
                 AnotherString = dgvOptimizeMixProperty.Rows(PropRow).Cells("AnotherProperty").Value
                 ' The AnotherProperty cell must hold the exact name of a public property of
@@ -518,9 +518,10 @@ Partial Public Class frmMixOptimize
 
             i = 0
             While i < clsGLPK.glpk_get_num_rows(lp)
-                ' The cell values are taken from the coefficient array ar and not from the solver,
-                ' so they are not recomputed per solution.
-                tblReport.Cells(i + 7 + NewFeedCount + 2, 1).Text = ar(2 * i + i + 1) 'It will multiply as 1 is for DM
+                ' The cell values are the row activities of the interior-point solution. Report
+                ' rows pair each feed's max and min, while the solver rows group them, so report
+                ' row i shows solver row i \ 2 + 1 for a feed and i + 1 from the sum row on.
+                tblReport.Cells(i + 7 + NewFeedCount + 2, 1).Text = clsGLPK.glpk_ipt_row_prim(lp, If(i < 2 * NewFeedCount, i \ 2 + 1, i + 1))
                 tblReport.Cells(i + 7 + NewFeedCount + 2, 1).Style.FontBold = False
                 i = i + 1
             End While

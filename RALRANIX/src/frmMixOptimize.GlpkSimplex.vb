@@ -178,7 +178,7 @@ Partial Public Class frmMixOptimize
                 ' The property is read by reflection. The "AnotherProperty" cell must name a
                 ' public property of FeedIngredient, or GetProperty returns Nothing and GetValue
                 ' throws.
-                ingredient = dgvOptimizeMixIngredients.Rows(j - 1).DataBoundItem
+                ingredient = dgvOptimizeMixIngredients.Rows(RowsAssigned(j - 1)).DataBoundItem
                 pp = RowsPropertyAssigned(i)
                 PropName = dgvOptimizeMixProperty.Rows(pp).Cells("AnotherProperty").Value
                 'currently depends on Nutrients only 
@@ -522,8 +522,11 @@ Partial Public Class frmMixOptimize
                 End While
 
                 'Assigning the cell values in the program
+                ' Report rows pair each ingredient's max and min, while the solver rows group them,
+                ' so report row k1 shows solver row k1 \ 2 + 1 for an ingredient and k1 + 1 from
+                ' the sum row on.
                 For k1 = 0 To clsGLPK.glpk_get_num_rows(glp_prob) - 1
-                    tb0.Cells(k1 + constraintrow + 2, 1).Text = ar_positions(2 * k1 + k1 + 1)
+                    tb0.Cells(k1 + constraintrow + 2, 1).Text = clsGLPK.glpk_get_row_prim(glp_prob, If(k1 < 2 * nrows, k1 \ 2 + 1, k1 + 1))
                     tb0.Cells(k1 + constraintrow + 2, 1).Style.FontBold = False
                 Next
 

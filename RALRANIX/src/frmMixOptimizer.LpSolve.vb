@@ -182,7 +182,7 @@ Partial Public Class frmMixOptimizer
                     If C1TrueDBGrid1(UsedCol, MixProperty_MaxValue) > 0 Then
                         clsLPSolve55.add_constraint(lp, Tmp4, clsLPSolve55.lpsolve_constr_types.GE, 1 / (C1TrueDBGrid1(UsedCol, MixProperty_MaxValue) / 100))
                     Else
-                        clsLPSolve55.add_constraint(lp, Tmp4, clsLPSolve55.lpsolve_constr_types.GE, 1e30)
+                        clsLPSolve55.add_constraint(lp, Tmp4, clsLPSolve55.lpsolve_constr_types.GE, 0)
                     End If
                     If C1TrueDBGrid1(UsedCol, MixProperty_MinValue) > 0 Then
                         clsLPSolve55.add_constraint(lp, Tmp4, clsLPSolve55.lpsolve_constr_types.LE, 1 / (C1TrueDBGrid1(UsedCol, MixProperty_MinValue) / 100))

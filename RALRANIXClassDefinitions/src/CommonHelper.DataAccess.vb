@@ -25,7 +25,7 @@ Partial Public Class CommonHelper
             objStreamReader = New StreamReader(CurrentSimulationFile, False)
             Dim x As New XmlSerializer(objRALRANIXGlobal.GetType)
             objRALRANIXGlobal = x.Deserialize(objStreamReader)
-            If objRALRANIXGlobal.Parameters IsNot Nothing Then
+            If objRALRANIXGlobal.Parameters IsNot Nothing AndAlso objRALRANIXGlobal.Parameters.Bacteria IsNot Nothing Then
                 If objRALRANIXGlobal.Parameters.Bacteria._NFCAmino_N Is Nothing Then
                     objRALRANIXGlobal.Parameters.Bacteria._NFCAmino_N = "TCy6sKFb/6cti/LHmEjNmA=="
                     RALRANIXPreviousVersion = True
