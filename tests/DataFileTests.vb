@@ -156,6 +156,19 @@ Public Class DataFileTests
     End Sub
 
     <Fact>
+    Public Sub ADistinctNameForABareFileNameStaysInTheCurrentFolder()
+        Dim current As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = home
+        Try
+            File.WriteAllText("report.txt", "")
+            Assert.Equal("report (1).txt", CommonHelper.getDistinctFilename("report.txt"))
+            Assert.Equal("report (1).txt", RNSrVur.frmFilePreview.getDistinctFilename("report.txt"))
+        Finally
+            Environment.CurrentDirectory = current
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CompactPathShortensALongPathToTheWidth()
         Dim sep As Char = Path.DirectorySeparatorChar
         Dim longPath As String = String.Join(sep, {"", "home", "user", "JALNOVIO", "RALRANIX Files", "Simulations", "Untitled1.RALRANIX"})

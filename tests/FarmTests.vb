@@ -314,6 +314,11 @@ Public Class FarmTests
         Assert.Equal(25D, stage.RationItems(0).FeedPercent, 3)
         Assert.Equal(75D, stage.RationItems(1).FeedPercent, 3)
         Assert.Equal(40D, ration.DataGridView2.Rows(0).Cells("TotalAmount").Value)
+
+        ' A total percentage above 100 is refused and scales no amount.
+        EditCell(ration.DataGridView2, 0, "TotalPercentage", "150")
+        ration.DataGridView2.CancelEdit()
+        Assert.Equal(10D, stage.RationItems(0).FeedAmount, 3)
     End Sub
 
     <Fact>

@@ -260,4 +260,16 @@ Public Class FeedLibraryTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CPMDairyFeedNamesKeepAllTheirWords()
+        Dim sample As String = File.ReadAllText(Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "CPMDairy.ssn")))
+        CommonHelper.CurrentImportFile = Path.Combine(folder, "Grasses.ssn")
+        File.WriteAllText(CommonHelper.CurrentImportFile, sample.Replace("CornSilage", "Grass silage").Replace("GrassHay", "Grass hay"))
+        Using frm As New RALRANIX.frmImport()
+            ' As the form's Load runs it.
+            GetType(RALRANIX.frmImport).GetMethod("frmImport_Load", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {frm, EventArgs.Empty})
+            Assert.Equal({"Grass silage", "SoyMeal", "Grass hay"}, CType(frm.lstBxImpFeeds.DataSource, ArrayList).Cast(Of String)())
+        End Using
+    End Sub
+
 End Class

@@ -119,6 +119,7 @@ Public Class FeedsTests
         meal.Purchased = 100
         meal.TCT = 5
         meal.SCT = 40
+        meal.Pigment = 1
         meal.Calculate_RALRANIX_Fractions()
         ' The first calculation takes the tannins off NFC, and pool B3 against the C pool it finds.
         Assert.Equal(CDbl(meal.CHO_DM - meal.NDF + meal.CP * meal.NDIP / 100 - meal.TCT), CDbl(meal.NFC), 6)
@@ -153,6 +154,8 @@ Public Class FeedsTests
         Dim cp As FeedMixProperty = mix.MixComposition.First(Function(p) p.Name = "CP")
         Assert.Equal(0.6 * 8 + 0.4 * 50, CDbl(cp.Value), 3)
         Assert.Equal(40D, mix.MixComposition.First(Function(p) p.Name = "SCT").Value)
+        ' Pigment, 0.4 % of the mix DM, is that share of its 3 % EE.
+        Assert.Equal(0.4 * 100 / 3, CDbl(mix.MixComposition.First(Function(p) p.Name = "Pigment_EE").Value), 3)
         Assert.Contains(form.DataGridView3.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells("Name").Value) = "CP")
         Assert.Empty(program.Messages)
 

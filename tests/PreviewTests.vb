@@ -123,6 +123,15 @@ Public Class PreviewTests
     End Sub
 
     <Fact>
+    Public Sub AGraphPageEndsItsPage()
+        Dim txt As String = ROutput()
+        File.WriteAllText(txt, "#RetrieveGraph#{" & Path.Combine(folder, "intake.png") & "}" & vbCrLf & ChrW(12) & "#Title#" & vbCrLf & "Ration summary" & vbCrLf)
+        For Each doc As C1PrintDocument In {Converted(txt).C1PrintDocument1, Viewer("/x" & txt).C1PrintDocument1}
+            Assert.Equal(BreakEnum.Page, Assert.IsType(Of RenderImage)(doc.Body.Children(2)).BreakAfter)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub TextFileOpenedAsADocumentIsShownAsText()
         ' As the /r switch opens a file.
         Dim txt As String = ROutput()

@@ -795,10 +795,10 @@ Public Class frmImport
                 For loopCount As Integer = 1 To countName
                     Dim feedRow As DataRow = MyDataset.Tables("ImportFeeds").NewRow()
                     lineIn = sr.ReadLine
-                    ' The name is the third token of the name line. A name that contains spaces is
-                    ' cut down to one word, and that word is what goes into the list and the
-                    ' primary key.
-                    feedName = lineIn.Split(" "c, ControlChars.Tab)(2)
+                    ' The name is the rest of the name line after its second separator, so a name
+                    ' that contains spaces is kept whole, and that is what goes into the list and
+                    ' the primary key.
+                    feedName = lineIn.Split(New Char() {" "c, ControlChars.Tab}, 3)(2)
                     importFeeds.Add(feedName)
                     lineIn = sr.ReadLine
                     Console.WriteLine(lineIn)

@@ -124,7 +124,7 @@ Public Class frmRNSforRPreview
 
             If boolProcessRNSr Then
                 ' The .RNSr output goes next to the source file, under the same base name.
-                Dim tmpFileName As String = Path.GetDirectoryName(strFileName) + Path.DirectorySeparatorChar + Path.GetFileNameWithoutExtension(strFileName) + ".RNSr"
+                Dim tmpFileName As String = Path.Combine(Path.GetDirectoryName(strFileName), Path.GetFileNameWithoutExtension(strFileName) + ".RNSr")
 
                 Me.Cursor = Cursors.WaitCursor
 
@@ -780,7 +780,7 @@ Public Class frmRNSforRPreview
                         ' so the last chunk gets no page break only when no empty chunk follows
                         ' it.
                         If intPageCount < strPages.Count Then
-                            rtText.BreakAfter = BreakEnum.Page
+                            .Body.Children(.Body.Children.Count - 1).BreakAfter = BreakEnum.Page
                         End If
 
 

@@ -453,6 +453,7 @@ Public Class frmRation
                     Dim msg As String = CommonHelper.languageResourceManager.GetString("ERR_INVALID_PERCENTAGE_VALUE")
                     If msg Is Nothing Then msg = "Please enter a valid percentage value from 0 - 100."
                     MessageBox.Show(msg, CommonHelper.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    e.Cancel = True
                 End If
             End If
         Catch ex As Exception

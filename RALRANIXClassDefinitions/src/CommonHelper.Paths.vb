@@ -23,7 +23,7 @@ Partial Public Class CommonHelper
         baseName = Path.GetFileNameWithoutExtension(fileName)
         extension = Path.GetExtension(fileName)
         While File.Exists(result)
-            result = folder & Path.DirectorySeparatorChar & baseName & " (" & counter.ToString().Trim() & ")" & extension
+            result = Path.Combine(folder, baseName & " (" & counter.ToString().Trim() & ")" & extension)
             counter += 1
         End While
         Return result

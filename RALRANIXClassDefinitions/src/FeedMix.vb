@@ -693,7 +693,7 @@ Public Class FeedMix
                         p.Value = (_TFA_DM * 100) / _EE_DM
                     Case "Glycerol_EE"
                         p.Value = (_Glycerol_DM * 100) / _EE_DM
-                    Case "Pigment"
+                    Case "Pigment_EE"
                         p.Value = (_Pigments_DM * 100) / _EE_DM
                     Case "C12_0_EE"
                         p.Value = (_C12_0_DM * 100) / _EE_DM

@@ -70,7 +70,7 @@ Public Class frmFilePreview
         strFilename = System.IO.Path.GetFileNameWithoutExtension(strFullName)
         strExtension = System.IO.Path.GetExtension(strFullName)
         While System.IO.File.Exists(strResult)
-            strResult = strPath & System.IO.Path.DirectorySeparatorChar & strFilename & " (" & intTally.ToString.Trim & ")" & strExtension
+            strResult = System.IO.Path.Combine(strPath, strFilename & " (" & intTally.ToString.Trim & ")" & strExtension)
             intTally += 1
         End While
         Return strResult
@@ -227,7 +227,7 @@ Public Class frmFilePreview
                                     End If
                                     .FontSize = 8
                                 End With
-                                Dim strNewRNSrFile As String = System.IO.Path.GetDirectoryName(strFileName) & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr"
+                                Dim strNewRNSrFile As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(strFileName), System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr")
                                 Me.Cursor = Cursors.WaitCursor
                                 ' A distinct name keeps an existing .RNSr file beside the source
                                 ' from being overwritten.
@@ -320,7 +320,7 @@ Public Class frmFilePreview
                                 End If
                                 .FontSize = 8
                             End With
-                            strRNSrFileName = getDistinctFilename(System.IO.Path.GetDirectoryName(strFileName) & System.IO.Path.DirectorySeparatorChar & System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr")
+                            strRNSrFileName = getDistinctFilename(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(strFileName), System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr"))
                             Call ProcessRNSrDoc()
                             Call SaveFileasRNSr()
                         End If
@@ -794,9 +794,10 @@ Public Class frmFilePreview
                     End If
                     i += 1
                     ' i now counts the non-empty segments added. A page break follows each one
-                    ' except when i has reached the total segment count.
+                    ' (the text or the chart just added) except when i has reached the total
+                    ' segment count.
                     If i < strPagesArray.Count Then
-                        rt.BreakAfter = BreakEnum.Page
+                        doc.Body.Children(doc.Body.Children.Count - 1).BreakAfter = BreakEnum.Page
                     End If
                 End If
             Next
