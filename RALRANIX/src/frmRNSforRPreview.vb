@@ -487,9 +487,10 @@ Public Class frmRNSforRPreview
 
                     End With
 
-                    'Write the footer
+                    'Write the footer. The document is not generated yet, so it may have no page; the
+                    ' footer is still written once.
 
-                    For intPg As Integer = 0 To C1PrintDocument1.Pages.Count - 1
+                    For intPg As Integer = 0 To Math.Max(C1PrintDocument1.Pages.Count, 1) - 1
 
                         With tblFooter
 
