@@ -124,7 +124,7 @@ Public Class frmRNSforRPreview
 
             If boolProcessRNSr Then
                 ' The .RNSr output goes next to the source file, under the same base name.
-                Dim tmpFileName As String = Path.Combine(Path.GetDirectoryName(strFileName), Path.GetFileNameWithoutExtension(strFileName) + ".RNSr")
+                Dim tmpFileName As String = Path.ChangeExtension(strFileName, ".RNSr")
 
                 Me.Cursor = Cursors.WaitCursor
 

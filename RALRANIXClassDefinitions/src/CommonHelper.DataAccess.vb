@@ -53,7 +53,7 @@ Partial Public Class CommonHelper
             If Not objStreamReader Is Nothing Then
                 objStreamReader.Close()
                 If RALRANIXPreviousVersion = True Then
-                    Dim backupFileName As String = Path.Combine(Path.GetDirectoryName(CurrentSimulationFile), Path.GetFileNameWithoutExtension(CurrentSimulationFile) & ".bak")
+                    Dim backupFileName As String = Path.ChangeExtension(CurrentSimulationFile, ".bak")
                     File.Copy(CurrentSimulationFile, getDistinctFilename(backupFileName), True)
                     SaveSimulation(CurrentSimulationFile)
                     saveRequired = False

@@ -227,7 +227,7 @@ Public Class frmFilePreview
                                     End If
                                     .FontSize = 8
                                 End With
-                                Dim strNewRNSrFile As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(strFileName), System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr")
+                                Dim strNewRNSrFile As String = System.IO.Path.ChangeExtension(strFileName, ".RNSr")
                                 Me.Cursor = Cursors.WaitCursor
                                 ' A distinct name keeps an existing .RNSr file beside the source
                                 ' from being overwritten.
@@ -320,7 +320,7 @@ Public Class frmFilePreview
                                 End If
                                 .FontSize = 8
                             End With
-                            strRNSrFileName = getDistinctFilename(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(strFileName), System.IO.Path.GetFileNameWithoutExtension(strFileName) & ".RNSr"))
+                            strRNSrFileName = getDistinctFilename(System.IO.Path.ChangeExtension(strFileName, ".RNSr"))
                             Call ProcessRNSrDoc()
                             Call SaveFileasRNSr()
                         End If
