@@ -105,6 +105,10 @@ Public Class PreviewTests
     Public Sub DocPreviewOpensASavedRNSr()
         Dim rnsr As String = Converted(ROutput()).strFileName
         AssertRNSrDocument(DocPreview(rnsr).C1PrintDocument1, rnsr, "NA")
+        ' The font pickers rebuild the body from text, so a document file offers none.
+        Dim c1dx As String = Path.ChangeExtension(rnsr, ".c1dx")
+        File.Copy(rnsr, c1dx)
+        Assert.False(DocPreview(c1dx).FontName.Available)
     End Sub
 
     <Fact>
@@ -128,6 +132,18 @@ Public Class PreviewTests
         File.WriteAllText(txt, "#RetrieveGraph#{" & Path.Combine(folder, "intake.png") & "}" & vbCrLf & ChrW(12) & "#Title#" & vbCrLf & "Ration summary" & vbCrLf)
         For Each doc As C1PrintDocument In {Converted(txt).C1PrintDocument1, Viewer("/x" & txt).C1PrintDocument1}
             Assert.Equal(BreakEnum.Page, Assert.IsType(Of RenderImage)(doc.Body.Children(2)).BreakAfter)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AHiddenTitleLeavesTheParagraphsAroundIt()
+        Dim txt As String = ROutput()
+        File.WriteAllText(txt, "Ration summary" & vbCrLf & vbCrLf & "#Title/Inv#Hidden" & vbCrLf & vbCrLf & "Corn silage  12.0" & vbCrLf)
+        For Each doc As C1PrintDocument In {Converted(txt).C1PrintDocument1, Viewer("/x" & txt).C1PrintDocument1}
+            Dim body As String = Assert.IsType(Of RenderText)(doc.Body.Children(2)).Text
+            Assert.Contains("Ration summary", body)
+            Assert.Contains("Corn silage  12.0", body)
+            Assert.DoesNotContain("Hidden", body)
         Next
     End Sub
 

@@ -111,6 +111,31 @@ Public Class WebUpdateTests
     End Sub
 
     <Fact>
+    Public Sub AnUpdateSentWithoutALengthIsDownloaded()
+        ' A server that gives no Content-Length and ends the file by closing the connection.
+        Dim setup As Byte() = Enumerable.Range(0, 3000).Select(Function(i) CByte(i Mod 251)).ToArray()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim serving As Task = Task.Run(Sub()
+                                           Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
+                                               Dim reader As New StreamReader(stream)
+                                               Do While reader.ReadLine() <> ""
+                                               Loop
+                                               Dim head As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf)
+                                               stream.Write(head, 0, head.Length)
+                                               stream.Write(setup, 0, setup.Length)
+                                           End Using
+                                       End Sub)
+        Dim update As WebUpdate.clsWebUpdate = NewUpdate()
+        update.url = $"http://127.0.0.1:{CType(listener.LocalEndpoint, IPEndPoint).Port}/"
+        Assert.True(update.DownloadUpdate_Progress(), update.strErrorMsg)
+        serving.Wait()
+        listener.Stop()
+        Assert.Equal(setup, IO.File.ReadAllBytes(update.downloadedfile))
+        IO.File.Delete(update.downloadedfile)
+    End Sub
+
+    <Fact>
     Public Sub DownloadRScriptsExtractsTheListedScriptsIntoTheUserScriptsFolder()
         If Directory.Exists(CommonHelper.path_Dir_RNSforRScripts) Then Directory.Delete(CommonHelper.path_Dir_RNSforRScripts, True)
         RALRANIX.My.MyProject.Forms.frmMDI.DownloadRNSforRScripts.PerformClick()

@@ -385,7 +385,7 @@ Partial Public Class frmMixOptimize
             Dim numVar As Integer = NewFeedCount
             For index = 1 To numVar
                 dtxRatio.Cells(index, NewFeedCount + 2).Text = clsGLPK.glpk_get_row_ub(lp, index)
-                dtxRatio.Cells(index + NewFeedCount, NewFeedCount + 2).Text = clsGLPK.glpk_get_row_lb(lp, index)
+                dtxRatio.Cells(index + NewFeedCount, NewFeedCount + 2).Text = clsGLPK.glpk_get_row_lb(lp, index + NewFeedCount)
             Next
             ' The dry-matter row is fixed at 1 in both bounds, so one value stands for both.
             dtxRatio.Cells(2 * NewFeedCount + 1, NewFeedCount + 2).Text = 1 'for the upper and lowebound (=1) in Dry Matter

@@ -379,7 +379,7 @@ Partial Public Class frmMixOptimize
                     ' Right-hand sides come from GLPK, so they appear as fractions rather than
                     ' percent. For example, 40 % prints as 0.4.
                     tbl.Cells(rowcell, nrows + 2).Text = clsGLPK.glpk_get_row_ub(glp_prob, rowcell)
-                    tbl.Cells(rowcell + nrows, nrows + 2).Text = clsGLPK.glpk_get_row_lb(glp_prob, rowcell)
+                    tbl.Cells(rowcell + nrows, nrows + 2).Text = clsGLPK.glpk_get_row_lb(glp_prob, rowcell + nrows)
                 Next
                 ' The sum row is fixed at 1, so its right-hand side is written directly.
                 tbl.Cells(2 * nrows + 1, nrows + 2).Text = 1

@@ -147,12 +147,16 @@ Public Class frmRNSforRPreview
 
                     Me.C1PrintDocument1.Load(Me._strFileName, C1DocumentFormatEnum.C1DX)
                     Me.C1PrintPreviewControl1.Document = C1PrintDocument1
+                    FontName.Visible = False
+                    FontSize.Visible = False
 
                 ElseIf Path.GetExtension(strFileName).ToLower = ".c1d" Then
                     Me.Cursor = Cursors.WaitCursor
 
                     Me.C1PrintDocument1.Load(Me._strFileName, C1DocumentFormatEnum.C1D)
                     Me.C1PrintPreviewControl1.Document = C1PrintDocument1
+                    FontName.Visible = False
+                    FontSize.Visible = False
 
                 Else
 
@@ -193,16 +197,23 @@ Public Class frmRNSforRPreview
 
                         Me.C1PrintDocument1.Load(Me._strFileName, C1DocumentFormatEnum.C1DX)
                         Me.C1PrintPreviewControl1.Document = C1PrintDocument1
+                        FontName.Visible = False
+                        FontSize.Visible = False
 
                     ElseIf Path.GetExtension(strFileName).ToLower = ".c1d" Then
                         Me.Cursor = Cursors.WaitCursor
 
                         Me.C1PrintDocument1.Load(Me._strFileName, C1DocumentFormatEnum.C1D)
                         Me.C1PrintPreviewControl1.Document = C1PrintDocument1
+                        FontName.Visible = False
+                        FontSize.Visible = False
                     Else
 
                         Me.Cursor = Cursors.WaitCursor
                         Call ProcessASCDoc()
+                        ' The pickers come back for a text file, where Form_Load filled them.
+                        FontName.Visible = FontName.Items.Count > 0
+                        FontSize.Visible = FontSize.Items.Count > 0
 
                     End If
 
@@ -736,18 +747,19 @@ Public Class frmRNSforRPreview
                             Dim rdText As String
                             rdText = String.Empty
 
-                            ' Triple and double CRLF runs are swapped for placeholders before
-                            ' splitting, so blank-line spacing survives the split. Triples must be
-                            ' replaced first, otherwise the double pattern would break them apart.
-                            ' Splitting on both CR and LF leaves an empty entry for each single
-                            ' CRLF, and the Length check drops it.
-                            Dim strTitleBreak() As String = System.Text.RegularExpressions.Regex.Replace(System.Text.RegularExpressions.Regex.Replace(strLine, vbCrLf + vbCrLf + vbCrLf, "{NLNLNL}"), vbCrLf + vbCrLf, "{NLNL}").Split(vbCrLf.ToCharArray, StringSplitOptions.None)
+                            ' Lines carrying "#Title/Inv#" are removed first, with their CRLF, so
+                            ' the title goes to the TOC but is not printed in the body. Triple and
+                            ' double CRLF runs are then swapped for placeholders before splitting,
+                            ' so blank-line spacing survives the split; removing the marker lines
+                            ' after this would also drop the text the placeholders join to them.
+                            ' Triples must be replaced first, otherwise the double pattern would
+                            ' break them apart. Splitting on both CR and LF leaves an empty entry
+                            ' for each single CRLF, and the Length check drops it.
+                            Dim strTitleBreak() As String = System.Text.RegularExpressions.Regex.Replace(System.Text.RegularExpressions.Regex.Replace(System.Text.RegularExpressions.Regex.Replace(strLine, "[^\r\n]*#Title/Inv#[^\r\n]*(\r\n)?", ""), vbCrLf + vbCrLf + vbCrLf, "{NLNLNL}"), vbCrLf + vbCrLf, "{NLNL}").Split(vbCrLf.ToCharArray, StringSplitOptions.None)
 
                             Dim strTitle1 As String
 
                             For Each strTitle1 In strTitleBreak
-                                ' Any line carrying "#Title/Inv#" is dropped whole, so the title
-                                ' goes to the TOC but is not printed in the body.
                                 If Not strTitle1.Contains("#Title/Inv#") And strTitle1.Length > 0 Then
 
 

@@ -292,6 +292,8 @@ Public Class frmFilePreview
                         Me.Cursor = Cursors.WaitCursor
                         Me.C1PrintDocument1.Load(_strFileName, C1DocumentFormatEnum.C1dx) ' Load document from file
                         Me.C1PrintPreviewControl1.Document = Me.C1PrintDocument1
+                        Me.FontName.Visible = False
+                        Me.FontSize.Visible = False
                     ElseIf System.IO.Path.GetExtension(strFileName).ToLower = ".c1d" Then
                         '-------------------------------------------------------------------------
                         '   Existing C1PrintDocument type *.C1D
@@ -299,6 +301,8 @@ Public Class frmFilePreview
                         Me.Cursor = Cursors.WaitCursor
                         Me.C1PrintDocument1.Load(_strFileName, C1DocumentFormatEnum.C1d) ' Load document from file
                         Me.C1PrintPreviewControl1.Document = Me.C1PrintDocument1
+                        Me.FontName.Visible = False
+                        Me.FontSize.Visible = False
                     ElseIf System.IO.Path.GetExtension(strFileName).ToLower = ".txtr" Then
                         '-------------------------------------------------------------------------
                         '   Non-RNSr document, read the TXT file and convert it into RNSr
@@ -326,6 +330,9 @@ Public Class frmFilePreview
                         End If
                     Else
                         Call ProcessASCDoc()
+                        ' The pickers come back for a text file, where Form_Load filled them.
+                        Me.FontName.Visible = Me.FontName.Items.Count > 0
+                        Me.FontSize.Visible = Me.FontSize.Items.Count > 0
                     End If
                 Catch ex As Exception
                     MessageBox.Show("The following error(s) occurred:" & Environment.NewLine & Environment.NewLine & _
@@ -767,15 +774,16 @@ Public Class frmFilePreview
                             End If
                         Next
                         Dim strRecompiled As String = String.Empty
-                        ' Runs of three and of two CRLFs become placeholders before splitting, so
-                        ' blank-line spacing survives the filter that drops empty lines. Triples
+                        ' Any line holding a "#Title/Inv#" marker is removed first, with its
+                        ' CRLF, so that title appears only in the table of contents. Runs of
+                        ' three and of two CRLFs then become placeholders before splitting, so
+                        ' blank-line spacing survives the filter that drops empty lines; a marker
+                        ' line removed after this would take the text joined to it along. Triples
                         ' are replaced first. Otherwise "\r\n\r\n\r\n" would become "{NLNL}\r\n"
                         ' and lose a line. Splitting on both CR and LF leaves an empty entry
                         ' between them, and the Length > 0 test below removes it.
-                        Dim strLines() As String = Regex.Replace(Regex.Replace(strLine, vbCrLf & vbCrLf & vbCrLf, "{NLNLNL}"), vbCrLf & vbCrLf, "{NLNL}").Split(vbCrLf.ToCharArray, StringSplitOptions.None)
+                        Dim strLines() As String = Regex.Replace(Regex.Replace(Regex.Replace(strLine, "[^\r\n]*#Title/Inv#[^\r\n]*(\r\n)?", ""), vbCrLf & vbCrLf & vbCrLf, "{NLNLNL}"), vbCrLf & vbCrLf, "{NLNL}").Split(vbCrLf.ToCharArray, StringSplitOptions.None)
                         For Each line As String In strLines
-                            ' Any line holding a "#Title/Inv#" marker is left out of the visible
-                            ' text, so that title appears only in the table of contents.
                             If Not line.Contains("#Title/Inv#") And line.Length > 0 Then strRecompiled += line & Environment.NewLine
                         Next
                         strRecompiled = strRecompiled.Replace("{NLNLNL}", vbCrLf & vbCrLf & vbCrLf)

@@ -307,7 +307,8 @@ Public Class clsWebUpdate
                 bytRead = objStream.Read(bytBuffer, 0, 1024)
                 objFileStream.Write(bytBuffer, 0, bytRead)
                 bytDownloaded += bytRead
-                If objDownStreamResponse.ContentLength < bytDownloaded Then
+                ' A length of -1 means the server gave none; the count downloaded is shown then.
+                If objDownStreamResponse.ContentLength >= 0 And objDownStreamResponse.ContentLength < bytDownloaded Then
                     AmountDownloadedChanged(objDownStreamResponse.ContentLength, frm)
                 Else
                     AmountDownloadedChanged(bytDownloaded, frm)
@@ -455,12 +456,13 @@ Public Class clsWebUpdate
 #Region "File Download Diagnostics"
     Private Sub FileDownloadSizeObtained(ByVal iFileSize As Long, ByRef frm As frmWebUpdate)
         frm.ProgressBar1.Value = 0
-        frm.ProgressBar1.Maximum = Convert.ToInt32(iFileSize)
+        frm.ProgressBar1.Maximum = Convert.ToInt32(Math.Max(iFileSize, 0))
         frm.ProgressBar1.Refresh()
         frm.Refresh()
     End Sub
 
     Private Sub AmountDownloadedChanged(ByVal iNewProgress As Long, ByVal frm As frmWebUpdate)
+        If iNewProgress > frm.ProgressBar1.Maximum Then frm.ProgressBar1.Maximum = Convert.ToInt32(iNewProgress)
         frm.ProgressBar1.Value = Convert.ToInt32(iNewProgress)
         frm.ProgressBar1.Refresh()
         frm.Label5.Text = FormatFileSize(iNewProgress) & " of " & FormatFileSize(frm.ProgressBar1.Maximum) & " downloaded"
