@@ -747,20 +747,19 @@ Public Class frmRNSforRPreview
                             Dim rdText As String
                             rdText = String.Empty
 
-                            ' Lines carrying "#Title/Inv#" are removed first, with their CRLF, so
-                            ' the title goes to the TOC but is not printed in the body. Triple and
-                            ' double CRLF runs are then swapped for placeholders before splitting,
-                            ' so blank-line spacing survives the split; removing the marker lines
-                            ' after this would also drop the text the placeholders join to them.
-                            ' Triples must be replaced first, otherwise the double pattern would
-                            ' break them apart. Splitting on both CR and LF leaves an empty entry
-                            ' for each single CRLF, and the Length check drops it.
+                            ' Lines carrying "#Title/Inv#" are removed with their CRLF, so the
+                            ' title goes to the TOC but is not printed in the body. Then triple and
+                            ' double CRLF runs are swapped for placeholders before splitting, so
+                            ' blank-line spacing survives the split. Triples must be replaced
+                            ' first, otherwise the double pattern would break them apart.
+                            ' Splitting on both CR and LF leaves an empty entry for each single
+                            ' CRLF, and the Length check drops it.
                             Dim strTitleBreak() As String = System.Text.RegularExpressions.Regex.Replace(System.Text.RegularExpressions.Regex.Replace(System.Text.RegularExpressions.Regex.Replace(strLine, "[^\r\n]*#Title/Inv#[^\r\n]*(\r\n)?", ""), vbCrLf + vbCrLf + vbCrLf, "{NLNLNL}"), vbCrLf + vbCrLf, "{NLNL}").Split(vbCrLf.ToCharArray, StringSplitOptions.None)
 
                             Dim strTitle1 As String
 
                             For Each strTitle1 In strTitleBreak
-                                If Not strTitle1.Contains("#Title/Inv#") And strTitle1.Length > 0 Then
+                                If strTitle1.Length > 0 Then
 
 
                                     rdText = rdText + strTitle1 + Environment.NewLine

@@ -774,17 +774,16 @@ Public Class frmFilePreview
                             End If
                         Next
                         Dim strRecompiled As String = String.Empty
-                        ' Any line holding a "#Title/Inv#" marker is removed first, with its
-                        ' CRLF, so that title appears only in the table of contents. Runs of
-                        ' three and of two CRLFs then become placeholders before splitting, so
-                        ' blank-line spacing survives the filter that drops empty lines; a marker
-                        ' line removed after this would take the text joined to it along. Triples
+                        ' Any line holding a "#Title/Inv#" marker is removed with its CRLF, so
+                        ' that title appears only in the table of contents. Then runs of three
+                        ' and of two CRLFs become placeholders before splitting, so blank-line
+                        ' spacing survives the filter that drops empty lines. Triples
                         ' are replaced first. Otherwise "\r\n\r\n\r\n" would become "{NLNL}\r\n"
                         ' and lose a line. Splitting on both CR and LF leaves an empty entry
                         ' between them, and the Length > 0 test below removes it.
                         Dim strLines() As String = Regex.Replace(Regex.Replace(Regex.Replace(strLine, "[^\r\n]*#Title/Inv#[^\r\n]*(\r\n)?", ""), vbCrLf & vbCrLf & vbCrLf, "{NLNLNL}"), vbCrLf & vbCrLf, "{NLNL}").Split(vbCrLf.ToCharArray, StringSplitOptions.None)
                         For Each line As String In strLines
-                            If Not line.Contains("#Title/Inv#") And line.Length > 0 Then strRecompiled += line & Environment.NewLine
+                            If line.Length > 0 Then strRecompiled += line & Environment.NewLine
                         Next
                         strRecompiled = strRecompiled.Replace("{NLNLNL}", vbCrLf & vbCrLf & vbCrLf)
                         rt.Text = strRecompiled.Replace("{NLNL}", vbCrLf & vbCrLf)
